@@ -1,0 +1,481 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ExtractCDODaily
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ExtractCDODaily))
+        Me.BackgroundRun = New System.ComponentModel.BackgroundWorker
+        Me.Background = New VbPowerPack.BlendPanel
+        Me.ExtractGroup = New System.Windows.Forms.GroupBox
+        Me.OutputTempUnitsPanel = New System.Windows.Forms.Panel
+        Me.OutputDegC = New System.Windows.Forms.RadioButton
+        Me.OutputDegF = New System.Windows.Forms.RadioButton
+        Me.OutputPrecipUnitsPanel = New System.Windows.Forms.Panel
+        Me.Outputmm = New System.Windows.Forms.RadioButton
+        Me.Outputinches = New System.Windows.Forms.RadioButton
+        Me.Outputcm = New System.Windows.Forms.RadioButton
+        Me.PrecipOptions_Label = New System.Windows.Forms.Label
+        Me.OutputTempFormatPanel = New System.Windows.Forms.Panel
+        Me.OutputMinMax = New System.Windows.Forms.RadioButton
+        Me.OutputMean = New System.Windows.Forms.RadioButton
+        Me.TempOptions_Label = New System.Windows.Forms.Label
+        Me.Status_Label = New System.Windows.Forms.Label
+        Me.Percent100 = New System.Windows.Forms.Label
+        Me.Percent0 = New System.Windows.Forms.Label
+        Me.OutputGroup = New System.Windows.Forms.GroupBox
+        Me.FileOutput_Button = New System.Windows.Forms.Button
+        Me.FileOutputLocation_Label = New System.Windows.Forms.Label
+        Me.OutputFileLocation = New System.Windows.Forms.TextBox
+        Me.HeaderInfo_Label = New System.Windows.Forms.Label
+        Me.HeaderInfo = New System.Windows.Forms.TextBox
+        Me.ProgressBar = New System.Windows.Forms.ProgressBar
+        Me.Run = New System.Windows.Forms.Button
+        Me.InputGroup = New System.Windows.Forms.GroupBox
+        Me.DataRowStart = New System.Windows.Forms.TextBox
+        Me.HeaderRows_Label = New System.Windows.Forms.Label
+        Me.FileSelect_Button = New System.Windows.Forms.Button
+        Me.FileLocation_Label = New System.Windows.Forms.Label
+        Me.InputFileLocation = New System.Windows.Forms.TextBox
+        Me.EntryError = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.SyriZaHelp = New System.Windows.Forms.HelpProvider
+        Me.Background.SuspendLayout()
+        Me.ExtractGroup.SuspendLayout()
+        Me.OutputTempUnitsPanel.SuspendLayout()
+        Me.OutputPrecipUnitsPanel.SuspendLayout()
+        Me.OutputTempFormatPanel.SuspendLayout()
+        Me.OutputGroup.SuspendLayout()
+        Me.InputGroup.SuspendLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'BackgroundRun
+        '
+        Me.BackgroundRun.WorkerReportsProgress = True
+        '
+        'Background
+        '
+        Me.Background.Blend = New VbPowerPack.BlendFill(VbPowerPack.BlendStyle.ForwardDiagonal, System.Drawing.Color.White, System.Drawing.Color.LightSlateGray)
+        Me.Background.Controls.Add(Me.ExtractGroup)
+        Me.Background.Controls.Add(Me.Status_Label)
+        Me.Background.Controls.Add(Me.Percent100)
+        Me.Background.Controls.Add(Me.Percent0)
+        Me.Background.Controls.Add(Me.OutputGroup)
+        Me.Background.Controls.Add(Me.ProgressBar)
+        Me.Background.Controls.Add(Me.Run)
+        Me.Background.Controls.Add(Me.InputGroup)
+        Me.Background.Location = New System.Drawing.Point(-3, -3)
+        Me.Background.Name = "Background"
+        Me.Background.Size = New System.Drawing.Size(605, 450)
+        Me.Background.TabIndex = 36
+        '
+        'ExtractGroup
+        '
+        Me.ExtractGroup.BackColor = System.Drawing.Color.Transparent
+        Me.ExtractGroup.Controls.Add(Me.OutputTempUnitsPanel)
+        Me.ExtractGroup.Controls.Add(Me.OutputPrecipUnitsPanel)
+        Me.ExtractGroup.Controls.Add(Me.PrecipOptions_Label)
+        Me.ExtractGroup.Controls.Add(Me.OutputTempFormatPanel)
+        Me.ExtractGroup.Controls.Add(Me.TempOptions_Label)
+        Me.ExtractGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ExtractGroup.Location = New System.Drawing.Point(9, 107)
+        Me.ExtractGroup.Name = "ExtractGroup"
+        Me.ExtractGroup.Size = New System.Drawing.Size(584, 130)
+        Me.ExtractGroup.TabIndex = 2
+        Me.ExtractGroup.TabStop = False
+        Me.ExtractGroup.Text = "Extraction Options"
+        '
+        'OutputTempUnitsPanel
+        '
+        Me.OutputTempUnitsPanel.Controls.Add(Me.OutputDegC)
+        Me.OutputTempUnitsPanel.Controls.Add(Me.OutputDegF)
+        Me.OutputTempUnitsPanel.Location = New System.Drawing.Point(23, 89)
+        Me.OutputTempUnitsPanel.Name = "OutputTempUnitsPanel"
+        Me.OutputTempUnitsPanel.Size = New System.Drawing.Size(208, 32)
+        Me.OutputTempUnitsPanel.TabIndex = 48
+        Me.OutputTempUnitsPanel.TabStop = True
+        '
+        'OutputDegC
+        '
+        Me.OutputDegC.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputDegC.Location = New System.Drawing.Point(7, 8)
+        Me.OutputDegC.Name = "OutputDegC"
+        Me.OutputDegC.Size = New System.Drawing.Size(64, 24)
+        Me.OutputDegC.TabIndex = 3
+        '
+        'OutputDegF
+        '
+        Me.OutputDegF.Checked = True
+        Me.OutputDegF.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputDegF.Location = New System.Drawing.Point(98, 8)
+        Me.OutputDegF.Name = "OutputDegF"
+        Me.OutputDegF.Size = New System.Drawing.Size(64, 24)
+        Me.OutputDegF.TabIndex = 4
+        Me.OutputDegF.TabStop = True
+        '
+        'OutputPrecipUnitsPanel
+        '
+        Me.OutputPrecipUnitsPanel.Controls.Add(Me.Outputmm)
+        Me.OutputPrecipUnitsPanel.Controls.Add(Me.Outputinches)
+        Me.OutputPrecipUnitsPanel.Controls.Add(Me.Outputcm)
+        Me.OutputPrecipUnitsPanel.Location = New System.Drawing.Point(311, 51)
+        Me.OutputPrecipUnitsPanel.Name = "OutputPrecipUnitsPanel"
+        Me.OutputPrecipUnitsPanel.Size = New System.Drawing.Size(240, 32)
+        Me.OutputPrecipUnitsPanel.TabIndex = 47
+        Me.OutputPrecipUnitsPanel.TabStop = True
+        '
+        'Outputmm
+        '
+        Me.Outputmm.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Outputmm.Location = New System.Drawing.Point(152, 8)
+        Me.Outputmm.Name = "Outputmm"
+        Me.Outputmm.Size = New System.Drawing.Size(64, 24)
+        Me.Outputmm.TabIndex = 7
+        Me.Outputmm.Text = "mm"
+        '
+        'Outputinches
+        '
+        Me.Outputinches.Checked = True
+        Me.Outputinches.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Outputinches.Location = New System.Drawing.Point(8, 8)
+        Me.Outputinches.Name = "Outputinches"
+        Me.Outputinches.Size = New System.Drawing.Size(64, 24)
+        Me.Outputinches.TabIndex = 5
+        Me.Outputinches.TabStop = True
+        Me.Outputinches.Text = "inches"
+        '
+        'Outputcm
+        '
+        Me.Outputcm.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Outputcm.Location = New System.Drawing.Point(80, 8)
+        Me.Outputcm.Name = "Outputcm"
+        Me.Outputcm.Size = New System.Drawing.Size(64, 24)
+        Me.Outputcm.TabIndex = 6
+        Me.Outputcm.Text = "cm"
+        '
+        'PrecipOptions_Label
+        '
+        Me.PrecipOptions_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PrecipOptions_Label.Location = New System.Drawing.Point(287, 24)
+        Me.PrecipOptions_Label.Name = "PrecipOptions_Label"
+        Me.PrecipOptions_Label.Size = New System.Drawing.Size(205, 24)
+        Me.PrecipOptions_Label.TabIndex = 46
+        Me.PrecipOptions_Label.Text = "Precipitation Units:"
+        Me.PrecipOptions_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'OutputTempFormatPanel
+        '
+        Me.OutputTempFormatPanel.Controls.Add(Me.OutputMinMax)
+        Me.OutputTempFormatPanel.Controls.Add(Me.OutputMean)
+        Me.OutputTempFormatPanel.Location = New System.Drawing.Point(23, 51)
+        Me.OutputTempFormatPanel.Name = "OutputTempFormatPanel"
+        Me.OutputTempFormatPanel.Size = New System.Drawing.Size(208, 32)
+        Me.OutputTempFormatPanel.TabIndex = 39
+        Me.OutputTempFormatPanel.TabStop = True
+        '
+        'OutputMinMax
+        '
+        Me.OutputMinMax.Checked = True
+        Me.OutputMinMax.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputMinMax.Location = New System.Drawing.Point(7, 8)
+        Me.OutputMinMax.Name = "OutputMinMax"
+        Me.OutputMinMax.Size = New System.Drawing.Size(81, 24)
+        Me.OutputMinMax.TabIndex = 1
+        Me.OutputMinMax.TabStop = True
+        Me.OutputMinMax.Text = "Min/Max"
+        '
+        'OutputMean
+        '
+        Me.OutputMean.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputMean.Location = New System.Drawing.Point(98, 8)
+        Me.OutputMean.Name = "OutputMean"
+        Me.OutputMean.Size = New System.Drawing.Size(81, 24)
+        Me.OutputMean.TabIndex = 2
+        Me.OutputMean.Text = "Mean"
+        '
+        'TempOptions_Label
+        '
+        Me.TempOptions_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TempOptions_Label.Location = New System.Drawing.Point(6, 24)
+        Me.TempOptions_Label.Name = "TempOptions_Label"
+        Me.TempOptions_Label.Size = New System.Drawing.Size(205, 24)
+        Me.TempOptions_Label.TabIndex = 45
+        Me.TempOptions_Label.Text = "Temperature Output and Units:"
+        Me.TempOptions_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Status_Label
+        '
+        Me.Status_Label.AutoSize = True
+        Me.Status_Label.BackColor = System.Drawing.Color.Transparent
+        Me.Status_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Status_Label.Location = New System.Drawing.Point(3, 426)
+        Me.Status_Label.Name = "Status_Label"
+        Me.Status_Label.Size = New System.Drawing.Size(95, 16)
+        Me.Status_Label.TabIndex = 47
+        Me.Status_Label.Text = "Status:  Ready"
+        '
+        'Percent100
+        '
+        Me.Percent100.BackColor = System.Drawing.Color.Transparent
+        Me.Percent100.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Percent100.Location = New System.Drawing.Point(560, 396)
+        Me.Percent100.Name = "Percent100"
+        Me.Percent100.Size = New System.Drawing.Size(42, 24)
+        Me.Percent100.TabIndex = 39
+        Me.Percent100.Text = "100%"
+        Me.Percent100.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Percent0
+        '
+        Me.Percent0.BackColor = System.Drawing.Color.Transparent
+        Me.Percent0.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Percent0.Location = New System.Drawing.Point(0, 396)
+        Me.Percent0.Name = "Percent0"
+        Me.Percent0.Size = New System.Drawing.Size(32, 24)
+        Me.Percent0.TabIndex = 38
+        Me.Percent0.Text = "0%"
+        Me.Percent0.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'OutputGroup
+        '
+        Me.OutputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.OutputGroup.Controls.Add(Me.FileOutput_Button)
+        Me.OutputGroup.Controls.Add(Me.FileOutputLocation_Label)
+        Me.OutputGroup.Controls.Add(Me.OutputFileLocation)
+        Me.OutputGroup.Controls.Add(Me.HeaderInfo_Label)
+        Me.OutputGroup.Controls.Add(Me.HeaderInfo)
+        Me.OutputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputGroup.Location = New System.Drawing.Point(9, 243)
+        Me.OutputGroup.Name = "OutputGroup"
+        Me.OutputGroup.Size = New System.Drawing.Size(584, 93)
+        Me.OutputGroup.TabIndex = 3
+        Me.OutputGroup.TabStop = False
+        Me.OutputGroup.Text = "Output"
+        '
+        'FileOutput_Button
+        '
+        Me.FileOutput_Button.BackColor = System.Drawing.Color.Gainsboro
+        Me.FileOutput_Button.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Silver
+        Me.FileOutput_Button.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.FileOutput_Button.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FileOutput_Button.Location = New System.Drawing.Point(432, 25)
+        Me.FileOutput_Button.Name = "FileOutput_Button"
+        Me.FileOutput_Button.Size = New System.Drawing.Size(144, 24)
+        Me.FileOutput_Button.TabIndex = 1
+        Me.FileOutput_Button.Text = "Browse..."
+        Me.FileOutput_Button.UseVisualStyleBackColor = False
+        '
+        'FileOutputLocation_Label
+        '
+        Me.FileOutputLocation_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FileOutputLocation_Label.Location = New System.Drawing.Point(8, 25)
+        Me.FileOutputLocation_Label.Name = "FileOutputLocation_Label"
+        Me.FileOutputLocation_Label.Size = New System.Drawing.Size(120, 24)
+        Me.FileOutputLocation_Label.TabIndex = 13
+        Me.FileOutputLocation_Label.Text = "Output File:"
+        Me.FileOutputLocation_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'OutputFileLocation
+        '
+        Me.OutputFileLocation.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.OutputFileLocation.Location = New System.Drawing.Point(154, 26)
+        Me.OutputFileLocation.Name = "OutputFileLocation"
+        Me.OutputFileLocation.ReadOnly = True
+        Me.OutputFileLocation.Size = New System.Drawing.Size(272, 22)
+        Me.OutputFileLocation.TabIndex = 14
+        Me.OutputFileLocation.TabStop = False
+        '
+        'HeaderInfo_Label
+        '
+        Me.HeaderInfo_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HeaderInfo_Label.Location = New System.Drawing.Point(8, 58)
+        Me.HeaderInfo_Label.Name = "HeaderInfo_Label"
+        Me.HeaderInfo_Label.Size = New System.Drawing.Size(143, 24)
+        Me.HeaderInfo_Label.TabIndex = 18
+        Me.HeaderInfo_Label.Text = "Output File Header:"
+        Me.HeaderInfo_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'HeaderInfo
+        '
+        Me.HeaderInfo.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HeaderInfo.Location = New System.Drawing.Point(154, 59)
+        Me.HeaderInfo.Name = "HeaderInfo"
+        Me.HeaderInfo.Size = New System.Drawing.Size(272, 22)
+        Me.HeaderInfo.TabIndex = 2
+        '
+        'ProgressBar
+        '
+        Me.ProgressBar.Location = New System.Drawing.Point(32, 396)
+        Me.ProgressBar.Name = "ProgressBar"
+        Me.ProgressBar.Size = New System.Drawing.Size(528, 23)
+        Me.ProgressBar.Style = System.Windows.Forms.ProgressBarStyle.Continuous
+        Me.ProgressBar.TabIndex = 37
+        '
+        'Run
+        '
+        Me.Run.BackColor = System.Drawing.Color.Gainsboro
+        Me.Run.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Silver
+        Me.Run.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Run.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Run.Location = New System.Drawing.Point(230, 349)
+        Me.Run.Name = "Run"
+        Me.Run.Size = New System.Drawing.Size(144, 32)
+        Me.Run.TabIndex = 4
+        Me.Run.Text = "Run"
+        Me.Run.UseVisualStyleBackColor = False
+        '
+        'InputGroup
+        '
+        Me.InputGroup.BackColor = System.Drawing.Color.Transparent
+        Me.InputGroup.Controls.Add(Me.DataRowStart)
+        Me.InputGroup.Controls.Add(Me.HeaderRows_Label)
+        Me.InputGroup.Controls.Add(Me.FileSelect_Button)
+        Me.InputGroup.Controls.Add(Me.FileLocation_Label)
+        Me.InputGroup.Controls.Add(Me.InputFileLocation)
+        Me.InputGroup.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputGroup.Location = New System.Drawing.Point(9, 6)
+        Me.InputGroup.Name = "InputGroup"
+        Me.InputGroup.Size = New System.Drawing.Size(584, 95)
+        Me.InputGroup.TabIndex = 1
+        Me.InputGroup.TabStop = False
+        Me.InputGroup.Text = "Input"
+        '
+        'DataRowStart
+        '
+        Me.DataRowStart.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DataRowStart.Location = New System.Drawing.Point(138, 60)
+        Me.DataRowStart.Name = "DataRowStart"
+        Me.DataRowStart.Size = New System.Drawing.Size(56, 22)
+        Me.DataRowStart.TabIndex = 2
+        '
+        'HeaderRows_Label
+        '
+        Me.HeaderRows_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HeaderRows_Label.Location = New System.Drawing.Point(8, 59)
+        Me.HeaderRows_Label.Name = "HeaderRows_Label"
+        Me.HeaderRows_Label.Size = New System.Drawing.Size(120, 24)
+        Me.HeaderRows_Label.TabIndex = 36
+        Me.HeaderRows_Label.Text = "Start Row:"
+        Me.HeaderRows_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'FileSelect_Button
+        '
+        Me.FileSelect_Button.BackColor = System.Drawing.Color.Gainsboro
+        Me.FileSelect_Button.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Silver
+        Me.FileSelect_Button.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.FileSelect_Button.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FileSelect_Button.Location = New System.Drawing.Point(432, 26)
+        Me.FileSelect_Button.Name = "FileSelect_Button"
+        Me.FileSelect_Button.Size = New System.Drawing.Size(144, 24)
+        Me.FileSelect_Button.TabIndex = 1
+        Me.FileSelect_Button.Text = "Browse..."
+        Me.FileSelect_Button.UseVisualStyleBackColor = False
+        '
+        'FileLocation_Label
+        '
+        Me.FileLocation_Label.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FileLocation_Label.Location = New System.Drawing.Point(8, 26)
+        Me.FileLocation_Label.Name = "FileLocation_Label"
+        Me.FileLocation_Label.Size = New System.Drawing.Size(120, 24)
+        Me.FileLocation_Label.TabIndex = 3
+        Me.FileLocation_Label.Text = "Input File:"
+        Me.FileLocation_Label.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'InputFileLocation
+        '
+        Me.InputFileLocation.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.InputFileLocation.Location = New System.Drawing.Point(138, 27)
+        Me.InputFileLocation.Name = "InputFileLocation"
+        Me.InputFileLocation.ReadOnly = True
+        Me.InputFileLocation.Size = New System.Drawing.Size(288, 22)
+        Me.InputFileLocation.TabIndex = 4
+        Me.InputFileLocation.TabStop = False
+        '
+        'EntryError
+        '
+        Me.EntryError.ContainerControl = Me
+        '
+        'SyriZaHelp
+        '
+        Me.SyriZaHelp.HelpNamespace = ""
+        '
+        'ExtractCDODaily
+        '
+        Me.ClientSize = New System.Drawing.Size(598, 442)
+        Me.Controls.Add(Me.Background)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.SyriZaHelp.SetHelpKeyword(Me, "extractcdodaily.html")
+        Me.SyriZaHelp.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "ExtractCDODaily"
+        Me.SyriZaHelp.SetShowHelp(Me, True)
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Extract CDO Daily Station Data"
+        Me.Background.ResumeLayout(False)
+        Me.Background.PerformLayout()
+        Me.ExtractGroup.ResumeLayout(False)
+        Me.OutputTempUnitsPanel.ResumeLayout(False)
+        Me.OutputPrecipUnitsPanel.ResumeLayout(False)
+        Me.OutputTempFormatPanel.ResumeLayout(False)
+        Me.OutputGroup.ResumeLayout(False)
+        Me.OutputGroup.PerformLayout()
+        Me.InputGroup.ResumeLayout(False)
+        Me.InputGroup.PerformLayout()
+        CType(Me.EntryError, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Background As VbPowerPack.BlendPanel
+    Friend WithEvents Percent100 As System.Windows.Forms.Label
+    Friend WithEvents Percent0 As System.Windows.Forms.Label
+    Friend WithEvents ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents Run As System.Windows.Forms.Button
+    Friend WithEvents OutputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents FileOutput_Button As System.Windows.Forms.Button
+    Friend WithEvents FileOutputLocation_Label As System.Windows.Forms.Label
+    Friend WithEvents OutputFileLocation As System.Windows.Forms.TextBox
+    Friend WithEvents HeaderInfo_Label As System.Windows.Forms.Label
+    Friend WithEvents HeaderInfo As System.Windows.Forms.TextBox
+    Friend WithEvents InputGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents DataRowStart As System.Windows.Forms.TextBox
+    Friend WithEvents HeaderRows_Label As System.Windows.Forms.Label
+    Friend WithEvents FileSelect_Button As System.Windows.Forms.Button
+    Friend WithEvents FileLocation_Label As System.Windows.Forms.Label
+    Friend WithEvents InputFileLocation As System.Windows.Forms.TextBox
+    Friend WithEvents Status_Label As System.Windows.Forms.Label
+    Friend WithEvents EntryError As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ExtractGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents OutputTempUnitsPanel As System.Windows.Forms.Panel
+    Friend WithEvents OutputDegC As System.Windows.Forms.RadioButton
+    Friend WithEvents OutputDegF As System.Windows.Forms.RadioButton
+    Friend WithEvents OutputPrecipUnitsPanel As System.Windows.Forms.Panel
+    Friend WithEvents Outputmm As System.Windows.Forms.RadioButton
+    Friend WithEvents Outputinches As System.Windows.Forms.RadioButton
+    Friend WithEvents Outputcm As System.Windows.Forms.RadioButton
+    Friend WithEvents PrecipOptions_Label As System.Windows.Forms.Label
+    Friend WithEvents OutputTempFormatPanel As System.Windows.Forms.Panel
+    Friend WithEvents OutputMinMax As System.Windows.Forms.RadioButton
+    Friend WithEvents OutputMean As System.Windows.Forms.RadioButton
+    Friend WithEvents TempOptions_Label As System.Windows.Forms.Label
+    Friend WithEvents SyriZaHelp As System.Windows.Forms.HelpProvider
+    Friend WithEvents BackgroundRun As System.ComponentModel.BackgroundWorker
+End Class
