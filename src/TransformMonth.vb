@@ -23,7 +23,7 @@ Public Class TransformMonth
     Private Sub TransformMonth_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Set the help file location.
-        SyriZaHelp.HelpNamespace = Module1.SyriZaUG
+        SyriZaHelp.HelpNamespace = _Module.SyriZaUG
 
     End Sub
 #End Region

@@ -21,6 +21,7 @@ Module _Module
     Public ExtractGHCNMonthlyDisp As Integer
     Public ExtractIGRADisp As Integer
     Public ExtractUSHCNMonthlyDisp As Integer
+    Public ExtractCDODailyDisp As Integer
     Public DoubleMassDisp As Integer
     Public DoubleMassFigDisp As Integer
     ''' <summary>
@@ -40,6 +41,19 @@ Module _Module
     Public DoubleMass_EndMonth As Integer
     Public DoubleMass_AnalysisType As Integer
     Public DoubleMass_BreakpointType As Integer
+    Public CumSeriesDisp As Integer
+    Public CumSeriesFigDisp As Integer
+    Public CumSeries_Output As String
+    Public CumSeries_InputFormat As Integer
+    Public CumSeries_StartYear As Integer
+    Public CumSeries_StartMonth As Integer
+    Public CumSeries_EndYear As Integer
+    Public CumSeries_EndMonth As Integer
+    Public CumSeries_AnalysisType As Integer
+    Public CumSeries_BreakpointType As Integer
+    Public CumSeries_Header As String
+    Public CumSeries_StationName1 As String
+    Public CumSeries_StationName2 As String
     Public IntTempRangeDisp As Integer
     Public IntTempRangeFigDisp As Integer
     Public IntTempRange_Output As String
