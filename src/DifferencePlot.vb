@@ -501,9 +501,9 @@ Public Class DifferencePlot
         Dim DataLine As StreamReader
         DataLine = New StreamReader(DifferencePlot_Input)
 
-        ' A start row of 1 or 2 skips nothing. Any other value discards RowStart - 1 lines before
-        ' the header line below is read.
-        If DifferencePlot_RowStart <> 2 Then
+        ' A start row of 1 skips nothing. Any other value discards RowStart - 1 lines before the
+        ' header line below is read.
+        If DifferencePlot_RowStart <> 1 Then
             For CurrentILine = 0 To DifferencePlot_RowStart - 2
                 Reader = DataLine.ReadLine()
             Next CurrentILine
@@ -587,10 +587,12 @@ Public Class DifferencePlot
                     If System.DateTime.Compare(ReadDate, XDateStart) = 0 Then 'Determine if it is time to start accumulating the statistical information
                         StatCounter1 = 1
                         ConfidenceCheck = 1 'Used for the t-test to determine if this is the first series or the second.
+                        StationIndex = 0
                     End If
                     If System.DateTime.Compare(ReadDate, XDateStart2) = 0 Then
                         StatCounter1 = 1
                         ConfidenceCheck = 2
+                        StationIndex = 0
                     End If
                     If StatCounter1 = 1 Then
                         StandardRead1 = InputLine(DifferencePlot_Station1 - 1) 'Reads in the value for the selected station
@@ -625,10 +627,10 @@ Public Class DifferencePlot
                         End If
                     End If
 
-                    ' A match on either end date stops collection and resets StationIndex, so
-                    ' segment 2 fills its array from index 0. The end row itself has already been
-                    ' collected, because this check comes after the read.
-                    If System.DateTime.Compare(ReadDate, XDateEnd) = 0 Or System.DateTime.Compare(ReadDate, XDateEnd2) = 0 Then 'Determine if it is time to stop accumulating the statistical information.
+                    ' The end date of the segment being collected stops collection. The end row itself
+                    ' has already been collected, because this check comes after the read. Where
+                    ' segment 2 starts on segment 1's end date, that row belongs to segment 2.
+                    If ConfidenceCheck = 1 And System.DateTime.Compare(ReadDate, XDateEnd) = 0 Or ConfidenceCheck = 2 And System.DateTime.Compare(ReadDate, XDateEnd2) = 0 Then 'Determine if it is time to stop accumulating the statistical information.
                         StatCounter1 = 0
                         StationIndex = 0
                     End If
@@ -659,10 +661,12 @@ Public Class DifferencePlot
                     If ReadYear = DifferencePlot_StartYear1 Then 'Determine if it is time to start accumulating the statistical information.
                         StatCounter1 = 1
                         ConfidenceCheck = 1
+                        StationIndex = 0
                     End If
                     If ReadYear = DifferencePlot_StartYear2 Then
                         StatCounter1 = 1
                         ConfidenceCheck = 2
+                        StationIndex = 0
                     End If
 
                     If StatCounter1 = 1 Then 'Accumulates statistical information for the series.
@@ -693,7 +697,7 @@ Public Class DifferencePlot
                         End If
                     End If
 
-                    If ReadYear = DifferencePlot_EndYear1 Or ReadYear = DifferencePlot_EndYear2 Then 'Determine if it is time to stop accumulating the statistical information.
+                    If ConfidenceCheck = 1 And ReadYear = DifferencePlot_EndYear1 Or ConfidenceCheck = 2 And ReadYear = DifferencePlot_EndYear2 Then 'Determine if it is time to stop accumulating the statistical information.
                         StatCounter1 = 0
                         StationIndex = 0 'Resets the index used in the student's t-test.
                     End If
@@ -808,6 +812,7 @@ Public Class DifferencePlot
             End If
         Else
             ' Annual points use the year itself as X, so the axis limits are plain years.
+            DifferencePane.XAxis.Type = AxisType.Linear
             DifferencePane.XAxis.Scale.Min = DifferencePlot_StartYear1
             DifferencePane.XAxis.Scale.Max = DifferencePlot_EndYear2
         End If

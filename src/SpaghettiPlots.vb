@@ -348,7 +348,7 @@ Public Class SpaghettiPlots
             End If
 
             'Reads to the data array
-            If SpaghettiPlots_RowStart <> 2 Then
+            If SpaghettiPlots_RowStart <> 1 Then
                 For i = 0 To SpaghettiPlots_RowStart - 2
                     Dim ReadDataRowStart As String = oInput.ReadLine()
                 Next
@@ -407,6 +407,7 @@ Public Class SpaghettiPlots
                 End If
             Else
                 ' Annual data uses plain year numbers as X values.
+                myPane.XAxis.Type = AxisType.Linear
                 myPane.XAxis.Scale.Min = SpaghettiPlots_StartYear
                 myPane.XAxis.Scale.Max = SpaghettiPlots_EndYear
             End If
@@ -447,6 +448,7 @@ Public Class SpaghettiPlots
             ' For each station the header line is read again, one curve is built, and then the
             ' reader is rewound.
             For iStationStart As Integer = 0 To SpaghettiPlots_TotalStations - 1
+                iBeginData = 0
                 Dim dataln As String = oInput.ReadLine()
                 Dim DataLns As String = dataln
                 Dim DataStr() As String
@@ -457,6 +459,8 @@ Public Class SpaghettiPlots
                 Try
                     If DailyFormat.Checked = True Then
                         sStations(iStationStart) = DataStr(SpaghettiPlots_TotalStations + 2)
+                    ElseIf MonthlyFormat.Checked = True Then
+                        sStations(iStationStart) = DataStr(SpaghettiPlots_TotalStations + 1)
                     Else
                         sStations(iStationStart) = DataStr(SpaghettiPlots_TotalStations)
                     End If
@@ -590,7 +594,7 @@ Public Class SpaghettiPlots
                 oInput.DiscardBufferedData()
                 oInput.BaseStream.Seek(0, SeekOrigin.Begin)
                 ' Repeats the header skip so the next station reads the same header line.
-                If SpaghettiPlots_RowStart <> 2 Then
+                If SpaghettiPlots_RowStart <> 1 Then
                     For i = 0 To SpaghettiPlots_RowStart - 2
                         Dim ReadDataRowStart As String = oInput.ReadLine()
                     Next

@@ -30,6 +30,9 @@ Friend Module Harness
         Dim Done As New ManualResetEvent(False)
         Work.Add(Sub()
                      Try
+                         For Each Child As Form In MainParent.MdiChildren
+                             Child.Close()
+                         Next
                          Messages.Clear()
                          Answer = DialogResult.OK
                          Action()
