@@ -541,13 +541,12 @@ Public Class ColdWaves
                     Exit Sub
                 End Try
 
-                '---- Sort the array in ascending order ----
-                Array.Sort(PercentileArray)
+                '---- Sort the filled part of the array in ascending order ----
+                Array.Sort(PercentileArray, 0, ColdWaveCounterFlag)
 
                 '--- Determine the value that makes up the set top percentile of cold waves - taken to nearest hundreth and converted to integer (number of index positions into the array) ----
                 Percentile_Fraction = (ColdWaves_TempChange / 100)
-                ' Ascending sort. The trailing 0 slot sorts to index 0 because every stored drop
-                ' is above 0.
+                ' Ascending sort of the stored drops only. The trailing 0 slot stays at the end.
                 Percentile_Fraction = Math.Round(Percentile_Fraction, 2)
                 ' Example with entry 25: the fraction is 0.25 and 1 / 0.25 = 4. For 200 drops, 200
                 ' Mod 4 = 0, so NormalN = 50 and index 49 is read. For 205 drops, 205 Mod 4 = 1,
@@ -582,6 +581,11 @@ Public Class ColdWaves
                 ' baseline.
                 FirstMonth = 0
                 ColdWaveCounterFlag = 0
+
+                '---- Read the heading line again to start through the file ----
+                IRow = InCWData.ReadLine
+                ' As in the first pass, this line is read and not parsed.
+                Number_RowsI_Max += 1
             Case Else
                 '---- Write the critical temperature depression since it is already calculated ----
                 CriticalTemp = ColdWaves_TempChange
@@ -589,11 +593,6 @@ Public Class ColdWaves
                 PrintLine(1, "Critical Temperature Depression = " & CStr(CriticalTemp))
                 PrintLine(1, "")
         End Select
-
-        '---- Read the first line to start through the file ----
-        IRow = InCWData.ReadLine
-        ' As in the first pass, this line is read and not parsed.
-        Number_RowsI_Max += 1
 
         Try
             '---- Decide which format to print ----
@@ -682,7 +681,7 @@ Public Class ColdWaves
                                 ' Example: yesterday 10 ± 1 and today 4 ± 2. The main drop is 6.
                                 ' LowErr compares the lower bounds: (10 - 1) - (4 - 2) = 7.
                                 ' HighErr compares the upper bounds: (10 + 1) - (4 + 2) = 5.
-                                If TwentyOneZLow <> -99 And ErrorHighAnalyze <> -99 Then
+                                If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
                                     Test = TwentyOneZLow - ErrorHighAnalyze
                                 Else
                                     Test = 0
@@ -692,7 +691,7 @@ Public Class ColdWaves
                                         ErrorLowCounter += 1
                                     End If
                                 End If
-                                If TwentyOneZHigh <> -99 And ErrorLowAnalyze <> -99 Then
+                                If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
                                     Test = TwentyOneZHigh - ErrorLowAnalyze
                                 Else
                                     Test = 0
@@ -938,7 +937,7 @@ Public Class ColdWaves
                                     End If
                                 End If
                                 If ColdWaves_ErrorBars = 1 Then
-                                    If TwentyOneZLow <> -99 And ErrorHighAnalyze <> -99 Then
+                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
                                         Test = TwentyOneZLow - ErrorHighAnalyze
                                     Else
                                         Test = 0
@@ -948,7 +947,7 @@ Public Class ColdWaves
                                             ErrorLowCounter += 1
                                         End If
                                     End If
-                                    If TwentyOneZHigh <> -99 And ErrorLowAnalyze <> -99 Then
+                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
                                         Test = TwentyOneZHigh - ErrorLowAnalyze
                                     Else
                                         Test = 0

@@ -1,0 +1,62 @@
+Imports System.IO
+
+Public Class EventsTests
+
+    ' Runs Cold Wave Analysis for January on daily rows (Year, Month, Day, Temp[, Error]) under a
+    ' comment line and the heading on Start Row 2, and returns the lines of the output file.
+    Private Shared Function ColdWaves(ByVal Setup As Action(Of ColdWaves), ByVal ParamArray Days() As String) As String()
+        Dim Lines As New List(Of String) From {"# one station", Row("Year", "Month", "Day", "Temp", "Error")}
+        For Day As Integer = 1 To Days.Length
+            Lines.Add(Row(2000, 1, Day) & vbTab & Days(Day - 1))
+        Next
+        Dim Input As String = DataFile(Lines.ToArray())
+        Dim Tool As ColdWaves = Open(Of ColdWaves)(MainParent.ColdWaveAnalysisToolStripMenuItem)
+        SetMember(Tool, "ColdWaves_Input", Input)
+        SetMember(Tool, "ColdWaves_Output", OutputBeside(Input))
+        Tool.DataRowStart.Text = "2"
+        Tool.TempColumnEntry.Text = "4"
+        Tool.SpecificValue.Checked = True
+        Tool.TempChangeEntry.Text = "5"
+        Tool.ComputeMonth.Checked = True
+        Tool.Month.SelectedIndex = 1
+        Tool.HeaderInfo.Text = "Cold waves"
+        Setup(Tool)
+        RunTool(Tool)
+        Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+        Return File.ReadAllLines(OutputBeside(Input))
+    End Function
+
+    <Fact>
+    Public Sub ColdWaveAnalysisCountsDropsAboveTheValueFromTheFirstDataRow()
+        OnUi(Sub()
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                    End Sub, "10", "2", "10", "2", "3", "4")
+                 Assert.Equal({"Cold waves", "", "Critical Temperature Depression = 5", "", Row("Year", "Month", "ColdWvs", "Flags"), Row(2000, 1, 2, 0)}, Output)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColdWavePercentileIsTakenFromTheStoredDropsOnly()
+        OnUi(Sub()
+                 ' Drops of 8, 1, 6, 1 and 8: the lowest fifth of them is 1.
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        Tool.Percentile.Checked = True
+                                                        Tool.TempChangeEntry.Text = "20"
+                                                    End Sub, "20", "12", "11", "5", "4", "-4")
+                 Assert.Equal("Critical Temperature Depression = 1", Output(2))
+                 Assert.Equal(Row(2000, 1, 3, 0), Output(5))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColdWaveErrorBoundsSkipMissingDays()
+        OnUi(Sub()
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        Tool.ErrorBars.Checked = True
+                                                        Tool.ErrorColumn.Text = "5"
+                                                    End Sub, Row(10, 0.5), Row(2, 0.5), Row(10, 0.5), Row(2, 0.5), Row(-99, -99), Row(3, 0.5))
+                 Assert.Equal(Row(2000, 1, 2, 2, 2, 2), Output(5))
+             End Sub)
+    End Sub
+
+End Class
