@@ -366,11 +366,6 @@ Public Class AdjustDailyTemp
                 DayCurrent = DailyTempSplit(2)
                 AdjustedTempData = DailyTempSplit(3)
 
-                'Check for missing data, sets switch to 1 if missing
-                If AdjustedTempData = -99 Then
-                    MissingSwitch = 1
-                End If
-
                 'Calculate the average daily temperature for each month as well as checking for missing data
                 'On the first row, set the month to the current month and initialize the MonthlyAverage to the current temperature for that day
                 Select Case MonthlyCounterSwitch
@@ -411,6 +406,12 @@ Public Class AdjustDailyTemp
                         End If
 
                 End Select
+
+                'Check for missing data, sets switch to 1 if missing; the month change above has
+                'already closed the previous month, so the flag is charged to this day's month
+                If AdjustedTempData = -99 Then
+                    MissingSwitch = 1
+                End If
 
                 'Keeps track of the percentage for the progress bar
                 MonthCounter = MonthCounter + 1

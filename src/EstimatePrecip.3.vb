@@ -42,20 +42,21 @@ Partial Public Class EstimatePrecip
         Dim AllPrecipMonthlyDifference As Double
         Dim NewPrecip As Double
 
-        ' Each counter is the upper bound of its arrays, not a year number.
+        ' Each counter is the upper bound of its arrays, not a year number. A month's counter stays
+        ' -1 until that month's first row is stored in slot 0.
         Dim All_Year As Integer = 0
-        Dim January_Year As Integer = 0
-        Dim February_Year As Integer = 0
-        Dim March_Year As Integer = 0
-        Dim April_Year As Integer = 0
-        Dim May_Year As Integer = 0
-        Dim June_Year As Integer = 0
-        Dim July_Year As Integer = 0
-        Dim August_Year As Integer = 0
-        Dim September_Year As Integer = 0
-        Dim October_Year As Integer = 0
-        Dim November_Year As Integer = 0
-        Dim December_Year As Integer = 0
+        Dim January_Year As Integer = -1
+        Dim February_Year As Integer = -1
+        Dim March_Year As Integer = -1
+        Dim April_Year As Integer = -1
+        Dim May_Year As Integer = -1
+        Dim June_Year As Integer = -1
+        Dim July_Year As Integer = -1
+        Dim August_Year As Integer = -1
+        Dim September_Year As Integer = -1
+        Dim October_Year As Integer = -1
+        Dim November_Year As Integer = -1
+        Dim December_Year As Integer = -1
 
         'Calculate differences between the two vectors and calculate the average differences
 
@@ -346,39 +347,51 @@ Partial Public Class EstimatePrecip
                             PrecipMonth = CInt(AllPrecipSplit(1))
                             Select Case PrecipMonth
                                 Case 1
+                                    January_Year = 0
                                     JanuaryAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     JanuaryThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 2
+                                    February_Year = 0
                                     FebruaryAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     FebruaryThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 3
+                                    March_Year = 0
                                     MarchAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     MarchThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 4
+                                    April_Year = 0
                                     AprilAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     AprilThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 5
+                                    May_Year = 0
                                     MayAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     MayThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 6
+                                    June_Year = 0
                                     JuneAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     JuneThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 7
+                                    July_Year = 0
                                     JulyAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     JulyThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 8
+                                    August_Year = 0
                                     AugustAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     AugustThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 9
+                                    September_Year = 0
                                     SeptemberAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     SeptemberThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 10
+                                    October_Year = 0
                                     OctoberAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     OctoberThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 11
+                                    November_Year = 0
                                     NovemberAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     NovemberThreshold_Array(0) = CDbl(ThresholdSplit(2))
                                 Case 12
+                                    December_Year = 0
                                     DecemberAll_Array(0) = CDbl(AllPrecipSplit(2))
                                     DecemberThreshold_Array(0) = CDbl(ThresholdSplit(2))
                             End Select
@@ -389,10 +402,10 @@ Partial Public Class EstimatePrecip
 
                     ' Counts the start row so that the progress figure includes it.
                     rowCount = rowCount + 1
-                    ' Reads one row from each file per pass. If the threshold file ends first,
-                    ' ReadLine returns Nothing and Split throws. That lands in the Catch below,
-                    ' which reports the last year read.
-                    Do While AllPrecipFile.Peek <> -1
+                    ' Reads one row from each file per pass, unless the start row is already the
+                    ' derivation end. If the threshold file ends first, ReadLine returns Nothing and
+                    ' Split throws. That lands in the Catch below, which reports the last year read.
+                    Do While AllPrecipFile.Peek <> -1 And Not (PrecipYear = EstimatePrecip_DerEndYear And (EstimatePrecip_InputFormat = 2 Or PrecipMonth = EstimatePrecip_DerEndMonth))
 
                         AllPrecipLine = AllPrecipFile.ReadLine
                         AllPrecipSplit = AllPrecipLine.Split(vbTab)
@@ -406,8 +419,9 @@ Partial Public Class EstimatePrecip
                                 Select Case PrecipMonth
                                     Case 1
                                         ' Each month keeps its own pair of arrays, and the counter
-                                        ' is the new upper bound. After n rows of a month are
-                                        ' appended, its arrays hold n + 1 values in file order.
+                                        ' is the new upper bound. A month's first row goes into
+                                        ' slot 0, so after n rows its arrays hold n values in file
+                                        ' order.
                                         ' The all-precip and threshold arrays are grown together,
                                         ' so one index always refers to one row pair.
                                         January_Year = January_Year + 1
@@ -533,6 +547,20 @@ Partial Public Class EstimatePrecip
                     Exit Sub
 
                 End Try
+
+                ' A month with no rows keeps the single empty slot that its arrays were created with.
+                January_Year = Math.Max(January_Year, 0)
+                February_Year = Math.Max(February_Year, 0)
+                March_Year = Math.Max(March_Year, 0)
+                April_Year = Math.Max(April_Year, 0)
+                May_Year = Math.Max(May_Year, 0)
+                June_Year = Math.Max(June_Year, 0)
+                July_Year = Math.Max(July_Year, 0)
+                August_Year = Math.Max(August_Year, 0)
+                September_Year = Math.Max(September_Year, 0)
+                October_Year = Math.Max(October_Year, 0)
+                November_Year = Math.Max(November_Year, 0)
+                December_Year = Math.Max(December_Year, 0)
 
                 If EstimatePrecip_InputFormat = 1 Then
 
@@ -1707,8 +1735,9 @@ Partial Public Class EstimatePrecip
 
                             rowCount = rowCount + 1
                             ' Uses the same positional pairing as the derivation pass; the
-                            ' threshold row's own year and month are not checked.
-                            Do While AllPrecipFile.Peek <> -1
+                            ' threshold row's own year and month are not checked. Nothing more is
+                            ' adjusted when the start row is already the adjustment end.
+                            Do While AllPrecipFile.Peek <> -1 And Not (PrecipYear = EstimatePrecip_AdjEndYear And (EstimatePrecip_InputFormat = 2 Or PrecipMonth = EstimatePrecip_AdjEndMonth))
                                 AllPrecipLine = AllPrecipFile.ReadLine
                                 AllPrecipSplit = AllPrecipLine.Split(vbTab)
                                 ThresholdLine = ThresholdFile.ReadLine

@@ -373,7 +373,7 @@ Partial Public Class IntTempRange
                     ModernTemp1 = CDbl(DataArray(28))
                 End If
 
-                If IntTempRange_Time2 = 0 And CDbl(DataArray(13)) <> -99 And CDbl(DataArray(14)) <> -99 And CDbl(DataArray(15)) <> 999.9 Then
+                If IntTempRange_Time2 = 0 And CDbl(DataArray(13)) <> -99 And CDbl(DataArray(14)) <> -99 And CDbl(DataArray(15)) <> -99 Then
 
                     If IntTempRange_SolarTime > IntTempRange_TopHourCorrection Then
                         TempCorrection = (CDbl(DataArray(14)) - CDbl(DataArray(13))) * ((IntTempRange_SolarTime - IntTempRange_TopHourCorrection) / 60)

@@ -659,7 +659,7 @@ Public Class PrecipPercent
         Dim ModMonth12Array() As Double
 
         Dim SavedMonthSum As Double
-        Dim Exceedance As Integer
+        Dim Exceedance As Double
         Dim Percent As Double
 
         Dim MonthCount As Integer
@@ -999,7 +999,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth1Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth1Array(ik))
+                                    Exceedance = Exceedance + ModMonth1Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1052,7 +1052,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth2Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth2Array(ik))
+                                    Exceedance = Exceedance + ModMonth2Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1099,7 +1099,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth3Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth3Array(ik))
+                                    Exceedance = Exceedance + ModMonth3Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1146,7 +1146,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth4Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth4Array(ik))
+                                    Exceedance = Exceedance + ModMonth4Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1193,7 +1193,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth5Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth5Array(ik))
+                                    Exceedance = Exceedance + ModMonth5Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1240,7 +1240,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth6Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth6Array(ik))
+                                    Exceedance = Exceedance + ModMonth6Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1287,7 +1287,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth7Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth7Array(ik))
+                                    Exceedance = Exceedance + ModMonth7Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1334,7 +1334,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth8Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth8Array(ik))
+                                    Exceedance = Exceedance + ModMonth8Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1381,7 +1381,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth9Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth9Array(ik))
+                                    Exceedance = Exceedance + ModMonth9Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1428,7 +1428,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth10Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth10Array(ik))
+                                    Exceedance = Exceedance + ModMonth10Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1475,7 +1475,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth11Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth11Array(ik))
+                                    Exceedance = Exceedance + ModMonth11Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1522,7 +1522,7 @@ Public Class PrecipPercent
                                 Exceedance = 0
 
                                 For ik = 0 To ModMonth12Count - 1
-                                    Exceedance = CInt(Exceedance + ModMonth12Array(ik))
+                                    Exceedance = Exceedance + ModMonth12Array(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation
@@ -1627,11 +1627,7 @@ Public Class PrecipPercent
                     'Only start summing and placing into an array once the given months have been hit
                     If RecordMonth = PrecipPercent_StartMonth Then
                         ModernComputeStart = 1
-                        If ModernPercent <> -99 Then
-                            SavedMonthSum = ModernPercent
-                        Else
-                            ModernPercentCount = 1
-                        End If
+                        SavedMonthSum = 0
                     End If
 
                     'If between the start and end months, then sum it up if it is not equal to -99
@@ -1646,15 +1642,8 @@ Public Class PrecipPercent
                     'Once the end month is read, then place the saved normals into an array for processing
                     If RecordMonth = PrecipPercent_EndMonth Then
 
-                        'Reset end of computation label
+                        'Reset end of computation label; the end month's value was summed above
                         ModernComputeStart = 0
-
-                        'Check for missing data
-                        If ModernPercent <> -99 Then
-                            SavedMonthSum = SavedMonthSum + ModernPercent
-                        Else
-                            ModernPercentCount = 1
-                        End If
 
                         'Make sure that there are no missing data
                         If ModernPercentCount <> 1 Then
@@ -1743,11 +1732,7 @@ Public Class PrecipPercent
                     'Only start summing and placing into an array once the given months have been hit
                     If RecordMonth = PrecipPercent_StartMonth Then
                         ModernComputeStart = 1
-                        If HistoricalData <> -99 Then
-                            SavedMonthSum = HistoricalData
-                        Else
-                            ModernPercentCount = 1
-                        End If
+                        SavedMonthSum = 0
                     End If
 
                     'If between the start and end months, then sum it up if it is not equal to -99
@@ -1762,15 +1747,8 @@ Public Class PrecipPercent
                     'Print the historical computation when the end month is hit
                     If RecordMonth = PrecipPercent_EndMonth Then
 
-                        'Reset end of computation label
+                        'Reset end of computation label; the end month's value was summed above
                         ModernComputeStart = 0
-
-                        'Check for missing data
-                        If HistoricalData <> -99 Then
-                            SavedMonthSum = SavedMonthSum + HistoricalData
-                        Else
-                            ModernPercentCount = 1
-                        End If
 
                         ' A complete historical window gets a value; a flagged one is printed as
                         ' -99 under the year of its end month.
@@ -1810,7 +1788,7 @@ Public Class PrecipPercent
                                 ' sums of 10, 20 and 30 give a mean of 20, so a historical sum of
                                 ' 25 gives 125.
                                 For ik = 0 To ModernPercentSum - 1
-                                    Exceedance = CInt(Exceedance + ModernPercentArray(ik))
+                                    Exceedance = Exceedance + ModernPercentArray(ik)
                                 Next
 
                                 'Compute the percent of normal precipitation

@@ -714,6 +714,7 @@ Partial Public Class TempAnalysis
                         Month = YearArray(1, i)
                         ' -99 here means no valid value yet this month, not a reading.
                         MaxValue = -99
+                        ErrAtMax = -99
                         Flags = 0
                         If YearArray(3, i) <> -99 Then
                             MaxValue = YearArray(3, i)
@@ -772,6 +773,7 @@ Partial Public Class TempAnalysis
                     Month = YearArray(1, i)
                     ContinueRead = 1
                     MaxValue = -99
+                    ErrAtMax = -99
                     If YearArray(3, i) <> -99 Then
                         MaxValue = YearArray(3, i)
                     Else
