@@ -99,9 +99,14 @@ Friend Module Harness
     ''' <summary>Clicks Run (or the named button) and waits until the tool's worker has finished.</summary>
     Public Sub RunTool(ByVal Tool As Form, Optional ByVal ButtonName As String = "Run")
         Dim Worker As BackgroundWorker = CType(GetMember(Tool, "BackgroundRun"), BackgroundWorker)
+        Dim Failure As Exception = Nothing
+        Dim Completed As RunWorkerCompletedEventHandler = Sub(Sender, e) Failure = e.Error
+        AddHandler Worker.RunWorkerCompleted, Completed
         CType(GetMember(Tool, ButtonName), Button).PerformClick()
         WaitUntil(Function() Not Worker.IsBusy)
         Pump(50)
+        RemoveHandler Worker.RunWorkerCompleted, Completed
+        If Failure IsNot Nothing Then Throw New InvalidOperationException("The tool's worker failed.", Failure)
     End Sub
 
     ''' <summary>Reads a field or property of a window, whatever its access.</summary>

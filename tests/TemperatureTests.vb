@@ -1,0 +1,110 @@
+Imports System.IO
+
+Public Class TemperatureTests
+
+    ' An hourly row: Year, Month, Day, hours 1 to 24, then the minimum and maximum columns.
+    Private Shared Function Hourly(ByVal Month As Integer, ByVal Day As Integer, ByVal Noon As Double, ByVal OnePm As Double) As String
+        Dim Values As New List(Of Object) From {2000, Month, Day}
+        For Hour As Integer = 1 To 24
+            Values.Add(If(Hour = 12, Noon, If(Hour = 13, OnePm, 10.0)))
+        Next
+        Values.Add(10)
+        Values.Add(10)
+        Return Row(Values.ToArray())
+    End Function
+
+    <Fact>
+    Public Sub InterhourlyRangesSkipADayMissingAColumnOfTheNoonOption()
+        OnUi(Sub()
+                 ' The range from 6 a.m. to 12 p.m. is the month number; a second January day has
+                 ' 1 p.m. missing and must be skipped.
+                 Dim Modern As New List(Of String) From {"Modern"}
+                 For Month As Integer = 1 To 12
+                     Modern.Add(Hourly(Month, 1, 10 + Month, 10))
+                     Modern.Add(Hourly(Month, 2, 10 + Month, 10))
+                 Next
+                 Modern.Add(Hourly(1, 3, 40, -99))
+                 Dim ModernFile As String = DataFile(Modern.ToArray())
+                 Dim HistoricalFile As String = DataFile(Row("Year", "Month", "Day", "AM", "PM"), Row(1900, 1, 1, 10, 10.5), Row(1900, 1, 2, 10, 15))
+
+                 Dim Tool As IntTempRange = Open(Of IntTempRange)(MainParent.ScreenInterhoulyTempRangesToolStripMenuItem)
+                 SetMember(Tool, "IntTempRange_HistoricalInput", HistoricalFile)
+                 SetMember(Tool, "IntTempRange_ModernInput", ModernFile)
+                 IntTempRange_Output = OutputBeside(HistoricalFile)
+                 Tool.HistDataRowStart.Text = "1"
+                 Tool.Column1.Text = "4"
+                 Tool.Column2.Text = "5"
+                 Tool.ModDataRowStart.Text = "1"
+                 Tool.TopHourCorrection.Text = "0"
+                 Tool.SolarTimeCorrection.Text = "0"
+                 Tool.Time1.SelectedIndex = 1
+                 Tool.Time2.SelectedIndex = 0
+                 Tool.HeaderInfo.Text = "Ranges"
+                 RunTool(Tool)
+
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Dim Output() As String = File.ReadAllLines(IntTempRange_Output)
+                 Assert.Contains(Row("Jan", 1, 1, 1, 1, 1), Output)
+                 Assert.Contains(Row("Dec", 12, 12, 12, 12, 12), Output)
+                 ' Historical ranges above the January maximum are marked H+.
+                 Assert.Contains(Row(1900, 1, 1, 0.5, "L-"), Output)
+                 Assert.Contains(Row(1900, 1, 2, 5, "H+"), Output)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AdjustDailyTemperatureChargesAMissingFirstDayToItsOwnMonth()
+        OnUi(Sub()
+                 Dim Daily As New List(Of String) From {Row("Year", "Month", "Day", "Temp")}
+                 For Month As Integer = 1 To 3
+                     For Day As Integer = 1 To 3
+                         Daily.Add(Row(2000, Month, Day, If(Month = 2 And Day = 1, -99, Month * 10)))
+                     Next
+                 Next
+                 Dim DailyFile As String = DataFile(Daily.ToArray())
+                 Dim MonthlyFile As String = DataFile(Row("Year", "Month", "Temp"), Row(2000, 1, 11), Row(2000, 2, 20), Row(2000, 3, 29))
+
+                 Dim Tool As AdjustDailyTemp = Open(Of AdjustDailyTemp)(MainParent.AdjustDailyTemperatureDataToolStripMenuItem)
+                 SetMember(Tool, "AdjustDailyTemp_DailyTempInput", DailyFile)
+                 SetMember(Tool, "AdjustDailyTemp_MonthlyTempInput", MonthlyFile)
+                 SetMember(Tool, "AdjustDailyTemp_Output", OutputBeside(DailyFile))
+                 Tool.DailyTempDataRowStart.Text = "1"
+                 Tool.MonthlyTempDataRowStart.Text = "1"
+                 Tool.HeaderInfo.Text = "Adjusted"
+                 RunTool(Tool)
+
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Assert.Equal({"Adjusted Adjustments", "", Row("Year", "Month", "Adjustment"), Row(2000, 1, 1), Row(2000, 2, -99), Row(2000, 3, -1)},
+                              File.ReadAllLines(OutputBeside(DailyFile, "output Adjustments.txt")))
+                 Dim Days() As String = File.ReadAllLines(OutputBeside(DailyFile))
+                 Assert.Equal(Row(2000, 1, 1, 11), Days(3))
+                 Assert.Equal(Row(2000, 3, 3, 29), Days(11))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TemperatureAnalysisMonthlyMaximumTakesEachMonthsOwnError()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Temp", "Error"),
+                                                Row(2001, 1, 1, 3, 0.7), Row(2001, 1, 2, 4, 0.7), Row(2001, 2, 1, 5, -99), Row(2001, 2, 2, 4, 0.2))
+                 Dim Tool As TempAnalysis = Open(Of TempAnalysis)(MainParent.TemperatureAnalysisToolStripMenuItem)
+                 SetMember(Tool, "TempAnalysis_Input", Input)
+                 SetMember(Tool, "TempAnalysis_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "4"
+                 Tool.ErrorBars.Checked = True
+                 Tool.ErrorColumn.Text = "5"
+                 Tool.MaxButton.Checked = True
+                 Tool.ComputeMonth.Checked = True
+                 Tool.CheckJan.Checked = True
+                 Tool.CheckFeb.Checked = True
+                 Tool.HeaderInfo.Text = "Maximum"
+                 RunTool(Tool)
+
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Dim Output() As String = File.ReadAllLines(OutputBeside(Input))
+                 Assert.Equal({"Maximum", "", Row("Year", "Month", "Max", "Error", "Flags"), Row(2001, 1, 4, 0.7, 0), Row(2001, 2, 5, -99, 1)}, Output)
+             End Sub)
+    End Sub
+
+End Class
