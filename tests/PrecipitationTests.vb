@@ -1,0 +1,108 @@
+Imports System.IO
+
+Public Class PrecipitationTests
+
+    ' Runs Compute Precipitation Percentages on monthly files (Year, Month, Precip) and returns the
+    ' lines of the output file.
+    Private Shared Function Percentages(ByVal Historical() As String, ByVal Modern() As String, ByVal Setup As Action(Of PrecipPercent)) As String()
+        Dim HistoricalFile As String = DataFile(Historical)
+        Dim ModernFile As String = DataFile(Modern)
+        Dim Tool As PrecipPercent = Open(Of PrecipPercent)(MainParent.ComputePrecipitationPercentagesToolStripMenuItem)
+        SetMember(Tool, "PrecipPercent_Input", HistoricalFile)
+        SetMember(Tool, "PrecipPercent_ModernInput", ModernFile)
+        SetMember(Tool, "PrecipPercent_Output", OutputBeside(HistoricalFile))
+        Tool.HistDataRowStart.Text = "1"
+        Tool.HistPrecipColumn.Text = "3"
+        Tool.ModDataRowStart.Text = "1"
+        Tool.ModPrecipColumn.Text = "3"
+        Tool.HeaderInfo.Text = "Percentages"
+        Setup(Tool)
+        RunTool(Tool)
+        Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+        Return File.ReadAllLines(OutputBeside(HistoricalFile))
+    End Function
+
+    <Fact>
+    Public Sub PercentOfNormalDividesByTheUnroundedModernMean()
+        OnUi(Sub()
+                 Dim Output() As String = Percentages({Row("Year", "Month", "Precip"), Row(1900, 1, 2.4), Row(1901, 1, 1.2)},
+                                                      {Row("Year", "Month", "Precip"), Row(2000, 1, 2.4), Row(2001, 1, 2.4), Row(2002, 1, 2.4)},
+                                                      Sub(Tool)
+                                                          Tool.PercentofNormalButton.Checked = True
+                                                          Tool.CheckJan.Checked = True
+                                                      End Sub)
+                 Assert.Equal({"Percentages", "", Row("Year", "Month", "Percent of Normal"), Row(1900, 1, 100), Row(1901, 1, 50)}, Output)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PercentilesByRangeCountEachMonthOnce()
+        OnUi(Sub()
+                 Dim Output() As String = Percentages({Row("Year", "Month", "Precip"), Row(1900, 3, 0), Row(1900, 4, 4.5), Row(1900, 5, 0)},
+                                                      {Row("Year", "Month", "Precip"), Row(2000, 3, 0), Row(2000, 4, 5), Row(2000, 5, 0), Row(2001, 3, 2), Row(2001, 4, 0), Row(2001, 5, 2)},
+                                                      Sub(Tool)
+                                                          Tool.ComputeRange.Checked = True
+                                                          Tool.StartMonth.SelectedIndex = 3
+                                                          Tool.EndMonth.SelectedIndex = 5
+                                                      End Sub)
+                 Assert.Equal(Row(1900, 50), Output.Last())
+             End Sub)
+    End Sub
+
+    ' Runs Estimate Precipitation on an all-precipitation file and a threshold file of the same rows.
+    Private Shared Function Estimate(ByVal AllRows() As String, ByVal ThresholdRows() As String, ByVal Setup As Action(Of EstimatePrecip)) As String()
+        Dim AllFile As String = DataFile(AllRows)
+        Dim ThresholdFile As String = DataFile(ThresholdRows)
+        Dim Tool As EstimatePrecip = Open(Of EstimatePrecip)(MainParent.EstimatePrecipitationToolStripMenuItem)
+        SetMember(Tool, "EstimatePrecip_AllPrecipInput", AllFile)
+        SetMember(Tool, "EstimatePrecip_ThresholdPrecipInput", ThresholdFile)
+        SetMember(Tool, "EstimatePrecip_Output", OutputBeside(AllFile))
+        Tool.AllDataRowStart.Text = "1"
+        Tool.ThresholdDataRowStart.Text = "1"
+        Tool.HeaderInfo.Text = "Estimates"
+        Setup(Tool)
+        RunTool(Tool)
+        Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+        Return File.ReadAllLines(OutputBeside(AllFile))
+    End Function
+
+    <Fact>
+    Public Sub EstimatePrecipitationGivesEveryMonthItsOwnOffset()
+        OnUi(Sub()
+                 ' In 2000 both January and February read 1.0 above the threshold station.
+                 Dim Output() As String = Estimate({Row("Year", "Month", "Precip"), Row(2000, 1, 2), Row(2000, 2, 2), Row(2001, 1, -99), Row(2001, 2, -99)},
+                                                   {Row("Year", "Month", "Precip"), Row(2000, 1, 1), Row(2000, 2, 1), Row(2001, 1, 2.5), Row(2001, 2, 2.5)},
+                                                   Sub(Tool)
+                                                       Dim Dates() As TextBox = {Tool.DerStartYearEntry, Tool.DerStartMonthEntry, Tool.DerEndYearEntry, Tool.DerEndMonthEntry,
+                                                                                 Tool.AdjStartYearEntry, Tool.AdjStartMonthEntry, Tool.AdjEndYearEntry, Tool.AdjEndMonthEntry}
+                                                       Dim Values() As String = {"2000", "1", "2000", "2", "2001", "1", "2001", "2"}
+                                                       For i As Integer = 0 To Dates.Length - 1
+                                                           Dates(i).Text = Values(i)
+                                                       Next
+                                                   End Sub)
+                 Assert.Equal({"Estimates", "", Row("Year", "Month", "Precip"), Row(2001, 1, 3.5), Row(2001, 2, 3.5)}, Output)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EstimatePrecipitationStopsAtAOneYearAdjustmentPeriod()
+        OnUi(Sub()
+                 Dim AllRows As New List(Of String) From {Row("Year", "Precip")}
+                 Dim ThresholdRows As New List(Of String) From {Row("Year", "Precip")}
+                 For Year As Integer = 1990 To 1997
+                     AllRows.Add(Row(Year, If(Year < 1994, 30 + Year Mod 2, 31)))
+                     ThresholdRows.Add(Row(Year, 30))
+                 Next
+                 Dim Output() As String = Estimate(AllRows.ToArray(), ThresholdRows.ToArray(),
+                                                   Sub(Tool)
+                                                       Tool.InputFormat2.Checked = True
+                                                       Tool.DerStartYearEntry.Text = "1990"
+                                                       Tool.DerEndYearEntry.Text = "1993"
+                                                       Tool.AdjStartYearEntry.Text = "1995"
+                                                       Tool.AdjEndYearEntry.Text = "1995"
+                                                   End Sub)
+                 Assert.Equal({"Estimates", "", Row("Year", "Precip"), Row(1995, 30.5), Row(1996, 31), Row(1997, 31)}, Output)
+             End Sub)
+    End Sub
+
+End Class
