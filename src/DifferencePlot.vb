@@ -881,6 +881,10 @@ Public Class DifferencePlot
         ' successful plot.
         If DifferenceChart.Visible = False Then
             DifferenceChart.Visible = True
+            ' Under Mono a chart that was hidden when the window opened paints only once it is
+            ' added to the window again; on Windows this changes nothing.
+            Controls.Remove(DifferenceChart)
+            Controls.Add(DifferenceChart)
             CopyBitmap.Enabled = True
             CopyMetafile.Enabled = True
             SaveChart.Enabled = True

@@ -55,8 +55,13 @@ Public Class Main
         'Pastes any text data stored in the clipboard object'
         If Me.ActiveMdiChild IsNot Nothing AndAlso Me.ActiveMdiChild.ActiveControl IsNot Nothing Then
             ' The whole Text of the control is replaced rather than inserted at the caret. When
-            ' the clipboard holds no text, GetData returns Nothing, and the control is left empty.
-            Me.ActiveMdiChild.ActiveControl.Text = CType(iData.GetData(DataFormats.Text), String)
+            ' the clipboard holds no text, GetData returns Nothing, or there is no data object at
+            ' all, and the control is left empty.
+            If iData Is Nothing Then
+                Me.ActiveMdiChild.ActiveControl.Text = Nothing
+            Else
+                Me.ActiveMdiChild.ActiveControl.Text = CType(iData.GetData(DataFormats.Text), String)
+            End If
         End If
     End Sub
 

@@ -620,6 +620,10 @@ Public Class SpaghettiPlots
             ' The export buttons start disabled and are enabled only once a chart has been drawn.
             If SpaghettiChart.Visible = False Then
                 SpaghettiChart.Visible = True
+                ' Under Mono a chart that was hidden when the window opened paints only once it is
+                ' added to the window again; on Windows this changes nothing.
+                Controls.Remove(SpaghettiChart)
+                Controls.Add(SpaghettiChart)
                 CopyBitmap.Enabled = True
                 CopyMetafile.Enabled = True
                 SaveChart.Enabled = True

@@ -405,6 +405,10 @@ Public Class TimeSeriesPlot
         If TimeSeriesChart.Visible = False Then
 
             TimeSeriesChart.Visible = True
+            ' Under Mono a chart that was hidden when the window opened paints only once it is
+            ' added to the window again; on Windows this changes nothing.
+            Controls.Remove(TimeSeriesChart)
+            Controls.Add(TimeSeriesChart)
             CopyBitmap.Enabled = True
             CopyMetafile.Enabled = True
             SaveChart.Enabled = True

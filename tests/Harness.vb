@@ -148,4 +148,21 @@ Friend Module Harness
     Public Function Row(ByVal ParamArray Values() As Object) As String
         Return String.Join(vbTab, Values.Select(Function(V) Convert.ToString(V, Globalization.CultureInfo.InvariantCulture)))
     End Function
+    ''' <summary>The share of a control's area that shows white on the screen, as a chart's pane does.</summary>
+    Public Function WhiteOnScreen(ByVal Target As Control) As Double
+        Pump(300)
+        Dim Area As Rectangle = Target.RectangleToScreen(Target.ClientRectangle)
+        Using Shot As New Bitmap(Area.Width, Area.Height)
+            Using Canvas As Graphics = Graphics.FromImage(Shot)
+                Canvas.CopyFromScreen(Area.Location, Point.Empty, Area.Size)
+            End Using
+            Dim White As Integer = 0
+            For X As Integer = 0 To Area.Width - 1 Step 8
+                For Y As Integer = 0 To Area.Height - 1 Step 8
+                    If Shot.GetPixel(X, Y).ToArgb() = Color.White.ToArgb() Then White += 1
+                Next
+            Next
+            Return White / (Math.Ceiling(Area.Width / 8) * Math.Ceiling(Area.Height / 8))
+        End Using
+    End Function
 End Module

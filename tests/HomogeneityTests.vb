@@ -40,6 +40,7 @@ Public Class HomogeneityTests
                  Assert.Equal(6, Pane.CurveList(1).Points.Count)
                  Assert.Equal(New Date(2000, 1, 5).ToOADate(), Pane.CurveList(1).Points(0).X)
                  Assert.Equal(3.0, Pane.CurveList(1).Points(0).Y)
+                 Assert.True(WhiteOnScreen(Tool.DifferenceChart) > 0.5, "The chart does not show on screen.")
                  Tool.Close()
              End Sub)
     End Sub
@@ -79,6 +80,7 @@ Public Class HomogeneityTests
                      Assert.Equal(3.0 + 10 * Station, Pane.CurveList(Station).Points(0).Y)
                  Next
                  Assert.Equal(AxisType.Date, Pane.XAxis.Type)
+                 Assert.True(WhiteOnScreen(Tool.SpaghettiChart) > 0.5, "The chart does not show on screen.")
 
                  Dim Annual As String = DataFile("# annual", Row("Year", "A", "B", "C"), Row(2001, 1, 2, 3), Row(2002, 4, 5, 6))
                  SetMember(Tool, "SpaghettiPlots_Input", Annual)
