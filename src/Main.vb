@@ -57,11 +57,7 @@ Public Class Main
             ' The whole Text of the control is replaced rather than inserted at the caret. When
             ' the clipboard holds no text, GetData returns Nothing, or there is no data object at
             ' all, and the control is left empty.
-            If iData Is Nothing Then
-                Me.ActiveMdiChild.ActiveControl.Text = Nothing
-            Else
-                Me.ActiveMdiChild.ActiveControl.Text = CType(iData.GetData(DataFormats.Text), String)
-            End If
+            Me.ActiveMdiChild.ActiveControl.Text = If(iData Is Nothing, Nothing, CType(iData.GetData(DataFormats.Text), String))
         End If
     End Sub
 

@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Net
 Imports System.Reflection
 
 Public Class MainWindowTests
@@ -51,6 +53,88 @@ Public Class MainWindowTests
                      Opened.Close()
                      Pump(20)
                  Next
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditCopiesAndPastesTheFocusedControlsText()
+        OnUi(Sub()
+                 Dim Tool As TempUnits = Open(Of TempUnits)(MainParent.ConvertTemperatureUnitsToolStripMenuItem)
+                 Tool.ActiveControl = Tool.HeaderInfo
+                 Tool.HeaderInfo.Text = "Station 1"
+                 MainParent.CopyToolStripMenuItem.PerformClick()
+                 Assert.Equal("Station 1", Clipboard.GetText())
+                 Tool.HeaderInfo.Text = "other"
+                 MainParent.PasteToolStripMenuItem.PerformClick()
+                 Assert.Equal("Station 1", Tool.HeaderInfo.Text)
+
+                 ' As in a fresh session, the clipboard holds nothing.
+                 Clipboard.Clear()
+                 MainParent.PasteToolStripMenuItem.PerformClick()
+                 Assert.Equal("", Tool.HeaderInfo.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WindowMenuListsTheOpenToolWindows()
+        OnUi(Sub()
+                 Open(Of TempUnits)(MainParent.ConvertTemperatureUnitsToolStripMenuItem)
+                 Open(Of ColdWaves)(MainParent.ColdWaveAnalysisToolStripMenuItem)
+                 MainParent.WindowToolStripMenuItem.ShowDropDown()
+                 Pump()
+                 Dim Listed() As String = MainParent.WindowToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem).Select(Function(Item) Item.Text).ToArray()
+                 MainParent.WindowToolStripMenuItem.HideDropDown()
+                 Assert.Contains(Listed, Function(Text) Text.Contains("Convert Temperature Units"))
+                 Assert.Contains(Listed, Function(Text) Text.Contains("Cold Wave"))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndCopyrightOfTheAssembly()
+        OnUi(Sub()
+                 Dim Window As About = Open(Of About)(MainParent.AboutToolStripMenuItem)
+                 Assert.Equal("Version 1.0.0", Window.ProgramVersion.Text)
+                 Assert.Equal("Copyright © Example State University", Window.ProgramCopyright.Text)
+                 Assert.StartsWith("This program is free software", Window.License1.Text)
+             End Sub)
+    End Sub
+
+    ' Opens Help > Check for Updates and waits for the check that its timer starts.
+    Private Shared Function CheckForUpdates() As Update
+        Dim Window As Update = Open(Of Update)(MainParent.CheckForUpdatesToolStripMenuItem)
+        WaitUntil(Function() Window.UpdateInfo_Label.Text.Contains("no updates") OrElse Window.UpdateInfo_Label.Text.Contains("is available") OrElse Window.UpdateInfo_Label.Text.Contains("failed"), 30)
+        Return Window
+    End Function
+
+    <Fact>
+    Public Sub CheckForUpdatesComparesTheServersVersionWithTheInstalledOne()
+        Dim Folder As String = Path.GetDirectoryName(DataFile())
+        Directory.CreateDirectory(Path.Combine(Folder, "programs", "syriza"))
+        Dim VersionFile As String = Path.Combine(Folder, "programs", "syriza", "version.dat")
+        Dim Server As Sockets.TcpListener = Global.UpdateServer.UpdateServer.Start(Folder, 0)
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(Server.LocalEndpoint, IPEndPoint).Port)
+        WebRequest.DefaultWebProxy = WebRequest.GetSystemWebProxy()
+        Try
+            OnUi(Sub()
+                     File.WriteAllText(VersionFile, "1.0.0" & vbCrLf)
+                     Dim Window As Update = CheckForUpdates()
+                     Assert.Equal("There are no updates available.  You are running the latest version of ZALVEBEX Tools.", Window.UpdateInfo_Label.Text)
+                     Assert.Equal("Installed Version:  1.0.0", Window.InstalledVersion_Label.Text)
+                     Window.Close()
+
+                     File.WriteAllText(VersionFile, "1.1.0" & vbCrLf)
+                     Window = CheckForUpdates()
+                     Assert.StartsWith("An update is available.", Window.UpdateInfo_Label.Text)
+                     Assert.Equal("Latest Version:  1.1.0", Window.LatestVersion_Label.Text)
+                     Window.Close()
+                 End Sub)
+        Finally
+            Server.Stop()
+        End Try
+        OnUi(Sub()
+                 Dim Window As Update = CheckForUpdates()
+                 Assert.Equal("ZALVEBEX Tools failed to check for an update.", Window.UpdateInfo_Label.Text)
+                 Assert.Single(Messages)
              End Sub)
     End Sub
 
