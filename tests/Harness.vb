@@ -17,6 +17,8 @@ Friend Module Harness
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>The button that the next message boxes are answered with.</summary>
     Public Answer As DialogResult = DialogResult.OK
+    ''' <summary>The file name that the next Save dialogs are answered with.</summary>
+    Public SaveAs As String
     Private Const Everything As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
     Public Sub OnUi(ByVal Action As Action)
@@ -35,6 +37,7 @@ Friend Module Harness
                          Next
                          Messages.Clear()
                          Answer = DialogResult.OK
+                         SaveAs = Nothing
                          Action()
                      Catch Ex As Exception
                          Failure = Ex
@@ -58,6 +61,11 @@ Friend Module Harness
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each Box As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            ' A Save dialog gets the file name typed in and its Save button clicked.
+            If Box.GetType().Name = "DialogForm" AndAlso Box.Visible AndAlso SaveAs IsNot Nothing Then
+                Box.Controls.OfType(Of ComboBox).Last(Function(Field) Field.GetType() Is GetType(ComboBox)).Text = SaveAs
+                Box.Controls.OfType(Of Button).Single(Function(Button) Button.Text = "Save").PerformClick()
+            End If
             If Box.GetType().Name = "MessageBoxForm" AndAlso Box.Visible Then
                 SyncLock Messages
                     Messages.Add(CStr(Box.GetType().GetField("msgbox_text", Everything).GetValue(Box)))

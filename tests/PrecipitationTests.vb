@@ -105,4 +105,92 @@ Public Class PrecipitationTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ConvertPrecipitationUnitsTurnsInchesIntoMillimetres()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Precip"), Row(2000, 1, 1.5), Row(2000, 2, -99))
+                 Dim Tool As PrecipUnits = Open(Of PrecipUnits)(MainParent.ConvertPrecipitationUnitsToolStripMenuItem)
+                 SetMember(Tool, "PrecipUnits_Input", Input)
+                 SetMember(Tool, "PrecipUnits_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "3"
+                 Tool.Outputmm.Checked = True
+                 Tool.HeaderInfo.Text = "Millimetres"
+                 RunTool(Tool)
+                 Assert.Equal({"Millimetres", "", Row("Year", "Month", "Precip"), Row(2000, 1, 38.1), Row(2000, 2, -99)}, File.ReadAllLines(OutputBeside(Input)))
+             End Sub)
+    End Sub
+
+    ' Runs Screen Precipitation Data over 1/1/2000 to 1/3/2000 of daily amounts and returns the window.
+    Private Shared Function ScreenPrecipitation(ByRef Output As String) As ScreenPrecip
+        Dim Input As String = DataFile(Row("Year", "Month", "Day", "Precip"), Row(2000, 1, 1, 0.01), Row(2000, 1, 2, 0.05), Row(2000, 1, 3, 0.01), Row(2000, 1, 4, 0.02))
+        Output = OutputBeside(Input)
+        Dim Tool As ScreenPrecip = Open(Of ScreenPrecip)(MainParent.ScreenPrecipitationDataToolStripMenuItem)
+        SetMember(Tool, "ScreenPrecip_HistoricalInput", Input)
+        ScreenPrecip_Output = Output
+        Tool.HistDataRowStart.Text = "1"
+        Tool.PrecipColumnEntry.Text = "4"
+        Dim Entries() As TextBox = {Tool.StartYearEntry, Tool.StartMonthEntry, Tool.StartDayEntry, Tool.EndYearEntry, Tool.EndMonthEntry, Tool.EndDayEntry}
+        Dim Values() As String = {"2000", "1", "1", "2000", "1", "3"}
+        For i As Integer = 0 To Entries.Length - 1
+            Entries(i).Text = Values(i)
+        Next
+        Tool.HeaderInfo.Text = "Screened"
+        RunTool(Tool)
+        Return Tool
+    End Function
+
+    <Fact>
+    Public Sub ScreenPrecipitationCountsTheAmountsInTheDateRange()
+        OnUi(Sub()
+                 Dim Output As String = Nothing
+                 Dim Tool As ScreenPrecip = ScreenPrecipitation(Output)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Dim Lines() As String = File.ReadAllLines(Output)
+                 Assert.Equal(Row("Month", "Amount", "Days"), Lines(2))
+                 Assert.Contains(Row("All", 1, 2), Lines)
+                 Assert.Contains(Row("All", 2, 0), Lines)
+                 Assert.Contains(Row("All", 5, 1), Lines)
+                 Assert.Contains(Row("Jan", 1, 2), Lines)
+                 Assert.Single(MainParent.MdiChildren.OfType(Of ScreenPrecipFig)())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FigureWindowsSaveAsPngAndCopyAsBitmap()
+        OnUi(Sub()
+                 Dim Output As String = Nothing
+                 ScreenPrecipitation(Output)
+                 Dim Figure As ScreenPrecipFig = MainParent.MdiChildren.OfType(Of ScreenPrecipFig)().Single()
+                 SaveAs = OutputBeside(Output, "histogram.png")
+                 Figure.SaveChart.PerformClick()
+                 Using Saved As Image = Image.FromFile(SaveAs)
+                     Assert.Equal(Imaging.ImageFormat.Png, Saved.RawFormat)
+                     Assert.Equal(2307, Saved.Width)
+                 End Using
+
+                 Clipboard.Clear()
+                 Figure.CopyBitmap.PerformClick()
+                 Assert.True(Clipboard.ContainsImage())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrecipitationTotalsSumTheDaysAboveTheAmountAndFlagMissingOnes()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Precip"), Row(2000, 1, 1, 0.5), Row(2000, 1, 2, 0), Row(2000, 1, 3, -99), Row(2000, 1, 4, 1.25), Row(2000, 2, 1, 1))
+                 Dim Tool As PrecipTotals = Open(Of PrecipTotals)(MainParent.ComputePrecipitationTotalsToolStripMenuItem)
+                 SetMember(Tool, "PrecipTotals_Input", Input)
+                 SetMember(Tool, "PrecipTotals_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.PrecipColumn.Text = "4"
+                 Tool.CheckJan.Checked = True
+                 Tool.PrecipCount.Text = "0"
+                 Tool.HeaderInfo.Text = "Totals"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Assert.Equal({"Totals", "", Row("Year", "Month", "Amounts", "Days", "Flags"), Row(2000, 1, 1.75, 2, 1)}, File.ReadAllLines(OutputBeside(Input)))
+             End Sub)
+    End Sub
+
 End Class

@@ -107,4 +107,21 @@ Public Class TemperatureTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ConvertTemperatureUnitsTurnsCelsiusIntoFahrenheitAndKeepsMissingDays()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Temp"), Row(2000, 1, 1, 10), Row(2000, 1, 2, -99), Row(2000, 1, 3, -40))
+                 Dim Tool As TempUnits = Open(Of TempUnits)(MainParent.ConvertTemperatureUnitsToolStripMenuItem)
+                 SetMember(Tool, "TempUnits_Input", Input)
+                 SetMember(Tool, "TempUnits_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "4"
+                 Tool.OutputDegF.Checked = True
+                 Tool.HeaderInfo.Text = "Fahrenheit"
+                 RunTool(Tool)
+                 Assert.Equal({"Fahrenheit", "", Row("Year", "Month", "Day", "Temp"), Row(2000, 1, 1, 50), Row(2000, 1, 2, -99), Row(2000, 1, 3, -40)},
+                              File.ReadAllLines(OutputBeside(Input)))
+             End Sub)
+    End Sub
+
 End Class
