@@ -59,4 +59,53 @@ Public Class EventsTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ReturnTimeAnalysisGivesTheIntervalOfYearsAtOrAboveTheValue()
+        OnUi(Sub()
+                 Dim Lines As New List(Of String) From {Row("Year", "Max")}
+                 For Year As Integer = 1991 To 2000
+                     Lines.Add(Row(Year, If(Year = 1995, -99, Year - 1990)))
+                 Next
+                 Dim Input As String = DataFile(Lines.ToArray())
+                 Dim Tool As ReturnTime = Open(Of ReturnTime)(MainParent.ReturnTimeAnalysisToolStripMenuItem)
+                 SetMember(Tool, "ReturnTime_Input", Input)
+                 ReturnTime_Output = OutputBeside(Input)
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "2"
+                 Tool.StartYearEntry.Text = "1991"
+                 Tool.EndYearEntry.Text = "2000"
+                 Tool.CriticalAboveBelow.SelectedIndex = 0
+                 Tool.CriticalValue.Text = "8"
+                 Tool.NYear.Text = "2"
+                 Tool.HeaderInfo.Text = "Return"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 ' Nine years with values, three of them at or above 8: (9 + 1) / (3 + 1) years.
+                 Dim Output() As String = File.ReadAllLines(ReturnTime_Output)
+                 Assert.Equal("Return Interval:" & vbTab & vbTab & "2.5 years", Output(6))
+                 Assert.Equal("Probability In Any Year:" & vbTab & "0.4", Output(7))
+                 Assert.Equal({Row(1, 0.4), Row(2, 0.64)}, Output.Skip(10))
+                 Assert.Single(MainParent.MdiChildren.OfType(Of ReturnTimeFig)())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThresholdAnalysisCountsTheDaysAboveTheValue()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Temp"), Row(2000, 1, 1, 3), Row(2000, 1, 2, 6), Row(2000, 1, 3, 7), Row(2000, 1, 4, -99), Row(2000, 1, 5, 2), Row(2000, 2, 1, 9))
+                 Dim Tool As ThresholdAnalysis = Open(Of ThresholdAnalysis)(MainParent.ThresholdAnalysisToolStripMenuItem)
+                 SetMember(Tool, "ThresholdAnalysis_Input", Input)
+                 SetMember(Tool, "ThresholdAnalysis_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "4"
+                 Tool.ThresholdEntry.Text = "5"
+                 Tool.Month.SelectedIndex = 1
+                 Tool.ThresholdAboveBelow.SelectedIndex = 0
+                 Tool.HeaderInfo.Text = "Threshold"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Assert.Equal({"Threshold", "", "Critical Threshold Value = 5", "", Row("Year", "Month", "Days", "Flags"), Row(2000, 1, 2, 1)}, File.ReadAllLines(OutputBeside(Input)))
+             End Sub)
+    End Sub
+
 End Class
