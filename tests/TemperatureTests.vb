@@ -124,4 +124,57 @@ Public Class TemperatureTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AdjustStationSegmentsShiftsTheReadingsToTheModernDailyCourse()
+        OnUi(Sub()
+                 ' The modern hours read 1 to 24, so 6 a.m., 12 p.m. and 6 p.m. lie -6, 0 and +6 from their
+                 ' mean, where the historical readings lie -8, 0 and +8.
+                 Dim Modern As New List(Of String) From {"Modern"}
+                 For Day As Integer = 1 To 3
+                     Modern.Add(Row(New Object() {2000, 1, Day}.Concat(Enumerable.Range(1, 24).Cast(Of Object)).Concat({24, 1}).ToArray()))
+                 Next
+                 Dim ModernFile As String = DataFile(Modern.ToArray())
+                 Dim HistoricalFile As String = DataFile(Row("Year", "Month", "Day", "AM", "PM", "Eve"), Row(1900, 1, 1, 4, 12, 20), Row(1900, 1, 2, 5, 13, 21))
+                 Dim Tool As AdjustStationSegments = Open(Of AdjustStationSegments)(MainParent.AdjustStationSegmentsToolStripMenuItem)
+                 SetMember(Tool, "AdjustStationSegments_HistoricalInput", HistoricalFile)
+                 SetMember(Tool, "AdjustStationSegments_ModernInput", ModernFile)
+                 SetMember(Tool, "AdjustStationSegments_Output", OutputBeside(HistoricalFile))
+                 Tool.HistDataRowStart.Text = "1"
+                 Tool.Column1.Text = "4"
+                 Tool.Column2.Text = "5"
+                 Tool.Column3.Text = "6"
+                 Tool.ModDataRowStart.Text = "1"
+                 Tool.TopHourCorrection.Text = "0"
+                 Tool.SolarTimeCorrection.Text = "0"
+                 Tool.Time1.SelectedIndex = 1
+                 Tool.Time2.SelectedIndex = 0
+                 Tool.Time3.SelectedIndex = 0
+                 Tool.HeaderInfo.Text = "Segments"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Assert.Equal({"Segments", "", Row("Year", "Month", "Day", "6 a.m.", "12 p.m.", "6 p.m."), Row(1900, 1, 1, 6, 12, 18), Row(1900, 1, 2, 7, 13, 19)},
+                              File.ReadAllLines(OutputBeside(HistoricalFile)))
+                 Assert.Equal({Row("Jan", "6 a.m.", "", 2), Row("Jan", "12 p.m.", "", 0), Row("Jan", "6 p.m.", "", -2), Row("Feb", "6 a.m.", "", "NA")},
+                              File.ReadAllLines(OutputBeside(HistoricalFile, "output Adjustments.txt")).Skip(3).Take(4))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DailyMeanAveragesTheMaximumAndMinimum()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Max", "Min"), Row(1900, 1, 1, 10, 2.5), Row(1900, 1, 2, -99, 3))
+                 Dim Tool As DailyMean = Open(Of DailyMean)(MainParent.ComputeDailyMeanTemperaturesToolStripMenuItem)
+                 SetMember(Tool, "DailyMean_HistoricalInput", Input)
+                 SetMember(Tool, "DailyMean_Output", OutputBeside(Input))
+                 Tool.MinMax.Checked = True
+                 Tool.HistDataRowStart.Text = "1"
+                 Tool.Column1.Text = "4"
+                 Tool.Column2.Text = "5"
+                 Tool.HeaderInfo.Text = "Means"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Assert.Equal({"Means", "", Row("Year", "Month", "Day", "Mean"), Row(1900, 1, 1, 6.2), Row(1900, 1, 2, -99)}, File.ReadAllLines(OutputBeside(Input)))
+             End Sub)
+    End Sub
+
 End Class
