@@ -55,4 +55,86 @@ Public Class DatasetTests
              End Sub)
     End Sub
 
+    ' Values in fixed-width fields: each right-aligned in Width characters and followed by Gap flag characters.
+    Private Shared Function Fixed(ByVal Start As String, ByVal Width As Integer, ByVal Gap As Integer, ByVal ParamArray Values() As Integer) As String
+        Return Start & String.Concat(Values.Select(Function(Value) CStr(Value).PadLeft(Width) & New String(" "c, Gap)))
+    End Function
+
+    Private Shared Function Extract(Of T As Form)(ByVal Item As ToolStripMenuItem, ByVal Setup As Action(Of T), ByVal ParamArray Lines() As String) As String()
+        Dim Input As String = DataFile(Lines)
+        Dim Tool As T = Open(Of T)(Item)
+        Dim Name As String = GetType(T).Name
+        SetMember(Tool, Name & "_Input", Input)
+        SetMember(Tool, Name & "_Output", OutputBeside(Input))
+        CType(GetMember(Tool, "DataRowStart"), TextBox).Text = "1"
+        CType(GetMember(Tool, "HeaderInfo"), TextBox).Text = "Extracted"
+        Setup(Tool)
+        RunTool(Tool)
+        Assert.Equal("Status:  Run Completed Successfully", CType(GetMember(Tool, "Status_Label"), Label).Text)
+        Return File.ReadAllLines(OutputBeside(Input))
+    End Function
+
+    <Fact>
+    Public Sub ExtractGhcnDailyLaysOutEachDayOfTheMonth()
+        OnUi(Sub()
+                 Dim Days(30) As Integer
+                 Dim TMax() As Integer = Days.Select(Function(V, Day) If(Day = 1, -9999, 250)).ToArray()
+                 Dim TMin() As Integer = Days.Select(Function(V, Day) 100).ToArray()
+                 Dim Prcp() As Integer = Days.Select(Function(V, Day) If(Day = 0, 25, 0)).ToArray()
+                 Dim Output() As String = Extract(Of ExtractGHCNDaily)(MainParent.ExtractGHCNDailyStationDataToolStripMenuItem, Sub(Tool)
+                                                                                                                                 End Sub,
+                                                                    Fixed("USC00000001200001TMAX", 5, 3, TMax), Fixed("USC00000001200001TMIN", 5, 3, TMin), Fixed("USC00000001200001PRCP", 5, 3, Prcp))
+                 Assert.Equal(Row("Year", "Month", "Day", "Min", "Max", "Precip", "Snow", "SnowDepth"), Output(2))
+                 Assert.Equal(34, Output.Length)
+                 Assert.Equal(Row(2000, 1, 1, 10, 25, 2.5, -99, -99), Output(3))
+                 Assert.Equal(Row(2000, 1, 2, 10, -99, 0, -99, -99), Output(4))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtractGhcnMonthlyTakesTheChosenStationOnly()
+        OnUi(Sub()
+                 Dim Months() As Integer = {150, -9999, 300, 400, 500, 600, 700, 800, 900, 1000, 1100, 1200}
+                 Dim Output() As String = Extract(Of ExtractGHCNMonthly)(MainParent.ExtractGHCNMonthlyStationDataToolStripMenuItem, Sub(Tool) Tool.StationNumber.Text = "42500011084",
+                                                                      Fixed("425000110842000TAVG", 5, 3, Months), Fixed("425000999992000TAVG", 5, 3, Months.Reverse().ToArray()))
+                 Assert.Equal(15, Output.Length)
+                 Assert.Equal(Row("Year", "Month", "Temp"), Output(2))
+                 Assert.Equal(Row(2000, 1, 1.5), Output(3))
+                 Assert.Equal(Row(2000, 2, -99), Output(4))
+                 Assert.Equal(Row(2000, 12, 12), Output(14))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtractUshcnMonthlyLaysOutTheMonthsOfEachYear()
+        OnUi(Sub()
+                 Dim Output() As String = Extract(Of ExtractUSHCNMonthly)(MainParent.ExtractUSHCNMonthlyStationDataToolStripMenuItem, Sub(Tool)
+                                                                                                                                       End Sub,
+                                                                       Fixed("USH00011084 2000 ", 5, 4, 150, -9999, 300, 400, 500, 600, 700, 800, 900, 1000, 1100, 1230))
+                 Assert.Equal(15, Output.Length)
+                 Assert.Equal(Row("Year", "Month", "Temp"), Output(2))
+                 Assert.Equal(Row(2000, 1, 1.5), Output(3))
+                 Assert.Equal(Row(2000, 2, -99), Output(4))
+                 Assert.Equal(Row(2000, 12, 12.3), Output(14))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtractIgraTakesTheSoundingsOfTheChosenHour()
+        OnUi(Sub()
+                 ' Header lines: "#", station, date and hour, then six-character fields, CAPE at 132.
+                 Dim Sounding = Function(Hour As Integer, Cape As Integer) As String
+                                    Dim Line As Char() = ("#12345" & "2000" & "01" & "15" & Hour.ToString("00")).PadRight(144).ToCharArray()
+                                    For Each Field As Integer In {24, 66, 78, 90, 108, 114, 120, 126, 138}
+                                        Array.Copy("-99999".ToCharArray(), 0, Line, Field, 6)
+                                    Next
+                                    Array.Copy(Cape.ToString().PadLeft(6).ToCharArray(), 0, Line, 132, 6)
+                                    Return New String(Line)
+                                End Function
+                 Dim Output() As String = Extract(Of ExtractIGRA)(MainParent.ExtractIGRADataToolStripMenuItem, Sub(Tool) Tool.ExtractCAPE.Checked = True,
+                                                                Sounding(0, 1250), "   level line", Sounding(12, 800), Sounding(23, -99999))
+                 Assert.Equal({"Extracted", "", Row("Year", "Month", "Day", "Hour", "CAPE"), Row(2000, 1, 15, 0, 1250), Row(2000, 1, 15, 23, -99)}, Output)
+             End Sub)
+    End Sub
+
 End Class
