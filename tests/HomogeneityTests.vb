@@ -1,3 +1,4 @@
+Imports System.IO
 Imports ZedGraph
 
 Public Class HomogeneityTests
@@ -110,6 +111,40 @@ Public Class HomogeneityTests
                  Assert.True(Tool.Plot.Enabled)
                  Assert.Equal("Plot", Tool.Plot.Text)
                  Tool.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleMassFlagsTheJumpAndOpensItsFigure()
+        OnUi(Sub()
+                 ' Station B reads about as A until 1990, then twice as much.
+                 Dim Lines As New List(Of String) From {Row("Year", "A", "B")}
+                 For Year As Integer = 1981 To 2000
+                     Lines.Add(Row(Year, 10 + 0.1 * (Year Mod 3), If(Year <= 1990, 10, 20) + 0.1 * (Year Mod 2)))
+                 Next
+                 Dim Input As String = DataFile(Lines.ToArray())
+                 Dim Tool As DoubleMass = Open(Of DoubleMass)(MainParent.DoubleMassAnalysisToolStripMenuItem)
+                 SetMember(Tool, "DoubleMass_Input", Input)
+                 DoubleMass_Output = OutputBeside(Input)
+                 Tool.DataRowStart.Text = "1"
+                 Tool.Station1Entry.Text = "2"
+                 Tool.Station2Entry.Text = "3"
+                 Tool.InputFormat2.Checked = True
+                 Tool.StartYearEntry.Text = "1981"
+                 Tool.EndYearEntry.Text = "2000"
+                 Tool.SegmentPointsEntry.Text = "3"
+                 Tool.ToleranceSpecificValue.Checked = True
+                 Tool.ToleranceLevelEntry.Text = "5"
+                 Tool.HeaderInfo.Text = "Double mass"
+                 RunTool(Tool)
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Dim Output() As String = File.ReadAllLines(DoubleMass_Output)
+                 Assert.Equal(Row("Year", "A", "B", "Flag"), Output(4))
+                 Assert.Equal(Row(1989, 90.9, 90.5, " "), Output(13))
+                 Assert.Equal(Row(1990, 101, 100.5, "* p < 0.0001, Slope 1 = 0.9951, Slope 2 = 1.985"), Output(14))
+                 Assert.Equal(1, Output.Count(Function(Line) Line.Contains("Slope")))
+                 Dim Figure As DoubleMassFig = MainParent.MdiChildren.OfType(Of DoubleMassFig)().Single()
+                 Assert.Equal(20, Figure.DoubleMassChart.GraphPane.CurveList.Sum(Function(Curve) Curve.Points.Count))
              End Sub)
     End Sub
 
