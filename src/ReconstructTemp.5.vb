@@ -62,16 +62,7 @@ Partial Public Class ReconstructTemp
 
                 Case 4
                     '---- Drop the pairs whose residuals were ticked ----
-                    Dim Kept As Integer = 0
-                    For Pair As Integer = 0 To ReconstructTemp_DepIndDataCount - 1
-                        If Array.IndexOf(ReconstructTemp_RemoveResidualDates, Date.FromOADate(ReconstructTemp_DepIndData(0, Pair))) < 0 Then
-                            For Field As Integer = 0 To 2
-                                ReconstructTemp_DepIndData(Field, Kept) = ReconstructTemp_DepIndData(Field, Pair)
-                            Next
-                            Kept += 1
-                        End If
-                    Next
-                    ReconstructTemp_DepIndDataCount = Kept
+                    KeepPairs(Function(Pair) Array.IndexOf(ReconstructTemp_RemoveResidualDates, Date.FromOADate(ReconstructTemp_DepIndData(0, Pair))) < 0)
                     CalibrateAndVerify()
                     ReconstructTemp_JobNumber = 5
 
@@ -337,9 +328,16 @@ Partial Public Class ReconstructTemp
             End If
         Next
 
+        KeepPairs(Function(Pair) Not Drop.Contains(Pair))
+        BackgroundRun.ReportProgress(75)
+
+    End Sub
+
+    ''' <summary>Keeps, in order, only the pairs for which Keep holds.</summary>
+    Private Sub KeepPairs(ByVal Keep As Func(Of Integer, Boolean))
         Dim Kept As Integer = 0
         For Pair As Integer = 0 To ReconstructTemp_DepIndDataCount - 1
-            If Not Drop.Contains(Pair) Then
+            If Keep(Pair) Then
                 For Field As Integer = 0 To 2
                     ReconstructTemp_DepIndData(Field, Kept) = ReconstructTemp_DepIndData(Field, Pair)
                 Next
@@ -347,8 +345,6 @@ Partial Public Class ReconstructTemp
             End If
         Next
         ReconstructTemp_DepIndDataCount = Kept
-        BackgroundRun.ReportProgress(75)
-
     End Sub
 
     ''' <summary>
