@@ -237,6 +237,7 @@ Partial Public Class ReconstructTemp
         Dim Residuals() As StreamWriter = {New StreamWriter(ReconstructTemp_ResidualsSet1), New StreamWriter(ReconstructTemp_ResidualsSet2)}
         For Month As Integer = 1 To 12
             Dim Pairs As List(Of Integer) = MonthPairs(Month)
+            If Pairs.Count = 0 Then Continue For
             Dim Half As Integer = (Pairs.Count + 1) \ 2
             Dim Earlier As List(Of Integer) = Pairs.GetRange(0, Half)
             Dim Later As List(Of Integer) = Pairs.GetRange(Half, Pairs.Count - Half)
@@ -403,7 +404,7 @@ Partial Public Class ReconstructTemp
                 ReconstructTemp_FinalB0(Slot) = -99
                 ReconstructTemp_FinalB1(Slot) = -99
                 ReconstructTemp_FinalStdErr(Slot) = -99
-                Result &= vbNewLine & ReconstructTemp_MonthNames(Month - 1) & "  n = " & Pairs.Count & "  too few pairs for a model"
+                If Pairs.Count > 0 Then Result &= vbNewLine & ReconstructTemp_MonthNames(Month - 1) & "  n = " & Pairs.Count & "  too few pairs for a model"
             End If
         Next
         Residuals.Close()
