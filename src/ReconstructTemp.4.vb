@@ -211,7 +211,8 @@ Partial Public Class ReconstructTemp
 
     Private Sub ReconstructTemp_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
-        ReconstructTempDisp = 0
+        ' Reconstruct Precipitation inherits this window and clears its own flag.
+        If Me.GetType() Is GetType(ReconstructTemp) Then ReconstructTempDisp = 0
 
     End Sub
 

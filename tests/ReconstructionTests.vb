@@ -135,4 +135,15 @@ Public Class ReconstructionTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ClosingReconstructPrecipitationKeepsReconstructTemperatureSingle()
+        OnUi(Sub()
+                 MainParent.ReconstructTemperatureToolStripMenuItem.PerformClick()
+                 Open(Of ReconstructPrecip)(MainParent.ReconstructPrecipitationToolStripMenuItem).Close()
+                 MainParent.ReconstructTemperatureToolStripMenuItem.PerformClick()
+                 Pump()
+                 Assert.Single(MainParent.MdiChildren)
+             End Sub)
+    End Sub
+
 End Class
