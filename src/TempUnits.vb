@@ -358,9 +358,9 @@ Public Class TempUnits
                     foo_temp = Math.Round(foo_temp, 1)
                 End If
                 If TempUnits_ErrorBars = 1 Then
-                    ' When the temperature is -99.0, the error value is written as read,
-                    ' unconverted.
-                    If foo_temp <> -99.0 Then
+                    ' When the temperature or the error is -99.0, the error value is written as
+                    ' read, unconverted.
+                    If foo_temp <> -99.0 And foo_error <> -99.0 Then
                         'Assume error bars are reported in the same units (either 'F or 'C) as the data:
                         If TempUnits_OutputDegF = 1 And TempUnits_InputDegC = 1 Then
                             'Convert error bars from degC to degF difference:

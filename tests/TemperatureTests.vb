@@ -125,6 +125,24 @@ Public Class TemperatureTests
     End Sub
 
     <Fact>
+    Public Sub ConvertTemperatureUnitsKeepsAMissingError()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Temp", "Error"), Row(2000, 1, 5, 0.0, -99), Row(2000, 1, 6, 10, 1))
+                 Dim Tool As TempUnits = Open(Of TempUnits)(MainParent.ConvertTemperatureUnitsToolStripMenuItem)
+                 SetMember(Tool, "TempUnits_Input", Input)
+                 SetMember(Tool, "TempUnits_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "4"
+                 Tool.ErrorBars.Checked = True
+                 Tool.ErrorColumn.Text = "5"
+                 Tool.OutputDegF.Checked = True
+                 Tool.HeaderInfo.Text = "Fahrenheit"
+                 RunTool(Tool)
+                 Assert.Equal({Row(2000, 1, 5, 32, -99), Row(2000, 1, 6, 50, 1.8)}, File.ReadAllLines(OutputBeside(Input)).Skip(3))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AdjustStationSegmentsShiftsTheReadingsToTheModernDailyCourse()
         OnUi(Sub()
                  ' The modern hours read 1 to 24, so 6 a.m., 12 p.m. and 6 p.m. lie -6, 0 and +6 from their
