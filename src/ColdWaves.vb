@@ -470,22 +470,22 @@ Public Class ColdWaves
                                     End If
                                 End If
                                 If ColdWaves_ComputeRange = 1 Then
-                                    ' Range membership here excludes the start month and includes
-                                    ' the end month. A negative difference means the range wraps
-                                    ' the year end.
+                                    ' Range membership here includes the start and the end
+                                    ' month. A negative difference means the range wraps the year
+                                    ' end.
                                     MonthTest = ColdWaves_EndMonth - ColdWaves_StartMonth
                                     Select Case MonthTest
                                         Case Is > 0
-                                            If MonthAnalyze > ColdWaves_StartMonth And MonthAnalyze <= ColdWaves_EndMonth Then
+                                            If MonthAnalyze >= ColdWaves_StartMonth And MonthAnalyze <= ColdWaves_EndMonth Then
                                                 PercentileArray(ColdWaveCounterFlag) = Test
                                                 ColdWaveCounterFlag += 1
                                                 ReDim Preserve PercentileArray(ColdWaveCounterFlag)
                                             End If
                                         Case Is < 0
                                             ' Wrapped range, for example start 11 and end 2:
-                                            ' December is taken here, and January and February by
-                                            ' the next test.
-                                            If MonthAnalyze > ColdWaves_StartMonth And MonthAnalyze <= 12 Then
+                                            ' November and December are taken here, and January
+                                            ' and February by the next test.
+                                            If MonthAnalyze >= ColdWaves_StartMonth And MonthAnalyze <= 12 Then
                                                 PercentileArray(ColdWaveCounterFlag) = Test
                                                 ColdWaveCounterFlag += 1
                                                 ReDim Preserve PercentileArray(ColdWaveCounterFlag)
@@ -681,7 +681,7 @@ Public Class ColdWaves
                                 ' Example: yesterday 10 ± 1 and today 4 ± 2. The main drop is 6.
                                 ' LowErr compares the lower bounds: (10 - 1) - (4 - 2) = 7.
                                 ' HighErr compares the upper bounds: (10 + 1) - (4 + 2) = 5.
-                                If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
+                                If TwentyOneZ <> -99 And TempAnalyze <> -99 And TwentyOneZError <> -99 And TempVar <> -99 Then
                                     Test = TwentyOneZLow - ErrorHighAnalyze
                                 Else
                                     Test = 0
@@ -691,7 +691,7 @@ Public Class ColdWaves
                                         ErrorLowCounter += 1
                                     End If
                                 End If
-                                If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
+                                If TwentyOneZ <> -99 And TempAnalyze <> -99 And TwentyOneZError <> -99 And TempVar <> -99 Then
                                     Test = TwentyOneZHigh - ErrorLowAnalyze
                                 Else
                                     Test = 0
@@ -710,6 +710,7 @@ Public Class ColdWaves
                             If ColdWaves_ErrorBars = 1 Then
                                 TwentyOneZLow = ErrorHighAnalyze
                                 TwentyOneZHigh = ErrorLowAnalyze
+                                TwentyOneZError = TempVar
                             End If
                         End If
                     End If
@@ -937,7 +938,7 @@ Public Class ColdWaves
                                     End If
                                 End If
                                 If ColdWaves_ErrorBars = 1 Then
-                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
+                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 And TwentyOneZError <> -99 And TempVar <> -99 Then
                                         Test = TwentyOneZLow - ErrorHighAnalyze
                                     Else
                                         Test = 0
@@ -947,7 +948,7 @@ Public Class ColdWaves
                                             ErrorLowCounter += 1
                                         End If
                                     End If
-                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 Then
+                                    If TwentyOneZ <> -99 And TempAnalyze <> -99 And TwentyOneZError <> -99 And TempVar <> -99 Then
                                         Test = TwentyOneZHigh - ErrorLowAnalyze
                                     Else
                                         Test = 0
@@ -964,6 +965,7 @@ Public Class ColdWaves
                                 If ColdWaves_ErrorBars = 1 Then
                                     TwentyOneZLow = ErrorHighAnalyze
                                     TwentyOneZHigh = ErrorLowAnalyze
+                                    TwentyOneZError = TempVar
                                 End If
                         End Select
                     End If

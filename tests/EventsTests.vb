@@ -60,6 +60,35 @@ Public Class EventsTests
     End Sub
 
     <Fact>
+    Public Sub ColdWaveErrorBoundsSkipDaysWithAMissingError()
+        OnUi(Sub()
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        Tool.ErrorBars.Checked = True
+                                                        Tool.ErrorColumn.Text = "5"
+                                                    End Sub, Row(10, 0.5), Row(2, 0.5), Row(10, 0.5), Row(2, 0.5), Row(-3, -99), Row(3, 0.5))
+                 Assert.Equal(Row(2000, 1, 2, 2, 2, 0), Output(5))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColdWavePercentileByRangeTakesTheStartMonthsDrops()
+        OnUi(Sub()
+                 ' January's drops of 1 and 3 and February's of 5 and 6: the median drop is 3.
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        SetMember(Tool, "ColdWaves_Input", DataFile("# one station", Row("Year", "Month", "Day", "Temp"),
+                                                            Row(2000, 1, 1, 10), Row(2000, 1, 2, 9), Row(2000, 1, 3, 10), Row(2000, 1, 4, 7),
+                                                            Row(2000, 2, 1, 10), Row(2000, 2, 2, 5), Row(2000, 2, 3, 10), Row(2000, 2, 4, 4)))
+                                                        Tool.Percentile.Checked = True
+                                                        Tool.TempChangeEntry.Text = "50"
+                                                        Tool.ComputeRange.Checked = True
+                                                        Tool.StartMonth.SelectedIndex = 1
+                                                        Tool.EndMonth.SelectedIndex = 2
+                                                    End Sub)
+                 Assert.Equal({"Critical Temperature Depression = 3", "", Row("Year", "ColdWvs", "Flags"), Row(2000, 2, 0)}, Output.Skip(2))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReturnTimeAnalysisGivesTheIntervalOfYearsAtOrAboveTheValue()
         OnUi(Sub()
                  Dim Lines As New List(Of String) From {Row("Year", "Max")}
