@@ -1158,6 +1158,10 @@ Public Class PrecipTotals
 
                     If PrecipTotals_MonthlyPrecipButton = 1 Then
                         Do
+                            ' As in daily mode, m steps into the next year at January.
+                            If p = 1 Then
+                                m = m + 1
+                            End If
 
                             If PrecipTotals_ErrorBars = 1 Then
                                 ErrorCount = ErrorCount + 2

@@ -193,4 +193,29 @@ Public Class PrecipitationTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PrecipitationTotalsLabelAnUnfinishedMonthlyRangeByItsEndYear()
+        OnUi(Sub()
+                 Dim Lines As New List(Of String) From {Row("Year", "Month", "Precip")}
+                 For Month As Integer = 10 To 23
+                     Lines.Add(Row(2000 + (Month - 1) \ 12, (Month - 1) Mod 12 + 1, 1))
+                 Next
+                 Dim Input As String = DataFile(Lines.ToArray())
+                 Dim Tool As PrecipTotals = Open(Of PrecipTotals)(MainParent.ComputePrecipitationTotalsToolStripMenuItem)
+                 SetMember(Tool, "PrecipTotals_Input", Input)
+                 SetMember(Tool, "PrecipTotals_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.PrecipColumn.Text = "3"
+                 Tool.MonthlyPrecipButton.Checked = True
+                 Tool.ComputeRange.Checked = True
+                 Tool.StartMonth.SelectedIndex = 10
+                 Tool.EndMonth.SelectedIndex = 3
+                 Tool.PrecipCount.Text = "0"
+                 Tool.HeaderInfo.Text = "Totals"
+                 RunTool(Tool)
+                 ' October 2000 to March 2001, then October and November 2001 with December to March missing.
+                 Assert.Equal({Row("Year", "Amounts", "Flags"), Row(2001, 6, 0), Row(2002, 2, 4)}, File.ReadAllLines(OutputBeside(Input)).Skip(2))
+             End Sub)
+    End Sub
+
 End Class
