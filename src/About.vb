@@ -7,6 +7,7 @@ Public Class About
         ' transparent so they show it.
         g = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(g, Me.ClientRectangle)
+        g.Dispose()
     End Sub
 
     Private Sub About_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -17,7 +18,7 @@ Public Class About
         'Set Version LB
         Dim lastVersionIndex As Integer
         lastVersionIndex = Application.ProductVersion.LastIndexOfAny(CType(".", Char()))
-        ProgramVersion.Text = "Version " & Application.ProductVersion.Remove(lastVersionIndex, 2)
+        ProgramVersion.Text = "Version " & Application.ProductVersion.Remove(lastVersionIndex)
         ProgramCopyright.Text = My.Application.Info.Copyright & " " & Application.CompanyName
 
     End Sub
