@@ -15,6 +15,7 @@ Public Class AddMissingDates
         ' and it covers the whole client area.
         Dim LGbrush As System.Drawing.Drawing2D.LinearGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(LGbrush, Me.ClientRectangle)
+        LGbrush.Dispose()
     End Sub
 
     '*** Subroutine to populate the Add Missing Dates form
@@ -35,7 +36,7 @@ Public Class AddMissingDates
         InputDialog.Title = "Select Input File"
         InputDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If Not InputFileLocation.Text = "" Then
-            InputDialog.InitialDirectory = AddMissingDates_DataInput
+            InputDialog.InitialDirectory = System.IO.Path.GetDirectoryName(AddMissingDates_DataInput)
         End If
         If InputDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             AddMissingDates_DataInput = InputDialog.FileName
@@ -70,7 +71,7 @@ Public Class AddMissingDates
         ExportDialog.Title = "Select Location and Enter Name for Output File"
         ExportDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If Not OutputFileLocation.Text = "" Then
-            ExportDialog.InitialDirectory = AddMissingDates_Output
+            ExportDialog.InitialDirectory = System.IO.Path.GetDirectoryName(AddMissingDates_Output)
         End If
         If ExportDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             AddMissingDates_Output = ExportDialog.FileName
@@ -98,6 +99,12 @@ Public Class AddMissingDates
             EntryError.SetError(DataRowStart, "Required input data information missing.")
             Exit Sub
         End If
+        Try
+            AddMissingDates_RowStart = CInt(DataRowStart.Text)
+        Catch ex As Exception
+            EntryError.SetError(DataRowStart, "Numerical values are the only valid characters.")
+            Exit Sub
+        End Try
         If AddMissingDates_Output = "" Then
             EntryError.SetError(OutputFileLocation, "Output dataset missing.")
             Exit Sub
@@ -169,7 +176,12 @@ Public Class AddMissingDates
         ' OpenMode.Output creates or overwrites the file. File number 1 is shared by every
         ' PrintLine and FileClose in this routine, and the header and a blank line come before any
         ' data.
-        FileOpen(1, AddMissingDates_Output, OpenMode.Output)
+        Try
+            FileOpen(1, AddMissingDates_Output, OpenMode.Output)
+        Catch
+            DataInput.Close()
+            Throw
+        End Try
         PrintLine(1, AddMissingDates_Header)
         PrintLine(1, "")
 
@@ -226,13 +238,13 @@ Public Class AddMissingDates
                     ' would set the flag and then treat the same record as a second record,
                     ' writing it twice.
                     If FirstRecordExit = 1 Then
-                        ' The string is built month first and read through DateValue, so it
-                        ' depends on the system date settings.
-                        MissingInputDates = DateValue(NewMonth & "/" & NewDay & "/" & NewYear)
-                        ' A gap is any step other than exactly one day. Example: a previous date
+                        ' The date is built from its numeric parts, so it does not depend on the
+                        ' system date settings.
+                        MissingInputDates = New Date(NewYear, NewMonth, NewDay)
+                        ' A gap is any step of more than one day. Example: a previous date
                         ' of 2001/3/5 followed by 2001/3/8 writes filler rows for 3/6 and 3/7,
                         ' then the real 3/8 record.
-                        If Not InputDates.AddDays(1) = MissingInputDates Then
+                        If InputDates.AddDays(1) < MissingInputDates Then
 
                             MissingDateValue = InputDates.AddDays(1)
 
@@ -274,7 +286,7 @@ Public Class AddMissingDates
                     If FirstRecordExit = 0 Then
                         FirstRecordExit = 1
 
-                        MissingInputDates = DateValue(NewMonth & "/" & NewDay & "/" & NewYear)
+                        MissingInputDates = New Date(NewYear, NewMonth, NewDay)
                         ' Pads the first month back to day 1. Example: a first date of 2001/3/4
                         ' writes filler rows for days 1, 2 and 3.
                         If Not NewDay = 1 Then
@@ -346,8 +358,8 @@ Public Class AddMissingDates
                         ' Each month is anchored on day 1 so that AddMonths steps compare exactly.
                         ' Example: 2001/11 followed by 2002/2 writes filler rows for 2001/12 and
                         ' 2002/1.
-                        MissingInputDates = DateValue(NewMonth & "/1/" & NewYear)
-                        If Not InputDates.AddMonths(1) = MissingInputDates Then
+                        MissingInputDates = New Date(NewYear, NewMonth, 1)
+                        If InputDates.AddMonths(1) < MissingInputDates Then
 
                             MissingDateValue = InputDates.AddMonths(1)
 
@@ -371,7 +383,7 @@ Public Class AddMissingDates
                         FirstRecordExit = 1
                         ' Monthly data gets no leading padding, unlike the daily first-record
                         ' case.
-                        InputDates = DateValue(NewMonth & "/1/" & NewYear)
+                        InputDates = New Date(NewYear, NewMonth, 1)
                         PrintLine(1, InputRecord)
                     End If
 
@@ -408,6 +420,9 @@ Public Class AddMissingDates
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            AddMissingDates_Exception = 1
+        End If
         Select Case AddMissingDates_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
