@@ -17,6 +17,7 @@ Public Class AdjustDailyTemp
         ' them.
         Dim FormArt As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(FormArt, Me.ClientRectangle)
+        FormArt.Dispose()
     End Sub
 
     Private Sub AdjustDailyTemp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -42,7 +43,7 @@ Public Class AdjustDailyTemp
 
         'If there is a previous path, set the initial directory to that path
         If DailyTempFileLocation.Text <> "" Then
-            objSelectOpenFileDialog.InitialDirectory = AdjustDailyTemp_DailyTempInput
+            objSelectOpenFileDialog.InitialDirectory = IO.Path.GetDirectoryName(AdjustDailyTemp_DailyTempInput)
         End If
 
         'Read chosen file path back to DailyTempInput()
@@ -96,7 +97,7 @@ Public Class AdjustDailyTemp
 
         'If there is a previous path, set the initial directory to that path
         If MonthlyTempFileLocation.Text <> "" Then
-            objSelectOpenFileDialog.InitialDirectory = AdjustDailyTemp_MonthlyTempInput
+            objSelectOpenFileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustDailyTemp_MonthlyTempInput)
         End If
 
         'Read chosen file path back to MonthlyTempInput 
@@ -145,7 +146,7 @@ Public Class AdjustDailyTemp
 
         'If there is a previous path, set the initial directory to that path
         If OutputFileLocation.Text <> "" Then
-            FileOutputSelection.InitialDirectory = AdjustDailyTemp_Output
+            FileOutputSelection.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustDailyTemp_Output)
         End If
 
         'Read chosen file path back to FileOutputSelection()
@@ -184,7 +185,7 @@ Public Class AdjustDailyTemp
             Exit Sub
 
             'Checks for the presence of a daily temperature start row
-        ElseIf DailyTempDataRowStart.Text = "" Then
+        ElseIf DailyTempDataRowStart.Text = "" OrElse Not IsNumeric(DailyTempDataRowStart.Text) Then
             EntryError.SetError(DailyTempDataRowStart, "Required daily temperature data information missing.")
             Exit Sub
 
@@ -194,7 +195,7 @@ Public Class AdjustDailyTemp
             Exit Sub
 
             'Checks for the presence of a monthly temperature start row
-        ElseIf MonthlyTempDataRowStart.Text = "" Then
+        ElseIf MonthlyTempDataRowStart.Text = "" OrElse Not IsNumeric(MonthlyTempDataRowStart.Text) Then
             EntryError.SetError(MonthlyTempDataRowStart, "Required monthly temperature data information missing.")
             Exit Sub
 
@@ -288,8 +289,17 @@ Public Class AdjustDailyTemp
         PrintLine(2, "Year" & vbTab & "Month" & vbTab & "Adjustment")
 
         'Open readers for the daily and monthly temperature datasets
-        Dim objReadDailyTempFile As New System.IO.StreamReader(AdjustDailyTemp_DailyTempInput)
-        Dim objReadMonthlyTempFile As New System.IO.StreamReader(AdjustDailyTemp_MonthlyTempInput)
+        Dim objReadDailyTempFile As System.IO.StreamReader = Nothing
+        Dim objReadMonthlyTempFile As System.IO.StreamReader = Nothing
+        Try
+            objReadDailyTempFile = New System.IO.StreamReader(AdjustDailyTemp_DailyTempInput)
+            objReadMonthlyTempFile = New System.IO.StreamReader(AdjustDailyTemp_MonthlyTempInput)
+        Catch ex As Exception
+            FileClose(1)
+            FileClose(2)
+            If objReadDailyTempFile IsNot Nothing Then objReadDailyTempFile.Close()
+            Throw
+        End Try
 
         'Declare text variables for the daily and monthly temperature datasets
         Dim DailyTempFileLine As String
@@ -537,6 +547,8 @@ Public Class AdjustDailyTemp
         DailyTempFileLine = objReadDailyTempFile.ReadLine
         MonthCounter = MonthCounter + 1
 
+        Try
+
         'Start looping through the daily temperature dataset
         Do While objReadDailyTempFile.Peek <> -1
             DailyTempFileLine = objReadDailyTempFile.ReadLine
@@ -602,9 +614,9 @@ Public Class AdjustDailyTemp
                                     'Fifteenth day, adjustment is calculated then one day added to the count. Interpolation period calculated.
                                 Case 15
                                     AdjustedTemp = AdjustedTempData + MonthlyDifference(MonthlyCounter)
-                                    ' The date text is built month/day/year and parsed by
-                                    ' DateValue with the current culture's date settings.
-                                    MonthStartDate = DateValue(MonthCurrent & "/" & DayCurrent & "/" & YearCounter)
+                                    ' The date is built from its year, month and day numbers,
+                                    ' independent of the current culture's date settings.
+                                    MonthStartDate = New Date(YearCounter, MonthCurrent, DayCurrent)
                                     MonthEndDate = MonthStartDate.AddMonths(1)
                                     ' Days from this 15th to the next month's 15th, less one: 15
                                     ' January gives 31 - 1 = 30. The ramp then runs from the 16th
@@ -656,7 +668,7 @@ Public Class AdjustDailyTemp
                                     'Fifteenth day of the monthly adjustment, daily temperature data adjusted according to the given monthly adjustment and add one day to the count. Interpolation period calculated.
                                 Case 15
                                     AdjustedTemp = AdjustedTempData + MonthlyDifference(MonthlyCounter)
-                                    MonthStartDate = DateValue(MonthCurrent & "/" & DayCurrent & "/" & YearCounter)
+                                    MonthStartDate = New Date(YearCounter, MonthCurrent, DayCurrent)
                                     MonthEndDate = MonthStartDate.AddMonths(1)
                                     InterTotalDays = DateDiff(DateInterval.Day, MonthStartDate, MonthEndDate)
                                     InterTotalDays = InterTotalDays - 1
@@ -720,6 +732,22 @@ Public Class AdjustDailyTemp
 
         Loop
 
+        Catch ex As Exception
+
+            MsgBox("Error adjusting the daily temperature data at or near the following Year/Month/Day:  " & YearCounter & "/" & MonthCurrent & "/" & DayCurrent & ".", MsgBoxStyle.Critical, "ZALVEBEX Tools - Adjust Daily Temperature Data")
+
+            'Close files
+            FileClose(1)
+            FileClose(2)
+            objReadDailyTempFile.Close()
+            objReadMonthlyTempFile.Close()
+
+            'Set model exception status to one
+            AdjustDailyTemp_Exception = 1
+            Exit Sub
+
+        End Try
+
         'Close the output files
         FileClose(1)
         FileClose(2)
@@ -735,12 +763,13 @@ Public Class AdjustDailyTemp
     End Sub
 
     ''' <summary>
-    ''' AdjustDailyTemp_Exception is set to 1 only by the two Catch blocks in DoWork, and Run_Click
-    ''' resets it to 0 before each run.
+    ''' AdjustDailyTemp_Exception is set to 1 by the Catch blocks in DoWork or when DoWork ends with
+    ''' an error, and Run_Click resets it to 0 before each run.
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         'Show run has completed or failed
+        If e.Error IsNot Nothing Then AdjustDailyTemp_Exception = 1
         Select Case AdjustDailyTemp_Exception
 
             Case 0 'Successful completion
