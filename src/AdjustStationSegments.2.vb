@@ -15,18 +15,19 @@ Partial Public Class AdjustStationSegments
         MyBase.OnPaint(e)
         ' Diagonal gradient from the top-left corner (white) to the bottom-right corner (light
         ' slate gray), sized to the current client area so it stretches with the form.
-        Dim MyBrush As New Drawing2D.LinearGradientBrush( _
+        Using MyBrush As New Drawing2D.LinearGradientBrush( _
             New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), _
             Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(MyBrush, Me.ClientRectangle)
+            e.Graphics.FillRectangle(MyBrush, Me.ClientRectangle)
+        End Using
     End Sub
     Private Sub AdjustStationSegments_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Chr(176) yields the degree sign under the Windows-1252 code page, giving labels such as
+        ' ChrW(176) yields the degree sign on any system code page, giving labels such as
         ' "°C" without a literal non-ASCII character in the source.
-        HistoricalDegC.Text = Chr(176) & "C"
-        HistoricalDegF.Text = Chr(176) & "F"
-        ModernDegC.Text = Chr(176) & "C"
-        ModernDegF.Text = Chr(176) & "F"
+        HistoricalDegC.Text = ChrW(176) & "C"
+        HistoricalDegF.Text = ChrW(176) & "F"
+        ModernDegC.Text = ChrW(176) & "C"
+        ModernDegF.Text = ChrW(176) & "F"
         ' Default observation-time choices. Each index must exist in that combo's Items, or
         ' setting it throws ArgumentOutOfRangeException, so Time1 and Time2 need at least three
         ' items and Time3 at least four.
