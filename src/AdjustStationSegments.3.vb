@@ -77,7 +77,7 @@ Partial Public Class AdjustStationSegments
         InputPath.Title = "Select Historical Temperature File"
         InputPath.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If HistoricalFileLocation.Text <> "" Then
-            InputPath.InitialDirectory = AdjustStationSegments_HistoricalInput
+            InputPath.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustStationSegments_HistoricalInput)
         End If
         Dim Result As DialogResult = InputPath.ShowDialog()
         If Result = DialogResult.OK Then
@@ -146,7 +146,7 @@ Partial Public Class AdjustStationSegments
         InputPath.Title = "Select Modern Temperature File"
         InputPath.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If ModernFileLocation.Text <> "" Then
-            InputPath.InitialDirectory = AdjustStationSegments_ModernInput
+            InputPath.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustStationSegments_ModernInput)
         End If
         Dim Result As DialogResult = InputPath.ShowDialog
         If Result = DialogResult.OK Then
@@ -231,9 +231,9 @@ Partial Public Class AdjustStationSegments
             SunriseSunsetBrowse.Enabled = True
             SunriseSunsetDataStart.Enabled = True
         End If
-        ' This disables only when neither trigger holds, so a Time2 index 6 selection keeps the
-        ' controls enabled after Time1 moves off index 0.
-        If Time1.SelectedIndex <> 0 And Time2.SelectedIndex <> 6 Then
+        ' This disables only when neither trigger holds, so an enabled Time2's index 6 selection
+        ' keeps the controls enabled after Time1 moves off index 0.
+        If Time1.SelectedIndex <> 0 And Not (Time2.SelectedIndex = 6 And Time2.Enabled = True) Then
             SunriseSunsetFileLocation.Enabled = False
             SunriseSunsetBrowse.Enabled = False
             SunriseSunsetDataStart.Enabled = False
@@ -262,7 +262,7 @@ Partial Public Class AdjustStationSegments
         InputPath.Title = "Select Sunrise/Sunset File"
         InputPath.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If SunriseSunsetFileLocation.Text <> "" Then
-            InputPath.InitialDirectory = AdjustStationSegments_SunriseSunsetInput
+            InputPath.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustStationSegments_SunriseSunsetInput)
         End If
         Dim Result As DialogResult = InputPath.ShowDialog()
         If Result = DialogResult.OK Then
@@ -291,7 +291,7 @@ Partial Public Class AdjustStationSegments
         OutputPath.Title = "Select Location and Enter Name for Output File"
         OutputPath.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFileLocation.Text <> "" Then
-            OutputPath.InitialDirectory = AdjustStationSegments_Output
+            OutputPath.InitialDirectory = System.IO.Path.GetDirectoryName(AdjustStationSegments_Output)
         End If
         Dim Result As DialogResult = OutputPath.ShowDialog()
         If Result = DialogResult.OK Then
@@ -316,14 +316,17 @@ Partial Public Class AdjustStationSegments
             EntryError.SetError(HistoricalFileLocation, "Input historical dataset missing.")
             Exit Sub
         End If
+        If EntryError.GetError(HistDataRowStart) <> "" Then Exit Sub
         If HistDataRowStart.Text = "" Then
             EntryError.SetError(HistDataRowStart, "Required historical data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Column1) <> "" Then Exit Sub
         If Column1.Text = "" Then
             EntryError.SetError(Column1, "Required historical data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(Column2) <> "" Then Exit Sub
         If Column2.Text = "" Then
             EntryError.SetError(Column2, "Required historical data information missing.")
             Exit Sub
@@ -331,6 +334,7 @@ Partial Public Class AdjustStationSegments
         ' Column3 is enabled only in three-observations mode, so a third column is demanded only
         ' then.
         If Column3.Enabled = True Then
+            If EntryError.GetError(Column3) <> "" Then Exit Sub
             If Column3.Text = "" Then
                 EntryError.SetError(Column3, "Required historical data information missing.")
                 Exit Sub
@@ -340,14 +344,17 @@ Partial Public Class AdjustStationSegments
             EntryError.SetError(ModernFileLocation, "Input modern dataset missing.")
             Exit Sub
         End If
+        If EntryError.GetError(ModDataRowStart) <> "" Then Exit Sub
         If ModDataRowStart.Text = "" Then
             EntryError.SetError(ModDataRowStart, "Required modern data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(TopHourCorrection) <> "" Then Exit Sub
         If TopHourCorrection.Text = "" Then
             EntryError.SetError(TopHourCorrection, "Required top of the hour correction information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(SolarTimeCorrection) <> "" Then Exit Sub
         If SolarTimeCorrection.Text = "" Then
             EntryError.SetError(SolarTimeCorrection, "Required solar time correction information missing.")
             Exit Sub
@@ -360,6 +367,7 @@ Partial Public Class AdjustStationSegments
                 EntryError.SetError(SunriseSunsetFileLocation, "Input sunrise/sunset dataset missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(SunriseSunsetDataStart) <> "" Then Exit Sub
             If SunriseSunsetDataStart.Text = "" Then
                 EntryError.SetError(SunriseSunsetDataStart, "Required sunrise/sunset data information missing.")
                 Exit Sub
