@@ -60,9 +60,9 @@ Partial Public Class AdjustStationSegments
         Dim AdjustedHistoricalEve As Double
 
         ' The adjustment table is written next to the main output, with " Adjustments" inserted
-        ' before the first dot: out.txt becomes "out Adjustments.txt". The path must contain a
-        ' dot. With none, IndexOf returns -1 and Insert throws.
-        Dim n As Integer = AdjustStationSegments_Output.IndexOf(".")
+        ' before the first dot of the file name: out.txt becomes "out Adjustments.txt". The file
+        ' name must contain a dot. With none, IndexOf returns -1 and Insert throws.
+        Dim n As Integer = AdjustStationSegments_Output.IndexOf(".", AdjustStationSegments_Output.LastIndexOfAny(New Char() {Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar}) + 1)
         AdjustStationSegments_OutputAdjustments = AdjustStationSegments_Output.Insert(n, " Adjustments")
 
         ' File numbers 1 and 2 belong to the Visual Basic runtime and are shared within the
@@ -76,8 +76,17 @@ Partial Public Class AdjustStationSegments
         PrintLine(2, OutputHeader)
         PrintLine(2, "")
         PrintLine(2, "Month" & vbTab & "Variable" & vbTab & "Adjustment")
-        Dim sr As StreamReader = New StreamReader(AdjustStationSegments_HistoricalInput)
-        Dim sr2 As StreamReader = New StreamReader(AdjustStationSegments_ModernInput)
+        Dim sr As StreamReader = Nothing
+        Dim sr2 As StreamReader = Nothing
+        Try
+            sr = New StreamReader(AdjustStationSegments_HistoricalInput)
+            sr2 = New StreamReader(AdjustStationSegments_ModernInput)
+        Catch
+            If sr IsNot Nothing Then sr.Close()
+            FileClose(1)
+            FileClose(2)
+            Throw
+        End Try
 
         Dim SunriseSunsetlineitem As String
         Dim Sunlineitems() As String
@@ -92,7 +101,16 @@ Partial Public Class AdjustStationSegments
         ' = 6 And Time2Enabled = 1). The sunrise/sunset file is opened only when the first reading
         ' is sun-based, or when the second reading is sun-based and enabled.
         If AdjustStationSegments_Time1 = 0 Or AdjustStationSegments_Time2 = 6 And AdjustStationSegments_Time2Enabled = 1 Then
-            Dim Sunrisesunset As StreamReader = New StreamReader(AdjustStationSegments_SunriseSunsetInput)
+            Dim Sunrisesunset As StreamReader = Nothing
+            Try
+                Sunrisesunset = New StreamReader(AdjustStationSegments_SunriseSunsetInput)
+            Catch
+                sr.Close()
+                sr2.Close()
+                FileClose(1)
+                FileClose(2)
+                Throw
+            End Try
             If AdjustStationSegments_SunriseSunsetDataStart <> 1 Then
                 For Y As Integer = 0 To AdjustStationSegments_SunriseSunsetDataStart - 2
                     SunriseSunsetlineitem = Sunrisesunset.ReadLine()
