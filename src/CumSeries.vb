@@ -414,6 +414,10 @@ Public Class CumSeries
             EntryError.SetError(HeaderInfo, "Required output header information missing.")
             Exit Sub
         End If
+        'Stops the run if an enabled number box holds text that did not convert
+        For Each NumberBox As Control In New Control() {DataRowStart, Station1Entry, Station2Entry, StartYearEntry, StartMonthEntry, EndYearEntry, EndMonthEntry, SegmentPointsEntry, ToleranceLevelEntry, BreakpointYearEntry, BreakpointMonthEntry}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) = "Numerical values are the only valid characters." Then Exit Sub
+        Next
 
         ' Run stays disabled until RunWorkerCompleted, because calling RunWorkerAsync while the
         ' worker is busy throws.
@@ -489,6 +493,8 @@ Public Class CumSeries
         Dim SDNum As Integer 'Set if the breakpoint is found at the second to last point of the dataset
         Dim BreakpointNum() As Integer 'Counter for determing suspected breakpoint
         Dim BreakpointLoc As Integer 'Location of breakpoint
+        Dim ToleranceLimit As Double = CumSeries_Tolerance 'Tolerance as it stands when the run starts
+        Dim InitialSegmentPoints As Integer = CumSeries_SegmentPoints 'Initial segment length as it stands when the run starts
 
         'Initializing variables
         IPNum = 0
@@ -513,6 +519,7 @@ Public Class CumSeries
         ReDim TabNum(0)
         ReDim BreakpointNum(0)
         ' The input stays open until one of the exit paths closes it together with file 1.
+        Try
         InputFile = New System.IO.StreamReader(CumSeries_Input)
 
         'Gets to the row that the data starts in the dataset
@@ -530,14 +537,13 @@ Public Class CumSeries
         ' entered as 3 and 4. A column past the end of the header row raises the error handled
         ' below.
         OutputLine = InputString.Split(vbTab)
-        Try
             CumSeries_StationName1 = OutputLine(CumSeries_Station1 - 1)
             CumSeries_StationName2 = OutputLine(CumSeries_Station2 - 1)
         Catch ex As Exception
             MsgBox("Error reading the input data near the header.  Make sure the row where the data start and the station columns are correct.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Cumulated Series Analysis")
 
             'Close and save files
-            InputFile.Close()
+            If InputFile IsNot Nothing Then InputFile.Close()
             FileClose(1)
 
             'Set exceptions
@@ -683,7 +689,7 @@ Public Class CumSeries
                     ' Every row inside the date window counts against the estimate in NumPoints,
                     ' including rows skipped for -99. The Double result is rounded on assignment
                     ' to the Integer.
-                    Percent = (DataCount / NumPoints) * 100
+                    Percent = Math.Min(Math.Max((DataCount / NumPoints) * 100, 0), 100)
                     BackgroundRun.ReportProgress(Percent)
                 End If
 
@@ -774,7 +780,7 @@ Public Class CumSeries
             SegmentPointsCopy = 0
             ' SegmentPoints is a zero-based index. An initial length of 9 makes the first segment
             ' indices 0 to 8, so at least 9 collected records are needed.
-            SegmentPoints = CumSeries_SegmentPoints - 1
+            SegmentPoints = InitialSegmentPoints - 1
 
             'Determines if the user has selected an initial number of points per segment that data set is long enough for.
             If InputRecord - 1 < SegmentPoints Then
@@ -856,7 +862,7 @@ Public Class CumSeries
 
                 ' Only a gap strictly larger than the tolerance records a breakpoint; a gap equal
                 ' to it does not.
-                If BreakpointSlopeDiff > CumSeries_Tolerance Then 'This occurs if a maximum slope difference is found
+                If BreakpointSlopeDiff > ToleranceLimit Then 'This occurs if a maximum slope difference is found
                     'Loads data into arrays that indicate the last point of the segment that meets the SSPS calculations
                     ReDim Preserve BreakpointPoint(NumBreakpointsFound)
                     ' BreakpointPoint holds the index of the last point of the segment, which is
@@ -883,7 +889,7 @@ Public Class CumSeries
                         ' length, clipped to the data. With an initial length of 9, a break at
                         ' index 8 and 13 records: SegmentPointsCopy = 9, SegmentPoints = 17,
                         ' clipped to 12.
-                        SegmentPoints = SegmentPointsCopy + CumSeries_SegmentPoints - 1
+                        SegmentPoints = SegmentPointsCopy + InitialSegmentPoints - 1
                         If InputRecord - 1 < SegmentPoints Then
                             SegmentPoints = InputRecord - 1
                         End If
@@ -1071,8 +1077,7 @@ Public Class CumSeries
                         If CumSeries_BreakpointYear = DecDate(OutNum) Then
                             If CumSeries_BreakpointMonth = TabNum(OutNum) Then
                                 ' If the date appears more than once, the last match wins. If it
-                                ' never appears, BreakpointLoc stays 0 and the first segment is
-                                ' only the first record.
+                                ' never appears, the run stops after this loop.
                                 BreakpointLoc = OutNum 'Locates the array value associated with the breakpoint year and month
                                 Counter = 1
                             End If
@@ -1086,14 +1091,27 @@ Public Class CumSeries
                 End Select
             Next
 
+            'Provides error message for the user if the suspected breakpoint date is not among the records
+            If Counter = 0 Then
+                MsgBox("Unable to find the suspected breakpoint date among the analyzed data.  Recheck the suspected breakpoint date.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Cumulated Series Analysis")
+
+                'Close and save files
+                InputFile.Close()
+                FileClose(1)
+
+                'Set exceptions
+                CumSeries_Exception = 1
+                Exit Sub
+            End If
+
 
             'Finds the correlation coefficient for the whole dataset
             For OutNum = 0 To InputRecord - 1
-                ' The means here are the last cumulated value divided by InputRecord; for double
-                ' mass analysis that equals the mean of the raw values.
-                SxyMaxDiff = SxyMaxDiff + (StationNumber1(OutNum) - CumStationNumber1(InputRecord - 1) / InputRecord) * (StationNumber2(OutNum) - CumStationNumber2(InputRecord - 1) / InputRecord)
-                SxyMinDiff = SxyMinDiff + (StationNumber1(OutNum) - CumStationNumber1(InputRecord - 1) / InputRecord) ^ 2
-                SlopeMaxDiff = SlopeMaxDiff + (StationNumber2(OutNum) - CumStationNumber2(InputRecord - 1) / InputRecord) ^ 2
+                ' The means here are Sx2 / InputRecord and Sxy / InputRecord, the means of the raw
+                ' station values.
+                SxyMaxDiff = SxyMaxDiff + (StationNumber1(OutNum) - Sx2 / InputRecord) * (StationNumber2(OutNum) - Sxy / InputRecord)
+                SxyMinDiff = SxyMinDiff + (StationNumber1(OutNum) - Sx2 / InputRecord) ^ 2
+                SlopeMaxDiff = SlopeMaxDiff + (StationNumber2(OutNum) - Sxy / InputRecord) ^ 2
             Next
             SigEq = SxyMaxDiff / ((SxyMinDiff ^ 0.5) * (SlopeMaxDiff ^ 0.5))
             SigEq = Math.Round(SigEq, 3)
@@ -1226,7 +1244,7 @@ Public Class CumSeries
 
         ' This last tick uses the extra step added to NumPoints.
         DataCount = DataCount + 1
-        Percent = (DataCount / NumPoints) * 100
+        Percent = Math.Min(Math.Max((DataCount / NumPoints) * 100, 0), 100)
         BackgroundRun.ReportProgress(Percent)
 
         'Closes input and output files
@@ -1248,6 +1266,7 @@ Public Class CumSeries
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         'Detects if any execeptions occured
+        If e.Error IsNot Nothing Then CumSeries_Exception = 1
         Select Case CumSeries_Exception
             Case 0 'No exceptions occur
                 Status_Label.Text = "Status:  Run Completed Successfully"
