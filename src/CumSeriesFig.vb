@@ -52,6 +52,7 @@ Public Class CumSeriesFig
         Dim endDate As Date                 'VARIABLE FOR PLOT ENDING DATE--USED FOR AXIS SELECTION
 
         Dim ObjectData As New StreamReader(CumSeries_Output)   'ACTUAL CREATION OF THE SINGLE REGRESSION RESULTS OBJECT DATA
+        Try
 
         'READ IN DATA FOR SINGLE REGRESSION RESULTS OBJECT
         For HeaderLine = 0 To DataHeaderNo - 1
@@ -83,7 +84,7 @@ Public Class CumSeriesFig
                             ' The date is built as month/1/year from columns 1 and 0, so every
                             ' point sits on the first day of its month. Its X value is that date
                             ' as an OLE Automation number.
-                            PointDate = DateValue(StrArray(1) & "/1/" & StrArray(0))      'HOLDS THE CURRENT DATE FOR THE GIVEN DATAPOINT IN THE SERIES BEING PLOTTED
+                            PointDate = New Date(CInt(StrArray(0)), CInt(StrArray(1)), 1)      'HOLDS THE CURRENT DATE FOR THE GIVEN DATAPOINT IN THE SERIES BEING PLOTTED
                         Case 2
                             Xvalue = StrArray(j)                 'STORE DEPENDENT (X) ARRAY VALUE
                     End Select
@@ -150,7 +151,9 @@ Public Class CumSeriesFig
 
         End While                   'Signifies that the entire file has been read
 
+        Finally
         ObjectData.Close()          'CLOSES THE SINGLE REGRESSION RESULTS FILE
+        End Try
 
         'SETUP THE GRAPH
         Dim myPane As GraphPane = Me.CumSeriesChart.GraphPane
@@ -182,8 +185,8 @@ Public Class CumSeriesFig
             myPane.XAxis.Type = AxisType.Date
             ' The date axis runs from the first day of the start month to the first day of the end
             ' month, matching the day-1 dates given to the points.
-            startDate = DateValue(CumSeries_StartMonth & "/1/" & CumSeries_StartYear)
-            endDate = DateValue(CumSeries_EndMonth & "/1/" & CumSeries_EndYear)
+            startDate = New Date(CInt(CumSeries_StartYear), CInt(CumSeries_StartMonth), 1)
+            endDate = New Date(CInt(CumSeries_EndYear), CInt(CumSeries_EndMonth), 1)
             myPane.XAxis.Scale.Min = startDate.ToOADate()
             myPane.XAxis.Scale.Max = endDate.ToOADate()
             myPane.XAxis.Scale.MajorUnit = DateUnit.Month
@@ -286,20 +289,20 @@ Public Class CumSeriesFig
             FileName = ChartSaveAs.FileName
             ' The format follows the ending of the file name, not the filter entry chosen. Every
             ' format is rendered at the same 2307 x 1500, 288 dpi size as the bitmap copy.
-            If ChartSaveAs.FileName.EndsWith("bmp") Then    'IF THE STRING ENDS IN BMP THEN SAVE AS A BITMAP IMAGE
+            If ChartSaveAs.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then    'IF THE STRING ENDS IN BMP THEN SAVE AS A BITMAP IMAGE
                 CumSeriesChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, System.Drawing.Imaging.ImageFormat.Bmp)
 
             End If
-            If ChartSaveAs.FileName.EndsWith("gif") Then   'IF THE STRING ENDS IN GIF THEN SAVE AS A GIF IMAGE
+            If ChartSaveAs.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then   'IF THE STRING ENDS IN GIF THEN SAVE AS A GIF IMAGE
                 CumSeriesChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If ChartSaveAs.FileName.EndsWith("jpg") Then   'IF THE STRING ENDS IN JPG THEN SAVE AS A JPEG IMAGE
+            If ChartSaveAs.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then   'IF THE STRING ENDS IN JPG THEN SAVE AS A JPEG IMAGE
                 CumSeriesChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If ChartSaveAs.FileName.EndsWith("png") Then   'IF THE STRING ENDS IN PNG THEN SAVE AS A PNG IMAGE
+            If ChartSaveAs.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then   'IF THE STRING ENDS IN PNG THEN SAVE AS A PNG IMAGE
                 CumSeriesChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If ChartSaveAs.FileName.EndsWith("tif") Then   'IF THE STRING ENDS IN TIF THEN SAVE AS A TIFF IMAGE
+            If ChartSaveAs.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then   'IF THE STRING ENDS IN TIF THEN SAVE AS A TIFF IMAGE
                 CumSeriesChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
