@@ -13,19 +13,20 @@ Partial Public Class DailyMean
         Dim gBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
 
         e.Graphics.FillRectangle(gBrush, Me.ClientRectangle)
+        gBrush.Dispose()
 
     End Sub
 
     Private Sub DailyMean_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Chr converts through the system ANSI code page, where 176 is the degree sign under
-        ' Windows-1252.
-        HistoricalDegC.Text = Chr(176) + "C"
-        HistoricalDegF.Text = Chr(176) + "F"
-        ModernDegC.Text = Chr(176) + "C"
-        ModernDegF.Text = Chr(176) + "F"
-        OutputDegC.Text = Chr(176) + "C"
-        OutputDegF.Text = Chr(176) + "F"
+        ' ChrW takes a Unicode code point, where 176 is the degree sign on any system code
+        ' page.
+        HistoricalDegC.Text = ChrW(176) + "C"
+        HistoricalDegF.Text = ChrW(176) + "F"
+        ModernDegC.Text = ChrW(176) + "C"
+        ModernDegF.Text = ChrW(176) + "F"
+        OutputDegC.Text = ChrW(176) + "C"
+        OutputDegF.Text = ChrW(176) + "F"
 
         ' These default selections use neither Time1 index 0 nor Time2 index 6, so the
         ' sunrise/sunset controls start in their designer state.
@@ -154,7 +155,7 @@ Partial Public Class DailyMean
         InputOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not HistoricalFileLocation.Text = "" Then
-            InputOpen.InitialDirectory = DailyMean_HistoricalInput
+            InputOpen.InitialDirectory = Path.GetDirectoryName(DailyMean_HistoricalInput)
         End If
 
         ' On Cancel, both the field and the text box keep their previous value.
@@ -240,7 +241,7 @@ Partial Public Class DailyMean
         InputOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not ModernFileLocation.Text = "" Then
-            InputOpen.InitialDirectory = DailyMean_ModernInput
+            InputOpen.InitialDirectory = System.IO.Path.GetDirectoryName(DailyMean_ModernInput)
         End If
 
         If InputOpen.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -347,8 +348,8 @@ Partial Public Class DailyMean
         End If
 
         ' Not binds tighter than And, so the controls are disabled only when neither Time1 is 0
-        ' nor Time2 is 6.
-        If Not Time1.SelectedIndex = 0 And Not Time2.SelectedIndex = 6 Then
+        ' nor an enabled Time2 is 6.
+        If Not Time1.SelectedIndex = 0 And Not (Time2.SelectedIndex = 6 And Time2.Enabled = True) Then
             SunriseSunsetFileLocation.Enabled = False
             SunriseSunsetBrowse.Enabled = False
             SunriseSunsetDataStart.Enabled = False
@@ -385,7 +386,7 @@ Partial Public Class DailyMean
         InputOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not SunriseSunsetFileLocation.Text = "" Then
-            InputOpen.InitialDirectory = DailyMean_SunriseSunsetInput
+            InputOpen.InitialDirectory = System.IO.Path.GetDirectoryName(DailyMean_SunriseSunsetInput)
         End If
 
         If InputOpen.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -420,7 +421,7 @@ Partial Public Class DailyMean
         OutputOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not OutputFileLocation.Text = "" Then
-            OutputOpen.InitialDirectory = DailyMean_Output
+            OutputOpen.InitialDirectory = System.IO.Path.GetDirectoryName(DailyMean_Output)
         End If
 
         If OutputOpen.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -458,6 +459,8 @@ Partial Public Class DailyMean
 
         End If
 
+        If Not EntryError.GetError(HistDataRowStart) = "" Then Exit Sub
+
         If Column1.Text = "" Then
 
             EntryError.SetError(Column1, "Required historical data information missing.")
@@ -466,6 +469,8 @@ Partial Public Class DailyMean
 
         End If
 
+        If Not EntryError.GetError(Column1) = "" Then Exit Sub
+
         If Column2.Text = "" Then
 
             EntryError.SetError(Column2, "Required historical data information missing.")
@@ -473,6 +478,8 @@ Partial Public Class DailyMean
             Exit Sub
 
         End If
+
+        If Not EntryError.GetError(Column2) = "" Then Exit Sub
 
         ' Column3 is enabled only in three-observation mode, so only that mode requires it.
         If Column3.Enabled = True Then
@@ -484,6 +491,8 @@ Partial Public Class DailyMean
                 Exit Sub
 
             End If
+
+            If Not EntryError.GetError(Column3) = "" Then Exit Sub
 
         End If
 
@@ -504,6 +513,8 @@ Partial Public Class DailyMean
                 Exit Sub
 
             End If
+
+            If Not EntryError.GetError(ModDataRowStart) = "" Then Exit Sub
 
             If TopHourCorrection.Text = "" Then
 
@@ -572,6 +583,9 @@ Partial Public Class DailyMean
 
         End If
 
+        For Each NumberBox As Control In New Control() {TopHourCorrection, SolarTimeCorrection, SunriseSunsetDataStart}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' Run stays disabled while the worker is busy, because RunWorkerAsync throws when called
         ' on a busy BackgroundWorker.
         Run.Enabled = False
