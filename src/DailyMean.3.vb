@@ -30,7 +30,12 @@ Partial Public Class DailyMean
             PrintLine(1, DailyMean_Header)
             PrintLine(1, "")
             PrintLine(1, "Year" & vbTab & "Month" & vbTab & "Day" & vbTab & "Mean")
-            DailyMeanStream = New StreamReader(DailyMean_HistoricalInput)
+            Try
+                DailyMeanStream = New StreamReader(DailyMean_HistoricalInput)
+            Catch
+                FileClose(1)
+                Throw
+            End Try
             RowCount = 0
             N = 0
             Do While DailyMeanStream.Peek <> -1
@@ -281,13 +286,26 @@ Partial Public Class DailyMean
             PrintLine(1, "")
             PrintLine(1, "Year" & vbTab & "Month" & vbTab & "Day" & vbTab & "Mean")
 
-            HistoricalMeanStream = New StreamReader(DailyMean_HistoricalInput)
-            ModernMeanStream = New StreamReader(DailyMean_ModernInput)
+            Try
+                HistoricalMeanStream = New StreamReader(DailyMean_HistoricalInput)
+                ModernMeanStream = New StreamReader(DailyMean_ModernInput)
+            Catch
+                If HistoricalMeanStream IsNot Nothing Then HistoricalMeanStream.Close()
+                FileClose(1)
+                Throw
+            End Try
             ' The sunrise/sunset file is needed only when the first time is sunrise
             ' (DailyMean_Time1 = 0) or the second time is sunset (DailyMean_Time2 = 6 with
             ' DailyMean_Time2Enabled = 1).
             If DailyMean_Time1 = 0 Or (DailyMean_Time2 = 6 And DailyMean_Time2Enabled = 1) Then
-                SunriseSunsetStream = New StreamReader(DailyMean_SunriseSunsetInput)
+                Try
+                    SunriseSunsetStream = New StreamReader(DailyMean_SunriseSunsetInput)
+                Catch
+                    HistoricalMeanStream.Close()
+                    ModernMeanStream.Close()
+                    FileClose(1)
+                    Throw
+                End Try
                 If DailyMean_SunriseSunsetDataStart <> 1 Then
                     For R = 0 To DailyMean_SunriseSunsetDataStart - 2 Step 1
                         Header = SunriseSunsetStream.ReadLine()
@@ -899,8 +917,8 @@ Partial Public Class DailyMean
                 Exit Sub
             End Try
             ' Counts are Integers but the sums are Doubles, so the division is floating-point and
-            ' never throws. A month with no usable modern days gives 0/0 = NaN, and that NaN flows
-            ' into every historical mean for that month. A RangeMean of 0 with a nonzero
+            ' never throws. A month with no usable modern days gives 0/0 = NaN, and every historical
+            ' day of that month is then written as -99. A RangeMean of 0 with a nonzero
             ' correction gives an infinite slope.
             JanCorrection = (JanReference - JanObserved) / JanCount
             JanRangeMean = JanRange / JanCount
@@ -1175,6 +1193,7 @@ Partial Public Class DailyMean
                         ' were built in the historical unit. Doing the conversion first would mix
                         ' units.
                         Tmean = Tmean + MeanCorrection
+                        If Double.IsNaN(Tmean) Then Tmean = -99
                     End If
                     ' Conversion happens after correction and only when output and historical
                     ' units differ. -99 passes through unchanged.
