@@ -7,8 +7,9 @@ Public Class DataEntry
 
         MyBase.OnPaint(e)
 
-        Dim EntryWindow As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(EntryWindow, Me.ClientRectangle)
+        Using EntryWindow As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(EntryWindow, Me.ClientRectangle)
+        End Using
 
     End Sub
 
@@ -36,7 +37,7 @@ Public Class DataEntry
             .Title = "Select Input File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
             If Me.InputFileLocation.Text <> "" Then
-                .InitialDirectory = Me.DataEntry_DataInput
+                .InitialDirectory = System.IO.Path.GetDirectoryName(Me.DataEntry_DataInput)
             End If
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.DataEntry_DataInput = .FileName
@@ -104,9 +105,13 @@ Public Class DataEntry
         If Me.DataRowStart.Text = "" Then
             EntryError.SetError(Me.DataRowStart, "Required input data information missing.")
             Return
+        ElseIf EntryError.GetError(Me.DataRowStart) <> "" Then
+            Return
         End If
         If Me.DataColumnsEntry.Text = "" Then
             EntryError.SetError(Me.DataColumnsEntry, "Required input data information missing.")
+            Return
+        ElseIf EntryError.GetError(Me.DataColumnsEntry) <> "" Then
             Return
         End If
 
@@ -211,7 +216,7 @@ Public Class DataEntry
                 HolderDay = DataArray(2)
 
                 '*** Combine Date Elements ***
-                DateSpr = DateValue(HolderMonth & "/" & HolderDay & "/" & HolderYear)
+                DateSpr = New Date(HolderYear, HolderMonth, HolderDay)
 
                 '*** Check for Entry Replications and Missing Days ***
                 If FirstLine = 1 Then
@@ -323,6 +328,10 @@ Public Class DataEntry
 
     '-------------------------------------------------------------------------------
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+
+        If e.Error IsNot Nothing Then
+            Me.DataEntry_Exception = 1
+        End If
 
         Select Case Me.DataEntry_Exception
 
