@@ -30,6 +30,7 @@ Public Class DoubleMass
         ' through them.
         Dim GradientBrush As New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(GradientBrush, Me.ClientRectangle)
+        GradientBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -58,7 +59,7 @@ Public Class DoubleMass
 
         'Point to the last selected folder
         If Me.FileLocation.Text <> "" Then
-            InputBrowse.InitialDirectory = DoubleMass_Input
+            InputBrowse.InitialDirectory = Path.GetDirectoryName(DoubleMass_Input)
         End If
 
         'Defines the input dataset
@@ -374,7 +375,7 @@ Public Class DoubleMass
 
         'Point to the last selected folder
         If Me.OutputFileLocation.Text <> "" Then
-            OutputBrowse.InitialDirectory = DoubleMass_Output
+            OutputBrowse.InitialDirectory = System.IO.Path.GetDirectoryName(DoubleMass_Output)
         End If
 
         'Define the output dataset
@@ -444,12 +445,15 @@ Public Class DoubleMass
             If Me.SegmentPointsEntry.Text = "" Then
                 Me.EntryError.SetError(Me.SegmentPointsEntry, "Required analysis information missing.")
                 Exit Sub
-            ElseIf DoubleMass_SegmentPoints < 2 Then
-                Me.EntryError.SetError(Me.SegmentPointsEntry, "At least two points required per segment.")
+            ElseIf DoubleMass_SegmentPoints < 3 Then
+                Me.EntryError.SetError(Me.SegmentPointsEntry, "At least three points required per segment.")
                 Exit Sub
             End If
             If Me.ToleranceSpecificValue.Checked = True And Me.ToleranceLevelEntry.Text = "" Then
                 Me.EntryError.SetError(Me.ToleranceLevelEntry, "Required analysis information missing.")
+                Exit Sub
+            End If
+            If Me.ToleranceSpecificValue.Checked = True And Me.EntryError.GetError(Me.ToleranceLevelEntry) <> "" Then
                 Exit Sub
             End If
         End If
@@ -492,6 +496,9 @@ Public Class DoubleMass
         'the necessary number for the routine.  This information will be used in the "DoWork" 
         'loop to compute the results.
 
+        For Each NumberBox As TextBox In New TextBox() {Me.DataRowStart, Me.Station1Entry, Me.Station2Entry, Me.StartYearEntry, Me.StartMonthEntry, Me.EndYearEntry, Me.EndMonthEntry, Me.SegmentPointsEntry, Me.BreakpointYearEntry, Me.BreakpointMonthEntry}
+            If NumberBox.Enabled And Me.EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         Me.Run.Enabled = False
         ' The Run button was disabled on the line above and is re-enabled only in
         ' RunWorkerCompleted. Calling RunWorkerAsync again while the worker is busy would throw.
@@ -578,9 +585,16 @@ Public Class DoubleMass
         Dim StationCheck() As String
 
         'Defines the input filename that should be opened and read
-        Dim sr As New StreamReader(DoubleMass_Input)
+        Dim sr As StreamReader
+        Try
+            sr = New StreamReader(DoubleMass_Input)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
         Dim s As String
         Dim Diff As Double
+        Dim StepTolerance As Double
         Dim k As Integer
         Dim BreakpointCount As Integer
         Dim BreakpointTotal As Integer
@@ -600,7 +614,6 @@ Public Class DoubleMass
         Dim SST_x As Double
         Dim SST_y As Double
         Dim DP As Integer
-        Dim Ya As Double
         Dim variance As Double
         Dim Slope As Double
         Dim bmean As Double
@@ -617,6 +630,7 @@ Public Class DoubleMass
         'Comprises a series of statements that will attempt to read the data file and will
         'terminate and leave a warning message if there are issues with the format (e.g. 7 columns
         'instead of the required 8).
+        Try
         If DoubleMass_RowStart <> 1 Then
             ' This skips DataRowStart - 1 lines, so the line read next is row DataRowStart. Its
             ' tab-separated cells give the station names, and the data rows follow it. Station
@@ -627,7 +641,6 @@ Public Class DoubleMass
         End If
         s = sr.ReadLine
         StationCheck = s.Split(vbTab)
-        Try
             ' An out-of-range column number throws here and ends the run with the header message.
             DoubleMass_StationName1 = StationCheck(DoubleMass_Station1 - 1)
             DoubleMass_StationName2 = StationCheck(DoubleMass_Station2 - 1)
@@ -738,7 +751,7 @@ Public Class DoubleMass
 
                     ' p / TotalData is scaled to a percentage for the progress bar, whose range is
                     ' 0 to 100.
-                    count = CInt((p / TotalData) * 100) ' calculate percentage
+                    count = CInt(Math.Min(p / Math.Max(TotalData, 1), 1) * 100) ' calculate percentage
                     BackgroundRun.ReportProgress(count)
                 End If
 
@@ -870,10 +883,9 @@ Public Class DoubleMass
 
                     SS_xy = SST_xy - StationX_SumTotal * StationY_SumTotal / DP
                     SS_X = SST_x - (StationX_SumTotal ^ 2) / DP
-                    ' Ya is the mean of the cumulative Station 1 sums in the segment. After the
-                    ' square root on the next lines, variance holds their standard deviation,
-                    ' computed with DP - 1 in the divisor.
-                    Ya = StationX_SumTotal / DP
+                    ' After the square root on the next lines, variance holds the standard
+                    ' deviation of the cumulative Station 1 sums in the segment, computed with
+                    ' DP - 1 in the divisor.
                     ' variance  of the current/limited dataset'
                     variance = SS_X / (DP - 1)
                     variance = Math.Sqrt(variance)
@@ -892,14 +904,16 @@ Public Class DoubleMass
                     If (n - 1) >= (j + 1) Then
                         SlopeTraceR = bmean + Slope * StationX_CumSum(j + 1)
                         ' In prediction-interval mode the tolerance is recomputed at every step
-                        ' from the current segment as Ya + t * sd * sqrt(1 + 1/DP). This
-                        ' overwrites any value typed in the Specific Value box. t comes from
+                        ' from the current segment as t * sd * sqrt(1 + 1/DP). Otherwise the
+                        ' value typed in the Specific Value box is used. t comes from
                         ' GetTValue, called with DP - 1.
                         If DoubleMass_TolerancePrediction = 1 Then
                             ' loads the t-distribution value for prediction
                             t = GetTValue(DP - 1)
                             ' calculates the tolerance level for prediction
-                            DoubleMass_Tolerance = Ya + t * variance * Math.Sqrt(1 + 1 / DP)
+                            StepTolerance = t * variance * Math.Sqrt(1 + 1 / DP)
+                        Else
+                            StepTolerance = DoubleMass_Tolerance
                         End If
                         ' This is the gap between the next observed cumulative Station 2 sum and
                         ' the value the current segment's line predicts for it. The sign is
@@ -911,7 +925,7 @@ Public Class DoubleMass
                         ' A gap above the tolerance ends the segment at index j. Its last index,
                         ' its rounded slope and its slope standard error are stored at position
                         ' BreakpointCount, and the next point begins a new segment.
-                        If Diff > DoubleMass_Tolerance Then
+                        If Diff > StepTolerance Then
                             ReDim Preserve YearCheck(BreakpointCount)
                             YearCheck(BreakpointCount) = j
                             ReDim Preserve SlopeTraceL(BreakpointCount)
@@ -919,13 +933,14 @@ Public Class DoubleMass
                             ReDim Preserve SD_Break(BreakpointCount)
                             SD_Break(BreakpointCount) = Math.Round(SD_xy, 4)
                             BreakpointCount = BreakpointCount + 1
-                            ' When only one point would remain after this break, it is folded into
-                            ' the current segment instead of starting a segment of one point.
+                            ' When only one or two points would remain after this break, they are
+                            ' folded into the current segment instead of starting a segment too
+                            ' short to fit.
                             ' Setting i = 1 makes the final break print with "#" instead of "*".
                             ' The next pass then finds no further point and stores this extended
                             ' segment as the last entry.
-                            If n - 1 = j + 1 Then
-                                j = j + 1
+                            If n - 1 <= j + 2 Then
+                                j = n - 1
                                 i = 1
                             Else
                                 SegmentIdentifier = j + 1
@@ -1108,6 +1123,14 @@ Public Class DoubleMass
                     End Select
                 Next q
 
+                If k = 0 Or DateCheck < 2 Or DateCheck > n - 4 Then
+                    MsgBox("Unable to analyze the suspected breakpoint.  Make sure its date is within the analysis period, is not a missing value, and leaves at least three points on each side.", vbOKOnly + vbCritical, "ZALVEBEX Tools - Double Mass Analysis")
+                    sr.Close()
+                    FileClose(1)
+                    DoubleMass_Exception = 1
+                    Exit Sub
+                End If
+
                 ' Calculates the correlation coefficient (r)
                 For q = 0 To n - 1
                     ' StationX_CumSum(n - 1) is the total of all recorded values, so dividing it
@@ -1223,7 +1246,7 @@ Public Class DoubleMass
             ' This is the extra step that TotalData allows for, reported after the output has been
             ' written.
             p = p + 1
-            count = CInt((p / TotalData) * 100) ' calculate percentage
+            count = CInt(Math.Min(p / Math.Max(TotalData, 1), 1) * 100) ' calculate percentage
             BackgroundRun.ReportProgress(count)
             sr.Close()
             FileClose(1)
@@ -1242,6 +1265,9 @@ Public Class DoubleMass
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         'Determines if the operation was completed successfully or not
+        If e.Error IsNot Nothing Then
+            DoubleMass_Exception = 1
+        End If
         Select Case DoubleMass_Exception
             Case Is = 0
                 ' Only a successful run opens a chart. DoubleMassFigDisp is set to 1 when the
