@@ -21,6 +21,7 @@ Public Class DoubleMassFig
         'paint background...change to client rectangle, so that
         'whole form is covered
         e.Graphics.FillRectangle(m_pbrush, Me.ClientRectangle)
+        m_pbrush.Dispose()
     End Sub
 
     Private Sub DoubleMassFig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -53,6 +54,8 @@ Public Class DoubleMassFig
 
         'Create lists of doubles to store the X and Y values
         Dim LSSegment As New PointPairList, DMLineSegment As New PointPairList, SBSegment As New PointPairList
+
+        Try
 
         'Look for specific fields in the DMC output file
         SiteName = DoubleMass_Output_Reader.ReadLine
@@ -130,8 +133,10 @@ Public Class DoubleMassFig
 
         Loop
 
+        Finally
         'close the DMC Output file
         DoubleMass_Output_Reader.Close()
+        End Try
 
         ' Clearing first keeps curves from piling up if the plot is drawn again on the same pane.
         Dim DMFigPane As GraphPane = DoubleMassChart.GraphPane
@@ -259,28 +264,39 @@ Public Class DoubleMassFig
             ' The format follows the ending of the chosen name, not the selected filter index.
             ' Each branch renders a fresh image of the same size and resolution as the clipboard
             ' copy.
-            If SaveDialog.FileName.EndsWith("bmp") Then
-                DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Bmp)
+            If SaveDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
+                Using ChartImage As Image = DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    ChartImage.Save(FileName, ImageFormat.Bmp)
+                End Using
 
             End If
 
-            If SaveDialog.FileName.EndsWith("gif") Then
-                DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Gif)
+            If SaveDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
+                Using ChartImage As Image = DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    ChartImage.Save(FileName, ImageFormat.Gif)
+                End Using
             End If
 
-            If SaveDialog.FileName.EndsWith("jpg") Then
-                DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Jpeg)
+            If SaveDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
+                Using ChartImage As Image = DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    ChartImage.Save(FileName, ImageFormat.Jpeg)
+                End Using
             End If
 
-            If SaveDialog.FileName.EndsWith("png") Then
-                DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Png)
+            If SaveDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
+                Using ChartImage As Image = DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    ChartImage.Save(FileName, ImageFormat.Png)
+                End Using
             End If
 
-            If SaveDialog.FileName.EndsWith("tif") Then
-                DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Tiff)
+            If SaveDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
+                Using ChartImage As Image = DoubleMassChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    ChartImage.Save(FileName, ImageFormat.Tiff)
+                End Using
             End If
 
         End If
+        SaveDialog.Dispose()
 
     End Sub
 
