@@ -154,7 +154,7 @@ Partial Public Class EstimatePrecip
         If OutputFileLocation.Text <> "" Then
             ' Starts the dialog from the path chosen last time, but only while the box still shows
             ' a path.
-            SaveFileDialog.InitialDirectory = EstimatePrecip_Output
+            SaveFileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(EstimatePrecip_Output)
         End If
         If SaveFileDialog.ShowDialog() = DialogResult.OK Then
             EstimatePrecip_Output = SaveFileDialog.FileName
@@ -175,7 +175,8 @@ Partial Public Class EstimatePrecip
     ''' <summary>
     ''' Checks run in on-screen order and stop at the first gap, so only one error icon is set per
     ''' click. Most checks test only that text is present. Whether the numbers are valid or in range
-    ''' is left to the TextChanged handlers, and their error icons do not stop a run.
+    ''' is left to the TextChanged handlers, and a run does not start while one of their error icons
+    ''' is showing on an enabled date box.
     ''' </summary>
     Private Sub Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Run.Click
         If EstimatePrecip_AllPrecipInput = "" Then
@@ -231,6 +232,14 @@ Partial Public Class EstimatePrecip
                 Exit Sub
             End If
         End If
+        If EntryError.GetError(AdjStartYearEntry) <> "" Or EntryError.GetError(AdjEndYearEntry) <> "" Or EntryError.GetError(DerStartYearEntry) <> "" Or EntryError.GetError(DerEndYearEntry) <> "" Then
+            Exit Sub
+        End If
+        If InputFormat1.Checked = True Then
+            If EntryError.GetError(AdjStartMonthEntry) <> "" Or EntryError.GetError(AdjEndMonthEntry) <> "" Or EntryError.GetError(DerStartMonthEntry) <> "" Or EntryError.GetError(DerEndMonthEntry) <> "" Then
+                Exit Sub
+            End If
+        End If
         If EstimatePrecip_Output = "" Then
             EntryError.SetError(OutputFileLocation, "Output dataset missing.")
             Exit Sub
@@ -241,6 +250,9 @@ Partial Public Class EstimatePrecip
             EntryError.SetError(HeaderInfo, "Required output header information missing.")
             Exit Sub
         Else
+            For Each NumberBox As Control In New Control() {AllDataRowStart, ThresholdDataRowStart}
+                If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+            Next
             ' BackgroundWorker.RunWorkerAsync throws InvalidOperationException if the worker is
             ' already busy. Disabling Run keeps a second click from starting it again mid-run.
             Run.Enabled = False
