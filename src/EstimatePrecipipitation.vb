@@ -16,6 +16,7 @@ Partial Public Class EstimatePrecip
               Color.White, Color.LightSlateGray)
         ' paint background
         e.Graphics.FillRectangle(g, Me.ClientRectangle)
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -35,9 +36,9 @@ Partial Public Class EstimatePrecip
         Dim AllPrecipFileOpen As New OpenFileDialog
         AllPrecipFileOpen.Title = "Select the All Precipitation Data File"
         AllPrecipFileOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        ' The dialog only starts from the stored path once a file has already been chosen.
+        ' The dialog only starts from the stored file's folder once a file has already been chosen.
         If Not AllFileLocation.Text = "" Then
-            AllPrecipFileOpen.InitialDirectory = EstimatePrecip_AllPrecipInput
+            AllPrecipFileOpen.InitialDirectory = System.IO.Path.GetDirectoryName(EstimatePrecip_AllPrecipInput)
         End If
         ' Both the stored path and the text box change only on OK. Cancelling keeps the earlier
         ' choice.
@@ -81,7 +82,7 @@ Partial Public Class EstimatePrecip
         ThresholdPrecipFileOpen.Title = "Select the Threshold Precipitation Data File"
         ThresholdPrecipFileOpen.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If Not ThresholdFileLocation.Text = "" Then
-            ThresholdPrecipFileOpen.InitialDirectory = EstimatePrecip_ThresholdPrecipInput
+            ThresholdPrecipFileOpen.InitialDirectory = System.IO.Path.GetDirectoryName(EstimatePrecip_ThresholdPrecipInput)
         End If
         If ThresholdPrecipFileOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then
             EstimatePrecip_ThresholdPrecipInput = ThresholdPrecipFileOpen.FileName
