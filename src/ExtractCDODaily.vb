@@ -20,8 +20,8 @@ Public Class ExtractCDODaily
     Private Sub ExtractCDODaily_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Set up the file dialog degree c and degree f option labels
-        OutputDegC.Text = Chr(176) & "C"
-        OutputDegF.Text = Chr(176) & "F"
+        OutputDegC.Text = ChrW(176) & "C"
+        OutputDegF.Text = ChrW(176) & "F"
 
         'Set the help file
         Me.SyriZaHelp.HelpNamespace = SyriZaUG
@@ -40,7 +40,7 @@ Public Class ExtractCDODaily
         OpenDataFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         'Set the initial directory to the last location opened
         If InputFileLocation.Text <> "" Then
-            OpenDataFileDialog.InitialDirectory = ExtractCDODaily_ModernInput
+            OpenDataFileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractCDODaily_ModernInput)
         End If
 
         'Show the OpenDataFileDialog and set the name of the textbox to the result
@@ -84,7 +84,7 @@ Public Class ExtractCDODaily
         SaveDataFileDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         'Set the initial directory to the last location opened
         If OutputFileLocation.Text <> "" Then
-            SaveDataFileDialog.InitialDirectory = ExtractCDODaily_ModernOutput
+            SaveDataFileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractCDODaily_ModernOutput)
         End If
 
         'Show the OpenDataFileDialog and set the name of the textbox to the result
@@ -119,7 +119,7 @@ Public Class ExtractCDODaily
             Exit Sub
         End If
 
-        If DataRowStart.Text = "" Then
+        If DataRowStart.Text = "" Or Not IsNumeric(DataRowStart.Text) Then
             EntryError.SetError(DataRowStart, _
                 "Required input data information missing.")
             Exit Sub
@@ -224,7 +224,12 @@ Public Class ExtractCDODaily
             TempMin(i) = -99.0
             Precip(i) = -99.0
         Next
-        DataInput = New StreamReader(ExtractCDODaily_ModernInput)
+        Try
+            DataInput = New StreamReader(ExtractCDODaily_ModernInput)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
 
         'Initialize variables
         Counter = 0
@@ -514,6 +519,9 @@ Public Class ExtractCDODaily
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         'Set status label and reset for next run
+        If e.Error IsNot Nothing Then
+            ExtractCDODaily_Exception = 1
+        End If
         Select Case ExtractCDODaily_Exception
             Case 0 'Succesful run
                 Status_Label.Text = "Status:  Run Completed Successfully"
