@@ -20,12 +20,13 @@ Public Class ExtractGHCNDaily
         ' The diagonal gradient shows through the group boxes and labels whose BackColor is
         ' Transparent.
         e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
     Private Sub ExtractGHCNDaily_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The degree sign is added in code with Chr(176) rather than in the designer text.
-        OutputDegC.Text = Chr(176) & "C"
-        OutputDegF.Text = Chr(176) & "F"
+        ' The degree sign is added in code with ChrW(176) rather than in the designer text.
+        OutputDegC.Text = ChrW(176) & "C"
+        OutputDegF.Text = ChrW(176) & "F"
         SyriZaHelp.HelpNamespace = SyriZaUG
     End Sub
 
@@ -35,7 +36,7 @@ Public Class ExtractGHCNDaily
         Dim dlg As New OpenFileDialog()
         dlg.Title = "Select Input File"
         dlg.Filter = "Daily Files (*.dly)|*.dly|Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not InputFileLocation.Text = "" Then dlg.InitialDirectory = ExtractGHCNDaily_Input
+        If Not InputFileLocation.Text = "" Then dlg.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractGHCNDaily_Input)
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ExtractGHCNDaily_Input = dlg.FileName
             InputFileLocation.Text = ExtractGHCNDaily_Input
@@ -47,8 +48,8 @@ Public Class ExtractGHCNDaily
         EntryError.SetError(DataRowStart, "")
         If Not DataRowStart.Text = "" Then
             Try
-                ' If parsing fails, ExtractGHCNDaily_RowStart keeps its last valid value. Run only
-                ' checks that the box is not empty.
+                ' If parsing fails, ExtractGHCNDaily_RowStart keeps its last valid value. Run does
+                ' not start while this error is shown.
                 ExtractGHCNDaily_RowStart = CType(DataRowStart.Text, Integer)
             Catch ex As Exception
                 EntryError.SetError(DataRowStart, "Numerical values are the only valid characters.")
@@ -61,7 +62,7 @@ Public Class ExtractGHCNDaily
         Dim dlg As New SaveFileDialog()
         dlg.Title = "Select Location and Enter Name for Output File"
         dlg.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If Not OutputFileLocation.Text = "" Then dlg.InitialDirectory = ExtractGHCNDaily_Output
+        If Not OutputFileLocation.Text = "" Then dlg.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractGHCNDaily_Output)
         If dlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ExtractGHCNDaily_Output = dlg.FileName
             OutputFileLocation.Text = ExtractGHCNDaily_Output
@@ -79,6 +80,8 @@ Public Class ExtractGHCNDaily
             EntryError.SetError(InputFileLocation, "Input dataset missing.")
         ElseIf (DataRowStart.Text = "") Then
             EntryError.SetError(DataRowStart, "Required input data information missing.")
+        ElseIf EntryError.GetError(DataRowStart) <> "" Then
+            EntryError.SetError(DataRowStart, "Numerical values are the only valid characters.")
         ElseIf ExtractGHCNDaily_Output = "" Then
             EntryError.SetError(OutputFileLocation, "Output dataset missing.")
         ElseIf ExtractGHCNDaily_Input = ExtractGHCNDaily_Output Then
@@ -134,7 +137,12 @@ Public Class ExtractGHCNDaily
             MinT(Idx) = -99 : MaxT(Idx) = -99 : Precip(Idx) = -99 : SnowFall(Idx) = -99 : SnowDepth(Idx) = -99
         Next Idx
         'Open input file
-        DataStream = New StreamReader(ExtractGHCNDaily_Input)
+        Try
+            DataStream = New StreamReader(ExtractGHCNDaily_Input)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
         Count = 0 : LineCount = 0
         ' The first pass only counts lines, to give a denominator for the progress percentage.
         Do Until DataStream.Peek() = -1
@@ -287,10 +295,9 @@ Public Class ExtractGHCNDaily
                             Select Case CType(LineSplit(STBIdx) & LineSplit(STBIdx + 1) & LineSplit(STBIdx + 2) & LineSplit(STBIdx + 3) & LineSplit(STBIdx + 4), Double)
                                 Case -9999 : SnowFall(Idx) = -99
                                 Case Else
-                                    ' Snowfall and snow depth use exactly the same scaling and
-                                    ' unit choice as precipitation.
+                                    ' Snowfall and snow depth are stored in whole mm, so no tenths
+                                    ' scaling applies; the unit choice is as for precipitation.
                                     MinMaxT = CType(LineSplit(STBIdx) & LineSplit(STBIdx + 1) & LineSplit(STBIdx + 2) & LineSplit(STBIdx + 3) & LineSplit(STBIdx + 4), Double)
-                                    MinMaxT = MinMaxT / 10
                                     If ExtractGHCNDaily_PrecipUnits = 1 Then MinMaxT = MinMaxT / 25.4
                                     If ExtractGHCNDaily_PrecipUnits = 2 Then MinMaxT = MinMaxT / 10
                                     SnowFall(Idx) = MinMaxT
@@ -304,7 +311,6 @@ Public Class ExtractGHCNDaily
                                 Case -9999 : SnowDepth(Idx) = -99
                                 Case Else
                                     MinMaxT = CType(LineSplit(STBIdx) & LineSplit(STBIdx + 1) & LineSplit(STBIdx + 2) & LineSplit(STBIdx + 3) & LineSplit(STBIdx + 4), Double)
-                                    MinMaxT = MinMaxT / 10
                                     If ExtractGHCNDaily_PrecipUnits = 1 Then MinMaxT = MinMaxT / 25.4
                                     If ExtractGHCNDaily_PrecipUnits = 2 Then MinMaxT = MinMaxT / 10
                                     SnowDepth(Idx) = MinMaxT
@@ -395,6 +401,7 @@ Public Class ExtractGHCNDaily
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExtractGHCNDaily_Exception = 1
         Select Case ExtractGHCNDaily_Exception
             Case 0 : Status_Label.Text = "Status:  Run Completed Successfully"
             Case 1 : Status_Label.Text = "Status:  Run Failed"
