@@ -21,12 +21,13 @@ Public Class ExtractGHCNMonthly
         ' The gradient runs from the top-left corner to the bottom-right corner and is repainted
         ' on every paint.
         e.Graphics.FillRectangle(rectangleBrush, Me.ClientRectangle)
+        rectangleBrush.Dispose()
 
     End Sub
 
     Private Sub ExtractGHCNMonthly_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Output1.Text = Microsoft.VisualBasic.Chr(176) + "C"
-        Output2.Text = Microsoft.VisualBasic.Chr(176) + "F"
+        Output1.Text = Microsoft.VisualBasic.ChrW(176) + "C"
+        Output2.Text = Microsoft.VisualBasic.ChrW(176) + "F"
 
         SyriZaHelp.HelpNamespace = SyriZaUG
     End Sub
@@ -40,7 +41,7 @@ Public Class ExtractGHCNMonthly
         FileOpenDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If InputFileLocation.Text <> "" Then
-            FileOpenDialog1.InitialDirectory = ExtractGHCNMonthly_Input
+            FileOpenDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractGHCNMonthly_Input)
         End If
 
         If FileOpenDialog1.ShowDialog() = DialogResult.OK Then
@@ -80,8 +81,9 @@ Public Class ExtractGHCNMonthly
 
     Private Sub TempInput_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempInput.CheckedChanged
         If TempInput.Checked = True Then
-            Output1.Text = Microsoft.VisualBasic.Chr(176) + "C"
-            Output2.Text = Microsoft.VisualBasic.Chr(176) + "F"
+            Output1.Text = Microsoft.VisualBasic.ChrW(176) + "C"
+            Output2.Text = Microsoft.VisualBasic.ChrW(176) + "F"
+            If Output3.Checked = True Then Output1.Checked = True
             Output3.Text = ""
             Output3.Enabled = False
         End If
@@ -105,7 +107,7 @@ Public Class ExtractGHCNMonthly
         FileSaveDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If OutputFileLocation.Text <> "" Then
-            FileSaveDialog1.InitialDirectory = ExtractGHCNMonthly_Output
+            FileSaveDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractGHCNMonthly_Output)
         End If
 
         If FileSaveDialog1.ShowDialog() = DialogResult.OK Then
@@ -154,6 +156,9 @@ Public Class ExtractGHCNMonthly
         End If
 
 
+        For Each NumberBox As Control In New Control() {DataRowStart, StationNumber}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' Disabled while the worker runs, because RunWorkerAsync throws if the worker is already
         ' busy. It is re-enabled in RunWorkerCompleted.
         Run.Enabled = False
@@ -212,6 +217,7 @@ Public Class ExtractGHCNMonthly
         SuccessCount = 0
         StationCount = 0
         'Loop through the records till there are no more
+        Try
         Do While FileRead.Peek <> -1
             'Read a whole record
             SearchText = FileRead.ReadLine
@@ -227,6 +233,11 @@ Public Class ExtractGHCNMonthly
                 StationCount = StationCount + 1
             End If
         Loop
+        Catch
+            FileRead.Close()
+            FileClose(1)
+            Throw
+        End Try
         If TotLoops = 0 Then
             MsgBox("Unable to locate station number.  Recheck the station number.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Extract GHCN Monthly Station Data")
             FileRead.Close()
@@ -425,6 +436,7 @@ Public Class ExtractGHCNMonthly
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then ExtractGHCNMonthly_Exception = 1
         Select Case ExtractGHCNMonthly_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
