@@ -30,8 +30,9 @@ Public Class ExtractIGRA
     ''' </summary>
     Protected Overloads Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim MyBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(MyBrush, Me.ClientRectangle)
+        Using MyBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(MyBrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub ExtractIGRA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -49,7 +50,7 @@ Public Class ExtractIGRA
         OpenInput.Title = "Select Input File"
         OpenInput.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFileLocation.Text <> "" Then
-            OpenInput.InitialDirectory = ExtractIGRA_Input
+            OpenInput.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractIGRA_Input)
         End If
 
         If OpenInput.ShowDialog() = DialogResult.OK Then
@@ -183,7 +184,7 @@ Public Class ExtractIGRA
         SaveOutput.Title = "Select Location and Enter Name for Output File"
         SaveOutput.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFileLocation.Text <> "" Then
-            SaveOutput.InitialDirectory = ExtractIGRA_Output
+            SaveOutput.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractIGRA_Output)
         End If
 
         If SaveOutput.ShowDialog() = DialogResult.OK Then
@@ -208,6 +209,10 @@ Public Class ExtractIGRA
 
         If DataRowStart.Text = "" Then
             EntryError.SetError(DataRowStart, "Required input data information missing.")
+            Exit Sub
+        End If
+
+        If EntryError.GetError(DataRowStart) <> "" Then
             Exit Sub
         End If
 
@@ -281,6 +286,7 @@ Public Class ExtractIGRA
         ' The output file is opened and truncated before the input is opened. That is why the Run
         ' check refuses an output path equal to the input path.
         FileOpen(1, ExtractIGRA_Output, OpenMode.Output)
+        Try
         PrintLine(1, ExtractIGRA_Header)
         PrintLine(1, "")
         ' The column names here and the values written per sounding below must stay in the same
@@ -341,6 +347,13 @@ Public Class ExtractIGRA
             Next
             totalcnt = totalcnt - (ExtractIGRA_RowStart - 1)
         End If
+        Catch
+            FileClose(1)
+            If ReadStringFormat IsNot Nothing Then
+                ReadStringFormat.Close()
+            End If
+            Throw
+        End Try
 
         Try
             Do While ReadStringFormat.Peek <> -1
@@ -493,8 +506,8 @@ Public Class ExtractIGRA
             End If
             FileClose(1)
             ReadStringFormat.Close()
-            ' Exceptions inside the Try are caught here, so the completion handler depends on this
-            ' flag and not on e.Error. Rows written before the failure stay in the output file.
+            ' Exceptions inside the Try are caught here, so the completion handler checks this
+            ' flag as well as e.Error. Rows written before the failure stay in the output file.
             ExtractIGRA_Exception = 1
             Exit Sub
         End Try
@@ -512,6 +525,9 @@ Public Class ExtractIGRA
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            ExtractIGRA_Exception = 1
+        End If
         Select Case ExtractIGRA_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
