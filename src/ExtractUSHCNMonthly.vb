@@ -23,13 +23,14 @@ Public Class ExtractUSHCNMonthly
             New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
             Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(oBrush, Me.ClientRectangle)
+        oBrush.Dispose()
     End Sub
 
     '----------------------------------------------------------------------------------------------------------------------------------------------------    
 
     Private Sub ExtractUSHCNMonthly_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Output1.Text = Chr(176) & "C"
-        Output2.Text = Chr(176) & "F"
+        Output1.Text = ChrW(176) & "C"
+        Output2.Text = ChrW(176) & "F"
         SyriZaHelp.HelpNamespace = SyriZaUG
     End Sub
 
@@ -45,7 +46,7 @@ Public Class ExtractUSHCNMonthly
         ExtractUSHCNYearlySel_Input.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not InputFileLocation.Text = "" Then
-            ExtractUSHCNYearlySel_Input.InitialDirectory = ExtractUSHCNMonthly_Input
+            ExtractUSHCNYearlySel_Input.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractUSHCNMonthly_Input)
         End If
 
         If ExtractUSHCNYearlySel_Input.ShowDialog = Windows.Forms.DialogResult.OK Then : _
@@ -79,8 +80,9 @@ Public Class ExtractUSHCNMonthly
     End Sub
 
     Private Sub TempInput_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempInput.CheckedChanged
-        If TempInput.Checked Then : Output1.Text = Chr(176) & "C" : Output2.Text = Chr(176) & "F"
+        If TempInput.Checked Then : Output1.Text = ChrW(176) & "C" : Output2.Text = ChrW(176) & "F"
             Output3.Text = "" : Output3.Enabled = False
+            If Output3.Checked Then Output1.Checked = True : Output3.Checked = False
         End If
     End Sub
 
@@ -99,7 +101,7 @@ Public Class ExtractUSHCNMonthly
         ExtractUSHCNYearlySel_Output.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If Not OutputFileLocation.Text = "" Then
-            ExtractUSHCNYearlySel_Output.InitialDirectory = ExtractUSHCNMonthly_Output
+            ExtractUSHCNYearlySel_Output.InitialDirectory = System.IO.Path.GetDirectoryName(ExtractUSHCNMonthly_Output)
         End If
 
         If ExtractUSHCNYearlySel_Output.ShowDialog = Windows.Forms.DialogResult.OK Then : _
@@ -126,6 +128,10 @@ Public Class ExtractUSHCNMonthly
 
         If DataRowStart.Text = "" Then
             EntryError.SetError(DataRowStart, "Required input data information missing.") : Exit Sub
+        End If
+
+        If Not EntryError.GetError(DataRowStart) = "" Then
+            Exit Sub
         End If
 
         If ExtractUSHCNMonthly_Output = "" Then
@@ -172,6 +178,8 @@ Public Class ExtractUSHCNMonthly
     Private Sub BackgroundRun_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundRun.DoWork
 
         'This part of the subroutine connects the program to the input and output files and establishes an output file name
+        Dim inputDataset As StreamReader
+        inputDataset = New StreamReader(ExtractUSHCNMonthly_Input)
         FileOpen(1, ExtractUSHCNMonthly_Output, OpenMode.Output)
 
         ' The output begins with the user header, then a blank line, then the tab-separated column
@@ -187,9 +195,6 @@ Public Class ExtractUSHCNMonthly
                 PrintLine(1, "Year" & Chr(9) & "Month" & Chr(9) & "Precip")
 
         End Select
-
-        Dim inputDataset As StreamReader
-        inputDataset = New StreamReader(ExtractUSHCNMonthly_Input)
 
         Dim ADataLine As String
         Dim input As Double
@@ -386,6 +391,10 @@ Public Class ExtractUSHCNMonthly
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+
+        If e.Error IsNot Nothing Then
+            ExtractUSHCNMonthly_Exception = 1
+        End If
 
         Select Case ExtractUSHCNMonthly_Exception
 
