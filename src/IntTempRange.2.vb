@@ -16,16 +16,17 @@ Partial Public Class IntTempRange
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim lgBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(lgBrush, ClientRectangle)
+        Using lgBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(lgBrush, ClientRectangle)
+        End Using
     End Sub
 
     Private Sub IntTempRange_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Chr(176) gives the degree sign, so the unit buttons read as degrees C and F.
-        HistoricalDegC.Text = Chr(176) & "C"
-        HistoricalDegF.Text = Chr(176) & "F"
-        ModernDegC.Text = Chr(176) & "C"
-        ModernDegF.Text = Chr(176) & "F"
+        ' ChrW(176) gives the degree sign, so the unit buttons read as degrees C and F.
+        HistoricalDegC.Text = ChrW(176) & "C"
+        HistoricalDegF.Text = ChrW(176) & "F"
+        ModernDegC.Text = ChrW(176) & "C"
+        ModernDegF.Text = ChrW(176) & "F"
         ' Setting the index raises SelectedIndexChanged. Index 2 is not a sunrise/sunset choice in
         ' either list, so the sunrise/sunset controls start disabled.
         Time1.SelectedIndex = 2
@@ -43,7 +44,7 @@ Partial Public Class IntTempRange
         With OpenFileDialog
             .Title = "Select Historical Temperature File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            If HistoricalFileLocation.Text <> "" Then .InitialDirectory = IntTempRange_HistoricalInput
+            If HistoricalFileLocation.Text <> "" Then .InitialDirectory = System.IO.Path.GetDirectoryName(IntTempRange_HistoricalInput)
             If .ShowDialog() = DialogResult.OK Then
                 ' Only an OK result replaces the path; cancelling keeps the earlier choice.
                 IntTempRange_HistoricalInput = OpenFileDialog.FileName 'Variable to pass to background process
@@ -106,7 +107,7 @@ Partial Public Class IntTempRange
         With OpenFileDialog
             .Title = "Select Modern Temperature File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            If ModernFileLocation.Text <> "" Then .InitialDirectory = IntTempRange_ModernInput
+            If ModernFileLocation.Text <> "" Then .InitialDirectory = System.IO.Path.GetDirectoryName(IntTempRange_ModernInput)
             If .ShowDialog() = DialogResult.OK Then
                 IntTempRange_ModernInput = OpenFileDialog.FileName 'Variable to pass to background process
                 ModernFileLocation.Text = IntTempRange_ModernInput
@@ -192,7 +193,7 @@ Partial Public Class IntTempRange
         With OpenFileDialog
             .Title = "Select Sunrise/Sunset File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            If SunriseSunsetFileLocation.Text <> "" Then .InitialDirectory = IntTempRange_SunriseSunsetInput
+            If SunriseSunsetFileLocation.Text <> "" Then .InitialDirectory = System.IO.Path.GetDirectoryName(IntTempRange_SunriseSunsetInput)
             If .ShowDialog() = DialogResult.OK Then
                 IntTempRange_SunriseSunsetInput = OpenFileDialog.FileName 'Variable to pass to background process
                 SunriseSunsetFileLocation.Text = IntTempRange_SunriseSunsetInput
@@ -220,7 +221,7 @@ Partial Public Class IntTempRange
         With SaveFileDialog
             .Title = "Select Location and Enter Name for Output File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            If OutputFileLocation.Text <> "" Then .InitialDirectory = IntTempRange_Output
+            If OutputFileLocation.Text <> "" Then .InitialDirectory = System.IO.Path.GetDirectoryName(IntTempRange_Output)
             If .ShowDialog() = DialogResult.OK Then
                 IntTempRange_Output = SaveFileDialog.FileName 'Pass output variable to background process
                 OutputFileLocation.Text = IntTempRange_Output
@@ -265,6 +266,8 @@ Partial Public Class IntTempRange
             EntryError.SetError(TopHourCorrection, "Required top of the hour correction information missing.")
         ElseIf SolarTimeCorrection.Text = "" Then
             EntryError.SetError(SolarTimeCorrection, "Required solar time correction information missing.")
+        ElseIf EntryError.GetError(HistDataRowStart) <> "" Or EntryError.GetError(Column1) <> "" Or EntryError.GetError(Column2) <> "" Or EntryError.GetError(ModDataRowStart) <> "" Or EntryError.GetError(TopHourCorrection) <> "" Or EntryError.GetError(SolarTimeCorrection) <> "" Then
+            ' A numeric entry that failed to parse keeps its error icon, and nothing starts.
         Else
             ' Sunrise/sunset inputs are required only when either list selects that option. Exit
             ' Sub is needed because these checks sit outside the ElseIf chain that guards the
@@ -275,6 +278,8 @@ Partial Public Class IntTempRange
                     Exit Sub
                 ElseIf SunriseSunsetDataStart.Text = "" Then
                     EntryError.SetError(SunriseSunsetDataStart, "Required sunrise/sunset data information missing.")
+                    Exit Sub
+                ElseIf EntryError.GetError(SunriseSunsetDataStart) <> "" Then
                     Exit Sub
                 End If
             End If
