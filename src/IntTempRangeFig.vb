@@ -31,6 +31,7 @@ Public Class IntTempRangeFig
             New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
             White, LightSlateGray)
         e.Graphics.FillRectangle(bckgrnd_brs, Me.ClientRectangle)
+        bckgrnd_brs.Dispose()
     End Sub
 
     '*****************************************************************************************
@@ -332,10 +333,10 @@ Public Class IntTempRangeFig
         ' If neither flag is 1, the axis title keeps its previous text. If both are 1, the °C
         ' label wins because it is set last.
         If IntTempRange_HistoricalDegF = 1 Then
-            myPane.YAxis.Title.Text = "Temperature Range (" + Chr(176) + "F)"
+            myPane.YAxis.Title.Text = "Temperature Range (" + ChrW(176) + "F)"
         End If
         If IntTempRange_HistoricalDegC = 1 Then
-            myPane.YAxis.Title.Text = "Temperature Range (" + Chr(176) + "C)"
+            myPane.YAxis.Title.Text = "Temperature Range (" + ChrW(176) + "C)"
         End If
         myPane.YAxis.Title.FontSpec.Size = 14
         myPane.YAxis.Title.FontSpec.IsBold = True
@@ -442,22 +443,32 @@ Public Class IntTempRangeFig
         If file_dialog.ShowDialog() = DialogResult.OK Then
 
             file_name = file_dialog.FileName
-            ' Extension matching is case-sensitive. A name ending in ".PNG", or in any extension
-            ' outside the filter, matches no branch and no file is written.
-            If file_dialog.FileName.EndsWith("bmp") Then
-                RangeChart.MasterPane.GetImage(2307, 1500, 288, False).Save(file_name, System.Drawing.Imaging.ImageFormat.Bmp)
+            ' Extension matching ignores case. A name ending in any extension outside the filter
+            ' matches no branch and no file is written.
+            If file_dialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
+                Using chart_image As Image = RangeChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    chart_image.Save(file_name, System.Drawing.Imaging.ImageFormat.Bmp)
+                End Using
             End If
-            If file_dialog.FileName.EndsWith("gif") Then
-                RangeChart.MasterPane.GetImage(2307, 1500, 288, False).Save(file_name, System.Drawing.Imaging.ImageFormat.Gif)
+            If file_dialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
+                Using chart_image As Image = RangeChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    chart_image.Save(file_name, System.Drawing.Imaging.ImageFormat.Gif)
+                End Using
             End If
-            If file_dialog.FileName.EndsWith("jpg") Then
-                RangeChart.MasterPane.GetImage(2307, 1500, 288, False).Save(file_name, System.Drawing.Imaging.ImageFormat.Jpeg)
+            If file_dialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
+                Using chart_image As Image = RangeChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    chart_image.Save(file_name, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
             End If
-            If file_dialog.FileName.EndsWith("png") Then
-                RangeChart.MasterPane.GetImage(2307, 1500, 288, False).Save(file_name, System.Drawing.Imaging.ImageFormat.Png)
+            If file_dialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
+                Using chart_image As Image = RangeChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    chart_image.Save(file_name, System.Drawing.Imaging.ImageFormat.Png)
+                End Using
             End If
-            If file_dialog.FileName.EndsWith("tif") Then
-                RangeChart.MasterPane.GetImage(2307, 1500, 288, False).Save(file_name, System.Drawing.Imaging.ImageFormat.Tiff)
+            If file_dialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
+                Using chart_image As Image = RangeChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    chart_image.Save(file_name, System.Drawing.Imaging.ImageFormat.Tiff)
+                End Using
             End If
 
         End If
