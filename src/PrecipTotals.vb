@@ -45,6 +45,7 @@ Public Class PrecipTotals
             Color.White, Color.LightSlateGray)
 
         e.Graphics.FillRectangle(linGBrush, Me.ClientRectangle)
+        linGBrush.Dispose()
 
     End Sub
 
@@ -60,7 +61,7 @@ Public Class PrecipTotals
         ofd.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If InputFileLocation.Text <> "" Then
-            ofd.InitialDirectory = PrecipTotals_Input
+            ofd.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipTotals_Input)
         End If
 
         If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -461,7 +462,7 @@ Public Class PrecipTotals
         sfd.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If OutputFileLocation.Text <> "" Then
-            sfd.InitialDirectory = PrecipTotals_Output
+            sfd.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipTotals_Output)
         End If
 
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -495,18 +496,27 @@ Public Class PrecipTotals
             Me.EntryError.SetError(DataRowStart, "Required input data information missing.")
             Exit Sub
         End If
+        If Me.EntryError.GetError(DataRowStart) <> "" Then Exit Sub
 
         If PrecipColumn.Text = "" Then
             Me.EntryError.SetError(PrecipColumn, "Required input data information missing.")
             Exit Sub
         End If
+        If Me.EntryError.GetError(PrecipColumn) <> "" Then Exit Sub
 
         If ErrorBars.Checked = True Then
             If ErrorColumn.Text = "" Then
                 Me.EntryError.SetError(ErrorColumn, "Required input data information missing.")
                 Exit Sub
             End If
+            If Me.EntryError.GetError(ErrorColumn) <> "" Then Exit Sub
         End If
+
+        If ComputeMonth.Checked = False And ComputeRange.Checked = False Then
+            Me.EntryError.SetError(ComputeRange, "Required computation type not selected.")
+            Exit Sub
+        End If
+        Me.EntryError.SetError(ComputeRange, "")
 
         If ComputeMonth.Checked = True Then
 
@@ -552,6 +562,7 @@ Public Class PrecipTotals
             Me.EntryError.SetError(PrecipCount, "Required precipitation amount data missing.")
             Exit Sub
         End If
+        If Me.EntryError.GetError(PrecipCount) <> "" Then Exit Sub
 
         If PrecipTotals_Output = "" Then
             Me.EntryError.SetError(OutputFileLocation, "Output dataset missing.")
@@ -572,6 +583,7 @@ Public Class PrecipTotals
         ' RunWorkerAsync throws while the worker is busy, so Run stays disabled until
         ' RunWorkerCompleted.
         Run.Enabled = False
+        Me.Enabled = False
         Status_Label.Text = "Status:  Running..."
 
         ' This is reset so RunWorkerCompleted reports this run; DoWork sets it to 1 when reading
@@ -642,6 +654,7 @@ Public Class PrecipTotals
         ' Output mode creates or truncates the file at once, so a failed run leaves the header and
         ' any rows written before the error.
         FileOpen(1, PrecipTotals_Output, OpenMode.Output)
+        Try
 
         PrintLine(1, PrecipTotals_Header)
         PrintLine(1, "")
@@ -798,7 +811,7 @@ Public Class PrecipTotals
                 Exit Sub
             End Try
 
-            If PrecipTotals_Month(r - 1) = 1 Then
+            If r > 0 AndAlso PrecipTotals_Month(r - 1) = 1 Then
                 PrecipMonthly = Math.Round(PrecipMonthly, 2)
                 ' Print, not PrintLine, so the file ends without a line break after the last
                 ' month.
@@ -1212,6 +1225,11 @@ Public Class PrecipTotals
             End If
 
         End If
+        Catch
+            FileClose(1)
+            If sr IsNot Nothing Then sr.Close()
+            Throw
+        End Try
         FileClose(1)
         sr.Close()
 
@@ -1225,6 +1243,7 @@ Public Class PrecipTotals
     ''' This runs on the UI thread once DoWork returns, including after a caught read failure.
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then PrecipTotals_Exception = 1
         Select Case PrecipTotals_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
@@ -1232,6 +1251,7 @@ Public Class PrecipTotals
                 Status_Label.Text = "Status:  Run Failed"
         End Select
         Run.Enabled = True
+        Me.Enabled = True
         ' The bar is cleared for the next run.
         ProgressBar.Value = 0
     End Sub
