@@ -20,8 +20,9 @@ Public Class PrecipUnits
         MyBase.OnPaint(e)
         ' After the base paint, the whole client area is filled with a diagonal gradient from
         ' top-left to bottom-right.
-        Dim gp As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(gp, ClientRectangle)
+        Using gp As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(gp, ClientRectangle)
+        End Using
     End Sub
 
     Private Sub PrecipUnits_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -34,7 +35,7 @@ Public Class PrecipUnits
         Dim OpenFileDialog1 As New OpenFileDialog
         OpenFileDialog1.Title = "Select Precipitation Input File"
         OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFileLocation.Text <> "" Then OpenFileDialog1.InitialDirectory = PrecipUnits_Input
+        If InputFileLocation.Text <> "" Then OpenFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipUnits_Input)
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             PrecipUnits_Input = OpenFileDialog1.FileName
             InputFileLocation.Text = PrecipUnits_Input
@@ -109,7 +110,7 @@ Public Class PrecipUnits
         Dim SaveFileDialog1 As New SaveFileDialog
         SaveFileDialog1.Title = "Select Location and Enter Name for Output File"
         SaveFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFileLocation.Text <> "" Then SaveFileDialog1.InitialDirectory = PrecipUnits_Output
+        If OutputFileLocation.Text <> "" Then SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipUnits_Output)
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             PrecipUnits_Output = SaveFileDialog1.FileName
             OutputFileLocation.Text = PrecipUnits_Output
@@ -145,6 +146,8 @@ Public Class PrecipUnits
         ElseIf DataColumn.Text = "" Then
             EntryError.SetError(DataColumn, "Required input data information missing.")
             Exit Sub
+        ElseIf EntryError.GetError(DataRowStart) <> "" Or EntryError.GetError(DataColumn) <> "" Then
+            Exit Sub
         End If
         If ErrorBars.Checked = True Then
             If ErrorColumn.Text = "" Then
@@ -168,6 +171,9 @@ Public Class PrecipUnits
             Exit Sub
         End If
 
+        For Each NumberBox As Control In New Control() {ErrorColumn}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' Run stays disabled until RunWorkerCompleted. Calling RunWorkerAsync while the worker is
         ' busy throws.
         Run.Enabled = False
@@ -227,7 +233,7 @@ Public Class PrecipUnits
 
     Private Sub BackgroundRun_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundRun.DoWork
         ' This creates or overwrites the output file. File number 1 is used by every PrintLine
-        ' below and is released by FileClose(1) on both exit paths inside the Try.
+        ' below and is released by FileClose(1) on every exit path.
         FileOpen(1, PrecipUnits_Output, OpenMode.Output)
 
         'Write header file information with specified configurations.
@@ -265,7 +271,13 @@ Public Class PrecipUnits
         Dim Str() As String
         Dim Precip As Double
 
-        Dim FileReader As New System.IO.StreamReader(PrecipUnits_Input)
+        Dim FileReader As System.IO.StreamReader = Nothing
+        Try
+            FileReader = New System.IO.StreamReader(PrecipUnits_Input)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
         'Count number of lines in file, reset point to first line.
         Do While FileReader.Peek <> -1
             Str1 = FileReader.ReadLine
@@ -433,8 +445,9 @@ Public Class PrecipUnits
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
-        ' The flag is set by DoWork on failure and reset to 0 before each run, so it reflects only
-        ' the latest run.
+        ' The flag is set on failure, by DoWork or here when DoWork threw, and reset to 0 before
+        ' each run, so it reflects only the latest run.
+        If e.Error IsNot Nothing Then PrecipUnits_Exception = 1
         Select Case PrecipUnits_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
