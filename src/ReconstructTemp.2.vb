@@ -14,8 +14,9 @@ Partial Public Class ReconstructTemp
         With Me
             ' The gradient runs from the top-left to the bottom-right corner of the client area,
             ' so it is recalculated from the current size on every repaint.
-            Dim myBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(.ClientSize.Width, .ClientSize.Height), Color.White, Color.LightSlateGray)
-            e.Graphics.FillRectangle(myBrush, .ClientRectangle)
+            Using myBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(.ClientSize.Width, .ClientSize.Height), Color.White, Color.LightSlateGray)
+                e.Graphics.FillRectangle(myBrush, .ClientRectangle)
+            End Using
         End With
     End Sub
 
@@ -44,7 +45,7 @@ Partial Public Class ReconstructTemp
             If Not ReconstructionFileLocation.Text = "" Then
                 ' The stored value is the full file path from the last OK, not only its folder. It
                 ' is reused only while the text box still holds something.
-                .InitialDirectory = ReconstructTemp_ReconstructionInput 'If there is a file location in the text box than it will be the initial directory
+                .InitialDirectory = Path.GetDirectoryName(ReconstructTemp_ReconstructionInput) 'If there is a file location in the text box than it will be the initial directory
             End If
         End With
 
@@ -108,7 +109,7 @@ Partial Public Class ReconstructTemp
             .Title = "Select Station Data for Inter-Station Screening"   'Open File Dialog Box Title
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"   'Filter for type of file that can be selected
             If Not ScreeningFileLocation.Text = "" Then
-                .InitialDirectory = ReconstructTemp_ScreeningInput 'If there is a file location in the text box than it will be the initial directory
+                .InitialDirectory = Path.GetDirectoryName(ReconstructTemp_ScreeningInput) 'If there is a file location in the text box than it will be the initial directory
             End If
         End With
 
@@ -163,7 +164,7 @@ Partial Public Class ReconstructTemp
             .Title = "Select Location and Enter Name for Output File"   'Save File Dialog Box Title
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"   'Filter for type of file that can be selected
             If Not OutputFileLocation.Text = "" Then
-                .InitialDirectory = ReconstructTemp_Output    'If there is a file location in the text box than it will be the initial directory
+                .InitialDirectory = Path.GetDirectoryName(ReconstructTemp_Output)    'If there is a file location in the text box than it will be the initial directory
             End If
         End With
 
@@ -200,7 +201,7 @@ Partial Public Class ReconstructTemp
         If Forward.Checked = True Then
             ' Clearing first keeps re-selecting Forward from adding the same rows twice.
             ResidualsList.Items.Clear()
-            Dim residualsFile As New StreamReader(ReconstructTemp_ResidualsSet1)
+            Using residualsFile As New StreamReader(ReconstructTemp_ResidualsSet1)
             Dim residualsLine As String
             Dim residualsTab() As String
             ' Peek returns -1 only at end of file, so blank lines are still read and added.
@@ -214,6 +215,7 @@ Partial Public Class ReconstructTemp
 
             End While
             residualsFile.Close()
+            End Using
         End If
     End Sub
 #End Region
