@@ -11,6 +11,7 @@ Public Class ReconstructTempFig
         ' Labels use a transparent back colour, so this gradient shows behind them.
         Dim lgBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(lgBrush, Me.ClientRectangle)
+        lgBrush.Dispose()
 
     End Sub
 
@@ -279,22 +280,32 @@ Public Class ReconstructTempFig
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             sPath = SaveFileDialog1.FileName
 
-            ' The format follows the file name's ending, not the chosen filter, and the match is
-            ' case-sensitive. A name with none of these endings writes no file.
-            If SaveFileDialog1.FileName.EndsWith("bmp") Then
-                ResidualChart.MasterPane.GetImage(2307, 1500, 288, False).Save(sPath, Imaging.ImageFormat.Bmp)
+            ' The format follows the file name's ending, not the chosen filter, and the match
+            ' ignores case. A name with none of these endings writes no file.
+            If SaveFileDialog1.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
+                Using img As Image = ResidualChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    img.Save(sPath, Imaging.ImageFormat.Bmp)
+                End Using
             End If
-            If SaveFileDialog1.FileName.EndsWith("gif") Then
-                ResidualChart.MasterPane.GetImage(2307, 1500, 288, False).Save(sPath, Imaging.ImageFormat.Gif)
+            If SaveFileDialog1.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
+                Using img As Image = ResidualChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    img.Save(sPath, Imaging.ImageFormat.Gif)
+                End Using
             End If
-            If SaveFileDialog1.FileName.EndsWith("jpg") Then
-                ResidualChart.MasterPane.GetImage(2307, 1500, 288, False).Save(sPath, Imaging.ImageFormat.Jpeg)
+            If SaveFileDialog1.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
+                Using img As Image = ResidualChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    img.Save(sPath, Imaging.ImageFormat.Jpeg)
+                End Using
             End If
-            If SaveFileDialog1.FileName.EndsWith("png") Then
-                ResidualChart.MasterPane.GetImage(2307, 1500, 288, False).Save(sPath, Imaging.ImageFormat.Png)
+            If SaveFileDialog1.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
+                Using img As Image = ResidualChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    img.Save(sPath, Imaging.ImageFormat.Png)
+                End Using
             End If
-            If SaveFileDialog1.FileName.EndsWith("tif") Then
-                ResidualChart.MasterPane.GetImage(2307, 1500, 288, False).Save(sPath, Imaging.ImageFormat.Tiff)
+            If SaveFileDialog1.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
+                Using img As Image = ResidualChart.MasterPane.GetImage(2307, 1500, 288, False)
+                    img.Save(sPath, Imaging.ImageFormat.Tiff)
+                End Using
             End If
 
         End If
