@@ -10,8 +10,9 @@ Public Class ReturnTime
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim brush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(brush, ClientRectangle)
+        Using brush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(brush, ClientRectangle)
+        End Using
     End Sub
 
     Private Sub ReturnTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -28,8 +29,8 @@ Public Class ReturnTime
         Dim InputFileDlg As New OpenFileDialog
         InputFileDlg.Title = "Select Input Data File"
         InputFileDlg.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        ' The full previous file path is passed as the starting directory.
-        If InputFileLocation.Text <> "" Then InputFileDlg.InitialDirectory = ReturnTime_Input
+        ' The folder of the previous file is used as the starting directory.
+        If InputFileLocation.Text <> "" Then InputFileDlg.InitialDirectory = Path.GetDirectoryName(ReturnTime_Input)
         If InputFileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ReturnTime_Input = InputFileDlg.FileName
             InputFileLocation.Text = ReturnTime_Input
@@ -38,8 +39,8 @@ Public Class ReturnTime
     End Sub
 
     ''' <summary>
-    ''' On a failed parse the stored value keeps its last good value. Run_Click checks only for
-    ''' empty text.
+    ''' On a failed parse the stored value keeps its last good value. Run_Click does not start a
+    ''' run while the error is shown.
     ''' </summary>
     Private Sub DataRowStart_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataRowStart.TextChanged
         EntryError.SetError(DataRowStart, "")
@@ -112,7 +113,7 @@ Public Class ReturnTime
         Dim OutputFileDlg As New SaveFileDialog
         OutputFileDlg.Title = "Select Location and Enter Name for Output File"
         OutputFileDlg.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFileLocation.Text <> "" Then OutputFileDlg.InitialDirectory = ReturnTime_Output
+        If OutputFileLocation.Text <> "" Then OutputFileDlg.InitialDirectory = Path.GetDirectoryName(ReturnTime_Output)
         If OutputFileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ReturnTime_Output = OutputFileDlg.FileName
             OutputFileLocation.Text = ReturnTime_Output
@@ -146,6 +147,8 @@ Public Class ReturnTime
             EntryError.SetError(OutputFileLocation, "Input and output datasets cannot be the same.")
         ElseIf HeaderInfo.Text = "" Then
             EntryError.SetError(HeaderInfo, "Required output header information missing.")
+        ElseIf EntryError.GetError(DataRowStart) <> "" OrElse EntryError.GetError(DataColumn) <> "" OrElse EntryError.GetError(StartYearEntry) <> "" OrElse EntryError.GetError(EndYearEntry) <> "" OrElse EntryError.GetError(CriticalValue) <> "" OrElse EntryError.GetError(NYear) <> "" Then
+            ' A field still flagged as non-numeric keeps its error icon, and the run does not start.
         Else
             ' Disabling Run prevents a second RunWorkerAsync call while the worker is busy, which
             ' would throw.
@@ -201,9 +204,9 @@ Public Class ReturnTime
                     NamingIndex = 1
                 End If
                 ' A value of -99.0 is treated as missing and skipped. The column number is
-                ' 1-based. With And, both sides are evaluated, so a non-numeric cell before the
-                ' start year still throws.
-                If NamingIndex = 1 And CDbl(YearData(ReturnTime_DataColumn - 1)) <> -99.0 Then
+                ' 1-based. With AndAlso, the cell is read only once the start year has been
+                ' seen.
+                If NamingIndex = 1 AndAlso CDbl(YearData(ReturnTime_DataColumn - 1)) <> -99.0 Then
                     ' The array grows by one per kept value and starts with one slot. With no kept
                     ' values it still holds one element, but the count loop does not run.
                     ReDim Preserve Data(NumDataPoints)
@@ -315,6 +318,7 @@ Public Class ReturnTime
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         Dim ReturnTimeFig As ReturnTimeFig
+        If e.Error IsNot Nothing Then ReturnTime_Exception = 1
         Select Case ReturnTime_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
