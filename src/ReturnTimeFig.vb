@@ -12,13 +12,14 @@ Public Class ReturnTimeFig
 
         ' The gradient runs from the top-left corner (white) to the bottom-right corner (slate
         ' grey) of the client area.
-        Dim LinearGradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush( _
+        Using LinearGradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush( _
         New Point(0, 0), _
         New Point(Me.ClientSize.Width, Me.ClientSize.Height), _
         Color.White, _
         Color.LightSlateGray)
 
-        e.Graphics.FillRectangle(LinearGradientBrush, Me.ClientRectangle)
+            e.Graphics.FillRectangle(LinearGradientBrush, Me.ClientRectangle)
+        End Using
 
     End Sub
 
@@ -205,21 +206,23 @@ Public Class ReturnTimeFig
             Filename = SavefileDialog.FileName
             'get file extension from filename
             'write to file depending on the extension
-            If SavefileDialog.FileName.EndsWith("bmp") Then
-                ProbChart.MasterPane.GetImage(2307, 1500, 288).Save(Filename, ImageFormat.Bmp)
-            End If
-            If SavefileDialog.FileName.EndsWith("gif") Then
-                ProbChart.MasterPane.GetImage(2307, 1500, 288).Save(Filename, ImageFormat.Gif)
-            End If
-            If SavefileDialog.FileName.EndsWith("jpg") Then
-                ProbChart.MasterPane.GetImage(2307, 1500, 288).Save(Filename, ImageFormat.Jpeg)
-            End If
-            If SavefileDialog.FileName.EndsWith("png") Then
-                ProbChart.MasterPane.GetImage(2307, 1500, 288).Save(Filename, ImageFormat.Png)
-            End If
-            If SavefileDialog.FileName.EndsWith("tif") Then
-                ProbChart.MasterPane.GetImage(2307, 1500, 288).Save(Filename, ImageFormat.Tiff)
-            End If
+            Using ChartImage As Image = ProbChart.MasterPane.GetImage(2307, 1500, 288)
+                If SavefileDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(Filename, ImageFormat.Bmp)
+                End If
+                If SavefileDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(Filename, ImageFormat.Gif)
+                End If
+                If SavefileDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(Filename, ImageFormat.Jpeg)
+                End If
+                If SavefileDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(Filename, ImageFormat.Png)
+                End If
+                If SavefileDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(Filename, ImageFormat.Tiff)
+                End If
+            End Using
 
         End If
 
