@@ -18,6 +18,7 @@ Public Class ScreenPrecip
         ' client area.
         Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(b, Me.ClientRectangle)
+        b.Dispose()
     End Sub
 
     Private Sub ScreenPrecip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -38,7 +39,7 @@ Public Class ScreenPrecip
         HistoricalBrowse.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         ' The remembered value is the full path of the last file chosen, reused only after one has
         ' been chosen.
-        If InputFileLocation.Text <> "" Then HistoricalBrowse.InitialDirectory = ScreenPrecip_HistoricalInput
+        If InputFileLocation.Text <> "" Then HistoricalBrowse.InitialDirectory = System.IO.Path.GetDirectoryName(ScreenPrecip_HistoricalInput)
         If HistoricalBrowse.ShowDialog = Windows.Forms.DialogResult.OK Then
             ScreenPrecip_HistoricalInput = HistoricalBrowse.FileName
             InputFileLocation.Text = ScreenPrecip_HistoricalInput
@@ -159,7 +160,7 @@ Public Class ScreenPrecip
         Dim OutputPathSearch As New SaveFileDialog
         OutputPathSearch.Title = "Select Location and Enter Name for Output File"
         OutputPathSearch.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFileLocation.Text <> "" Then OutputPathSearch.InitialDirectory = ScreenPrecip_Output
+        If OutputFileLocation.Text <> "" Then OutputPathSearch.InitialDirectory = System.IO.Path.GetDirectoryName(ScreenPrecip_Output)
         If OutputPathSearch.ShowDialog = Windows.Forms.DialogResult.OK Then
             ScreenPrecip_Output = OutputPathSearch.FileName
             OutputFileLocation.Text = ScreenPrecip_Output
@@ -280,6 +281,9 @@ Public Class ScreenPrecip
             EntryError.SetError(HeaderInfo, "Required output header information missing.")
             Return
         End If
+        For Each NumberBox As Control In New Control() {HistDataRowStart, PrecipColumnEntry, StartYearEntry, StartMonthEntry, StartDayEntry, EndYearEntry, EndMonthEntry, EndDayEntry}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' RunWorkerAsync throws if the worker is already busy. The button is re-enabled only in
         ' RunWorkerCompleted.
         Run.Enabled = False
@@ -314,7 +318,12 @@ Public Class ScreenPrecip
         PrintLine(1, "")
         PrintLine(1, "Month" & Chr(9) & "Amount" & Chr(9) & "Days")
         '----Assigns the input file stream to a variable.
-        FileInput = New System.IO.StreamReader(ScreenPrecip_HistoricalInput)
+        Try
+            FileInput = New System.IO.StreamReader(ScreenPrecip_HistoricalInput)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
         '----Sets ProgRead to 0.
         ProgRead = 0
         '----Uses a do loop to obtain the total lines in the input file.
@@ -372,7 +381,7 @@ Public Class ScreenPrecip
                     '----Makes sure the data read is not negative 99.  The other condition has been added to account
                     '    of instances of missing data where -99 were replaced with values less than zero, but
                     '    not actually missing points.
-                    If Not (DateRead(ScreenPrecip_PrecipColumn - 1) = -99) And Not (DateRead(ScreenPrecip_PrecipColumn - 1) = -1) And DateRead(ScreenPrecip_PrecipColumn - 1) <= 2 Then
+                    If Not (DateRead(ScreenPrecip_PrecipColumn - 1) = -99) And Not (DateRead(ScreenPrecip_PrecipColumn - 1) = -1) And DateRead(ScreenPrecip_PrecipColumn - 1) <= 2 And DateRead(ScreenPrecip_PrecipColumn - 1) >= 0 Then
                         '----Adjusts the decimals to round to the nearest hundreth.
                         PrecipAmount = DateRead(ScreenPrecip_PrecipColumn - 1) * 100
                         '----Tallies the month to the overall recurrence array.
@@ -500,6 +509,7 @@ Public Class ScreenPrecip
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         '----Notifies the user that the Screen Precipitation Data run competed.
+        If e.Error IsNot Nothing Then ScreenPrecip_Exception = 1
         Select Case ScreenPrecip_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
