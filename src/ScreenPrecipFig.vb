@@ -7,8 +7,9 @@ Imports System.Runtime.InteropServices
 Public Class ScreenPrecipFig
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Dim LGB As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(LGB, Me.ClientRectangle)
+        Using LGB As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(LGB, Me.ClientRectangle)
+        End Using
     End Sub
     Private Sub ScreenPrecipFig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SyriZaHelp.HelpNamespace = SyriZaUG
@@ -57,8 +58,8 @@ Public Class ScreenPrecipFig
             TextLine = InputStreamReader.ReadLine()
             k = k + 1
         Loop Until k = 3
-        InitDate = DateValue(ScreenPrecip_StartMonth & "/" & ScreenPrecip_StartDay & "/" & ScreenPrecip_StartYear)
-        FinDate = DateValue(ScreenPrecip_EndMonth & "/" & ScreenPrecip_EndDay & "/" & ScreenPrecip_EndYear)
+        InitDate = New Date(ScreenPrecip_StartYear, ScreenPrecip_StartMonth, ScreenPrecip_StartDay)
+        FinDate = New Date(ScreenPrecip_EndYear, ScreenPrecip_EndMonth, ScreenPrecip_EndDay)
         Do Until InputStreamReader.Peek() = -1
             TextLine = InputStreamReader.ReadLine()
             RowItems = TextLine.Split(vbTab)
@@ -244,13 +245,15 @@ Public Class ScreenPrecipFig
         SFD.Filter = "Bitmap (*.bmp)|*.bmp|GIF (*.gif)|*.gif|JPEG (*.jpg)|*.jpg|PNG (*.png)|*.png|TIFF (*.tif)|*.tif"
         If SFD.ShowDialog() = DialogResult.OK Then
             FileName = SFD.FileName
-            ' The format is chosen by how the file name ends, matched case-sensitively. A name
+            ' The format is chosen by how the file name ends, matched ignoring case. A name
             ' with none of these endings saves nothing.
-            If SFD.FileName.EndsWith("bmp") Then PrecipChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Bmp)
-            If SFD.FileName.EndsWith("gif") Then PrecipChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Gif)
-            If SFD.FileName.EndsWith("jpg") Then PrecipChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Jpeg)
-            If SFD.FileName.EndsWith("png") Then PrecipChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Png)
-            If SFD.FileName.EndsWith("tif") Then PrecipChart.MasterPane.GetImage(2307, 1500, 288, False).Save(FileName, ImageFormat.Tiff)
+            Using ChartImage As Image = PrecipChart.MasterPane.GetImage(2307, 1500, 288, False)
+                If SFD.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then ChartImage.Save(FileName, ImageFormat.Bmp)
+                If SFD.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then ChartImage.Save(FileName, ImageFormat.Gif)
+                If SFD.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then ChartImage.Save(FileName, ImageFormat.Jpeg)
+                If SFD.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then ChartImage.Save(FileName, ImageFormat.Png)
+                If SFD.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then ChartImage.Save(FileName, ImageFormat.Tiff)
+            End Using
         End If
     End Sub
     Private Sub PrintChart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintChart.Click
