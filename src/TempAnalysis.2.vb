@@ -12,6 +12,7 @@ Partial Public Class TempAnalysis
         ' bottom-right, sized to the current client area on each paint.
         GradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(GradientBrush, Me.ClientRectangle)
+        GradientBrush.Dispose()
     End Sub
 
     Private Sub TempAnalysis_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -34,7 +35,7 @@ Partial Public Class TempAnalysis
         OptionsRow.Title = "Select Temperature File to Analyze"
         OptionsRow.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFileLocation.Text <> "" Then
-            OptionsRow.InitialDirectory = TempAnalysis_Input
+            OptionsRow.InitialDirectory = System.IO.Path.GetDirectoryName(TempAnalysis_Input)
         End If
         If OptionsRow.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TempAnalysis_Input = OptionsRow.FileName
@@ -338,7 +339,7 @@ Partial Public Class TempAnalysis
         OptionsRow.Title = "Select Location and Enter Name for Output File"
         OptionsRow.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFileLocation.Text <> "" Then
-            OptionsRow.InitialDirectory = TempAnalysis_Output
+            OptionsRow.InitialDirectory = System.IO.Path.GetDirectoryName(TempAnalysis_Output)
         End If
         If OptionsRow.ShowDialog() = Windows.Forms.DialogResult.OK Then
             TempAnalysis_Output = OptionsRow.FileName
@@ -362,24 +363,27 @@ Partial Public Class TempAnalysis
             Exit Sub
         End If
 
-        ' Only emptiness is checked here. If the text does not parse, the field keeps the last
+        ' Empty text and text that does not parse are rejected here. If the text does not parse, the field keeps the last
         ' value that did.
         If DataRowStart.Text = "" Then
             EntryError.SetError(DataRowStart, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(DataRowStart) <> "" Then Exit Sub
 
 
         If DataColumn.Text = "" Then
             EntryError.SetError(DataColumn, "Required input data information missing.")
             Exit Sub
         End If
+        If EntryError.GetError(DataColumn) <> "" Then Exit Sub
 
         If ErrorBars.Checked = True Then
             If ErrorColumn.Text = "" Then
                 EntryError.SetError(ErrorColumn, "Required input data information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(ErrorColumn) <> "" Then Exit Sub
         End If
 
         If HDDCDDButton.Checked = True Then
@@ -387,6 +391,7 @@ Partial Public Class TempAnalysis
                 EntryError.SetError(BaseTemp, "Required analysis information missing.")
                 Exit Sub
             End If
+            If EntryError.GetError(BaseTemp) <> "" Then Exit Sub
         End If
 
         If ComputeMonth.Checked = True Then
