@@ -22,17 +22,18 @@ Public Class TempUnits
         ' behind the transparent labels and groups.
         Dim linearBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         ApplicationData.Graphics.FillRectangle(linearBrush, Me.ClientRectangle)
+        linearBrush.Dispose()
     End Sub
 
     Private Sub TempUnits_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'This form is loaded each time the "Temperature Conversion" item from the "Utilities" menu is clicked.
 
         'Change some property text on the form before it is first shown:
-        InputDegC.Text = Chr(176) & "C"
-        ' Chr(176) gives the degree sign under the Windows-1252 code page.
-        InputDegF.Text = Chr(176) & "F"
-        OutputDegC.Text = Chr(176) & "C"
-        OutputDegF.Text = Chr(176) & "F"
+        InputDegC.Text = ChrW(176) & "C"
+        ' ChrW(176) gives the degree sign on any system code page.
+        InputDegF.Text = ChrW(176) & "F"
+        OutputDegC.Text = ChrW(176) & "C"
+        OutputDegF.Text = ChrW(176) & "F"
 
         'Tell system where to find the help files:
         SyriZaHelp.HelpNamespace = SyriZaUG
@@ -53,8 +54,8 @@ Public Class TempUnits
 
         'If there is a previous file selection, set InitialDirectory property to the previous selection:
         If InputFileLocation.Text <> "" Then
-            ' InitialDirectory is given the full path of the last chosen file.
-            StationDialogOpen.InitialDirectory = TempUnits_Input
+            ' InitialDirectory is given the folder of the last chosen file.
+            StationDialogOpen.InitialDirectory = Path.GetDirectoryName(TempUnits_Input)
         End If
 
         'When start to browse click "OK":
@@ -77,7 +78,7 @@ Public Class TempUnits
         If DataRowStart.Text <> "" Then
             Try
                 ' A failed conversion leaves the field at its previous valid value. Run_Click
-                ' checks only that the text is non-empty.
+                ' refuses to run while this error is shown.
                 TempUnits_RowStart = CType(DataRowStart.Text, Integer)
             Catch ex As Exception
                 EntryError.SetError(DataRowStart, "Numerical values are the only valid characters.")
@@ -156,7 +157,7 @@ Public Class TempUnits
         'If there is a previous file selection, set InitialDirectory property to the previous selection:
         If OutputFileLocation.Text <> "" Then
             ' As with the input dialog, InitialDirectory is given the previous full output path.
-            StationDialogSave.InitialDirectory = TempUnits_Output
+            StationDialogSave.InitialDirectory = System.IO.Path.GetDirectoryName(TempUnits_Output)
         End If
 
         'When start to browse click "OK":
@@ -191,8 +192,12 @@ Public Class TempUnits
             EntryError.SetError(InputFileLocation, "Input dataset missing.")
         ElseIf DataRowStart.Text = "" Then
             EntryError.SetError(DataRowStart, "Required input data information missing.")
+        ElseIf EntryError.GetError(DataRowStart) <> "" Then
+            EntryError.SetError(DataRowStart, "Numerical values are the only valid characters.")
         ElseIf DataColumn.Text = "" Then
             EntryError.SetError(DataColumn, "Required input data information missing.")
+        ElseIf EntryError.GetError(DataColumn) <> "" Then
+            EntryError.SetError(DataColumn, "Numerical values are the only valid characters.")
         Else
             ' The error column is required only when error bars are checked.
             If ErrorBars.Checked = True Then
@@ -216,6 +221,9 @@ Public Class TempUnits
 
                 'Gather Information From form - START
 
+                For Each NumberBox As Control In New Control() {ErrorColumn}
+                    If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+                Next
                 'Disable Run Button:
                 Run.Enabled = False
 
@@ -287,33 +295,41 @@ Public Class TempUnits
         End If
 
         'Read through the file to see how long it is
-        Dim strmData As StreamReader = New StreamReader(TempUnits_Input)
+        Dim strmData As StreamReader = Nothing
         Dim strDataLine As String
         Dim foo_progress As Integer = 0
         Dim foo_total_progress As Integer = 0
 
-        ' First pass only counts lines for the progress total; the file is read again below.
-        While strmData.Peek <> -1
-            strDataLine = strmData.ReadLine
-            foo_total_progress = foo_total_progress + 1
-        End While
+        Try
+            strmData = New StreamReader(TempUnits_Input)
 
-        ' The counting pass above leaves the reader at end of file. The buffer must be discarded
-        ' as well as the stream rewound, or the next ReadLine would return stale buffered text
-        ' instead of the first line.
-        strmData.DiscardBufferedData()
-        strmData.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
-
-        'read and skip through all lines at the beginning of the file that come before the line where the data start.
-        If TempUnits_RowStart <> 1 Then
-            Dim strNumber As Integer
-            For strNumber = 0 To TempUnits_RowStart - 2
+            ' First pass only counts lines for the progress total; the file is read again below.
+            While strmData.Peek <> -1
                 strDataLine = strmData.ReadLine
-            Next
+                foo_total_progress = foo_total_progress + 1
+            End While
 
-            'This subtraction sets the foo_total_progress counter to the number of data lines to process
-            foo_total_progress = foo_total_progress - (TempUnits_RowStart - 1)
-        End If
+            ' The counting pass above leaves the reader at end of file. The buffer must be discarded
+            ' as well as the stream rewound, or the next ReadLine would return stale buffered text
+            ' instead of the first line.
+            strmData.DiscardBufferedData()
+            strmData.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
+
+            'read and skip through all lines at the beginning of the file that come before the line where the data start.
+            If TempUnits_RowStart <> 1 Then
+                Dim strNumber As Integer
+                For strNumber = 0 To TempUnits_RowStart - 2
+                    strDataLine = strmData.ReadLine
+                Next
+
+                'This subtraction sets the foo_total_progress counter to the number of data lines to process
+                foo_total_progress = foo_total_progress - (TempUnits_RowStart - 1)
+            End If
+        Catch
+            If strmData IsNot Nothing Then strmData.Close()
+            FileClose(1)
+            Throw
+        End Try
 
         'Each data line is broken into pieces in the variable "aryRecords", which can then be read field by field.
         Dim aryRecords() As String
@@ -415,8 +431,11 @@ Public Class TempUnits
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         'Update Status message:
+        If e.Error IsNot Nothing Then
+            TempUnits_Exception = 1
+        End If
         Select Case TempUnits_Exception
-            ' TempUnits_Exception is the flag DoWork sets to 1 on failure; 0 means the run
+            ' TempUnits_Exception is 1 when DoWork failed; 0 means the run
             ' finished.
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
