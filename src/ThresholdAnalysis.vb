@@ -43,7 +43,8 @@ Public Class ThresholdAnalysis
     Dim ThresholdAnalysis_FirstLastOccurrence As Integer 'Count days between first and last occurrence
     Dim ThresholdAnalysis_Header As String 'Output dataset header
     ''' <summary>
-    ''' Set to 0 by Run and to 1 only by the worker's Catch blocks; read by RunWorkerCompleted.
+    ''' Set to 0 by Run and to 1 when the worker fails, or by RunWorkerCompleted when the worker
+    ''' throws; read by RunWorkerCompleted.
     ''' </summary>
     Dim ThresholdAnalysis_Exception As Integer 'Error reading input data
 
@@ -53,6 +54,7 @@ Public Class ThresholdAnalysis
         ' at the bottom right.
         Dim gfx As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(gfx, Me.ClientRectangle)
+        gfx.Dispose()
     End Sub
 
     'Default form parameters
@@ -78,7 +80,7 @@ Public Class ThresholdAnalysis
         OpenFileDialog1.Title = "Select Input File"
         OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If InputFileLocation.Text <> "" Then
-            OpenFileDialog1.InitialDirectory = ThresholdAnalysis_Input
+            OpenFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(ThresholdAnalysis_Input)
         End If
         If OpenFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ThresholdAnalysis_Input = OpenFileDialog1.FileName
@@ -106,7 +108,8 @@ Public Class ThresholdAnalysis
         EntryError.SetError(DataColumn, "")
         If DataColumn.Text <> "" Then
             Try
-                ThresholdAnalysis_DataColumn = CInt(DataColumn.Text)
+                Dim Column As Integer = CInt(DataColumn.Text)
+                If Not BackgroundRun.IsBusy Then ThresholdAnalysis_DataColumn = Column
             Catch ex As Exception
                 EntryError.SetError(DataColumn, "Numerical values are the only valid characters.")
             End Try
@@ -158,7 +161,8 @@ Public Class ThresholdAnalysis
         EntryError.SetError(ErrorColumn, "")
         If ErrorColumn.Text <> "" Then
             Try
-                ThresholdAnalysis_ErrorColumn = CInt(ErrorColumn.Text)
+                Dim Column As Integer = CInt(ErrorColumn.Text)
+                If Not BackgroundRun.IsBusy Then ThresholdAnalysis_ErrorColumn = Column
             Catch ex As Exception
                 EntryError.SetError(ErrorColumn, "Numerical values are the only valid characters.")
             End Try
@@ -190,7 +194,7 @@ Public Class ThresholdAnalysis
     'Month selected
     Private Sub Month_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Month.SelectedIndexChanged
         EntryError.SetError(Month, "")
-        ThresholdAnalysis_Month = Month.SelectedIndex
+        If Not BackgroundRun.IsBusy Then ThresholdAnalysis_Month = Month.SelectedIndex
     End Sub
 
     'Range threshold counting type
@@ -226,14 +230,14 @@ Public Class ThresholdAnalysis
     Private Sub StartMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartMonth.SelectedIndexChanged
         EntryError.SetError(StartMonth, "")
         EntryError.SetError(EndMonth, "")
-        ThresholdAnalysis_StartMonth = StartMonth.SelectedIndex
+        If Not BackgroundRun.IsBusy Then ThresholdAnalysis_StartMonth = StartMonth.SelectedIndex
     End Sub
 
     'End month selected
     Private Sub EndMonth_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndMonth.SelectedIndexChanged
         EntryError.SetError(StartMonth, "")
         EntryError.SetError(EndMonth, "")
-        ThresholdAnalysis_EndMonth = EndMonth.SelectedIndex
+        If Not BackgroundRun.IsBusy Then ThresholdAnalysis_EndMonth = EndMonth.SelectedIndex
     End Sub
 
     'Include persistent daily spells
@@ -251,7 +255,8 @@ Public Class ThresholdAnalysis
         EntryError.SetError(PersistentSpells, "")
         If PersistentSpells.Text <> "" Then
             Try
-                ThresholdAnalysis_PersistentSpells = CInt(PersistentSpells.Text)
+                Dim Spells As Integer = CInt(PersistentSpells.Text)
+                If Not BackgroundRun.IsBusy Then ThresholdAnalysis_PersistentSpells = Spells
             Catch ex As Exception
                 EntryError.SetError(PersistentSpells, "Numerical values are the only valid characters.")
             End Try
@@ -265,7 +270,7 @@ Public Class ThresholdAnalysis
         SaveFileDialog1.Title = "Select Location and Enter Name for Output File"
         SaveFileDialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         If OutputFileLocation.Text <> "" Then
-            SaveFileDialog1.InitialDirectory = ThresholdAnalysis_Output
+            SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(ThresholdAnalysis_Output)
         End If
         If SaveFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ThresholdAnalysis_Output = SaveFileDialog1.FileName
@@ -329,19 +334,29 @@ Public Class ThresholdAnalysis
                 ' The two paths are compared as exact strings.
                 If ThresholdAnalysis_Input = ThresholdAnalysis_Output Then
                     EntryError.SetError(OutputFileLocation, "Input and output datasets cannot be the same.")
+                ElseIf ThresholdAnalysis_Output = "" Then
+                    EntryError.SetError(OutputFileLocation, "Output dataset missing.")
                 Else
                     If HeaderInfo.Text = "" Then
                         EntryError.SetError(HeaderInfo, "Required output header information missing.")
                     Else
                         'Perform threshold analysis
-                        Run.Enabled = False
-                        Status_Label.Text = "Status:  Running..."
                         ' Parsed again on every run because the percentile step divides this field
                         ' by 100 in place. Without this, a second percentile run would start from
                         ' 0.9 instead of 90. RowStart, DataColumn, ErrorColumn and
                         ' PersistentSpells are not parsed again here; they keep the last text that
                         ' parsed in their TextChanged handlers.
-                        ThresholdAnalysis_Threshold = CDbl(ThresholdEntry.Text)
+                        Try
+                            ThresholdAnalysis_Threshold = CDbl(ThresholdEntry.Text)
+                        Catch ex As Exception
+                            EntryError.SetError(ThresholdEntry, "Numerical values are the only valid characters.")
+                            Exit Sub
+                        End Try
+                        For Each NumberBox As Control In New Control() {DataRowStart, DataColumn, ErrorColumn, PersistentSpells}
+                            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+                        Next
+                        Run.Enabled = False
+                        Status_Label.Text = "Status:  Running..."
                         ThresholdAnalysis_Exception = 0
                         ' Each option is captured here, before the worker starts.
                         If DailyButton.Checked = True Then
@@ -459,7 +474,7 @@ Public Class ThresholdAnalysis
         Dim Data_Points As Integer 'Total number of data lines in the input file
         Dim FileLineTotal As Integer 'Number of lines the program has read
         Dim Progress As Integer 'Percentage of the data processed; used in progress bar
-        Dim Streamer As System.IO.StreamReader 'Opens input file
+        Dim Streamer As System.IO.StreamReader = Nothing 'Opens input file
         Dim Read_Line As String 'Lines of data in the file
         Dim ThresholdValue As Double 'Critical threshold value, or the value of the percentile
 
@@ -496,6 +511,7 @@ Public Class ThresholdAnalysis
         DayCountFlag = 0
         RangeDaysFlag = 0 'Begin first line flag at zero
 
+        Try
         'Output dataset and create header
         FileOpen(1, ThresholdAnalysis_Output, OpenMode.Output)
         PrintLine(1, ThresholdAnalysis_Header)
@@ -664,15 +680,21 @@ Public Class ThresholdAnalysis
                 ' the array is zero-based. For 200 values at 0.9 the rank is 180, so the 180th
                 ' smallest value (index 179) becomes the threshold.
                 PercentileIndex = CInt(Threshold_Total * ThresholdAnalysis_Threshold)
-                ThresholdValue = ThresholdAnalysis_Percentile_Data(PercentileIndex - 1)
             Else
                 ' Fractional rank is truncated, not rounded. For 47 values at 0.95, 47 * 0.95 =
                 ' 44.65 gives rank 44, so index 43 is used. The rank has to come out at least 1,
                 ' so the sample needs enough values for the chosen percentile. At 0.9 that means
                 ' at least 2 values, since 2 * 0.9 = 1.8 truncates to 1.
                 PercentileIndex = CInt(Math.Truncate(Threshold_Total * ThresholdAnalysis_Threshold))
-                ThresholdValue = ThresholdAnalysis_Percentile_Data(PercentileIndex - 1)
             End If
+            If PercentileIndex < 1 Then
+                MsgBox("Too few valid values to compute the selected percentile.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Threshold Analysis")
+                FileClose(1)
+                Streamer.Close()
+                ThresholdAnalysis_Exception = 1
+                Exit Sub
+            End If
+            ThresholdValue = ThresholdAnalysis_Percentile_Data(PercentileIndex - 1)
             ' Rewinds and skips the same header lines as the first pass, so the counting pass sees
             ' exactly the same rows. Data_Points is not reduced again because it already covers
             ' both passes.
@@ -1382,11 +1404,11 @@ Public Class ThresholdAnalysis
                                         Flag = 0
                                         ' A spell ends on the first line that is not beyond the
                                         ' threshold, and its last day is the day before that
-                                        ' line's date. The text is month/day/year, and CDate reads
-                                        ' it using the current culture's date order. Length is
+                                        ' line's date, built from the year, month and day columns.
+                                        ' Length is
                                         ' inclusive: beyond on 5-7 July but not on 8 July gives an
                                         ' end of 7 July, DateDiff 2, plus 1 = 3.
-                                        ComputeRangeSpellDayEnd(SpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                        ComputeRangeSpellDayEnd(SpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                         ComputeRangeSpellDayEnd(SpellCount) = ComputeRangeSpellDayEnd(SpellCount).AddDays(-1)
                                         StartJD(SpellCount) = CInt(DateDiff(DateInterval.Day, ComputeRangeSpellDayStart(SpellCount), ComputeRangeSpellDayEnd(SpellCount)) + 1)
                                         ' Commits the closed spell at index SpellCount and grows
@@ -1401,7 +1423,7 @@ Public Class ThresholdAnalysis
                                         Flag = 1
                                         ' Only the first exceeding line of a run sets the start
                                         ' date.
-                                        ComputeRangeSpellDayStart(SpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                        ComputeRangeSpellDayStart(SpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                     End If
                             End Select
                             If ThresholdAnalysis_ErrorBars = 1 Then
@@ -1412,7 +1434,7 @@ Public Class ThresholdAnalysis
                                         Case 0
                                             If LowFlag = 1 Then
                                                 LowFlag = 0
-                                                LowComputeRangeSpellDayEnd(LowSpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                                LowComputeRangeSpellDayEnd(LowSpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                                 LowComputeRangeSpellDayEnd(LowSpellCount) = LowComputeRangeSpellDayEnd(LowSpellCount).AddDays(-1)
                                                 StartLowJD(LowSpellCount) = CInt(DateDiff(DateInterval.Day, LowComputeRangeSpellDayStart(LowSpellCount), LowComputeRangeSpellDayEnd(LowSpellCount)) + 1)
                                                 LowSpellCount = LowSpellCount + 1
@@ -1423,14 +1445,14 @@ Public Class ThresholdAnalysis
                                         Case 1
                                             If LowFlag = 0 Then
                                                 LowFlag = 1
-                                                LowComputeRangeSpellDayStart(LowSpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                                LowComputeRangeSpellDayStart(LowSpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                             End If
                                     End Select
                                     Select Case HighErr_Flag
                                         Case 0
                                             If UpFlag = 1 Then
                                                 UpFlag = 0
-                                                UpperComputeRangeSpellDayEnd(UpSpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                                UpperComputeRangeSpellDayEnd(UpSpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                                 UpperComputeRangeSpellDayEnd(UpSpellCount) = UpperComputeRangeSpellDayEnd(UpSpellCount).AddDays(-1)
                                                 StartUPJD(UpSpellCount) = CInt(DateDiff(DateInterval.Day, UpperComputeRangeSpellDayStart(UpSpellCount), UpperComputeRangeSpellDayEnd(UpSpellCount)) + 1)
                                                 UpSpellCount = UpSpellCount + 1
@@ -1441,7 +1463,7 @@ Public Class ThresholdAnalysis
                                         Case 1
                                             If UpFlag = 0 Then
                                                 UpFlag = 1
-                                                UpperComputeRangeSpellDayStart(UpSpellCount) = CDate(Split_Line(1) & "/" & Split_Line(2) & "/" & Split_Line(0))
+                                                UpperComputeRangeSpellDayStart(UpSpellCount) = New DateTime(CInt(Split_Line(0)), CInt(Split_Line(1)), CInt(Split_Line(2)))
                                             End If
                                     End Select
                                 End If
@@ -1584,6 +1606,9 @@ Public Class ThresholdAnalysis
                     End If
                     If ThresholdAnalysis_Monthly = 1 Then
                         Do
+                            If ComputeRangeMonthsBetween = 1 Then
+                                Data_Year = Data_Year + 1
+                            End If
                             If ThresholdAnalysis_ErrorBars = 1 Then
                                 DayCountFlag = DayCountFlag + 2
                             Else
@@ -1675,6 +1700,12 @@ Public Class ThresholdAnalysis
         End If
         FileClose(1)
         Streamer.Close()
+        Finally
+            FileClose(1)
+            If Streamer IsNot Nothing Then
+                Streamer.Close()
+            End If
+        End Try
     End Sub
 
     'Update progress bar
@@ -1686,6 +1717,9 @@ Public Class ThresholdAnalysis
 
     'When analysis is completed, post status to gui
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            ThresholdAnalysis_Exception = 1
+        End If
         Select Case ThresholdAnalysis_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"
@@ -1695,6 +1729,13 @@ Public Class ThresholdAnalysis
         ' Re-enabled only here, after the worker has finished.
         Run.Enabled = True
         ProgressBar.Value = 0
+        ' Picks up any edits made while the worker was running.
+        DataColumn_TextChanged(DataColumn, EventArgs.Empty)
+        ErrorColumn_TextChanged(ErrorColumn, EventArgs.Empty)
+        Month_SelectedIndexChanged(Month, EventArgs.Empty)
+        StartMonth_SelectedIndexChanged(StartMonth, EventArgs.Empty)
+        EndMonth_SelectedIndexChanged(EndMonth, EventArgs.Empty)
+        PersistentSpells_TextChanged(PersistentSpells, EventArgs.Empty)
     End Sub
 
     Private Sub ThresholdAnalysis_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
