@@ -27,6 +27,7 @@ Public Class TimeSeriesPlot
         MyBase.OnPaint(e)
         Dim gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(ClientSize.Width, ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(gradientBrush, Me.ClientRectangle)
+        gradientBrush.Dispose()
     End Sub
 
     Private Sub TimeSeriesPlot_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -42,7 +43,7 @@ Public Class TimeSeriesPlot
         Dim openfiledialog1 As New OpenFileDialog()
         openfiledialog1.Title = "Select Input Data File"
         openfiledialog1.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFileLocation.Text <> "" Then openfiledialog1.InitialDirectory = TimeSeriesPlot_Input
+        If InputFileLocation.Text <> "" Then openfiledialog1.InitialDirectory = System.IO.Path.GetDirectoryName(TimeSeriesPlot_Input)
         If openfiledialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             TimeSeriesPlot_Input = openfiledialog1.FileName
             InputFileLocation.Text = TimeSeriesPlot_Input
@@ -120,6 +121,9 @@ Public Class TimeSeriesPlot
 
     Private Sub Plot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Plot.Click
 
+        For Each NumberBox As TextBox In New TextBox() {DataRowStartEntry, DataColumnEntry, StartYearEntry, EndYearEntry}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         Plot.Text = "Plotting..."
         ' The button stays disabled while plotting. Every exit path below must restore its text
         ' and re-enable it.
@@ -184,15 +188,27 @@ Public Class TimeSeriesPlot
         Dim StreamReader As StreamReader
         Dim DataString As String
         
-        StreamReader = New StreamReader(TimeSeriesPlot_Input)
+        Try
 
-        'Skip the lines with no data
-        If TimeSeriesPlot_RowStart <> 1 Then
-            For i As Integer = 0 To TimeSeriesPlot_RowStart - 2
-                DataString = StreamReader.ReadLine()
-            Next
-        End If
-        DataString = StreamReader.ReadLine()
+            StreamReader = New StreamReader(TimeSeriesPlot_Input)
+
+            'Skip the lines with no data
+            If TimeSeriesPlot_RowStart <> 1 Then
+                For i As Integer = 0 To TimeSeriesPlot_RowStart - 2
+                    DataString = StreamReader.ReadLine()
+                Next
+            End If
+            DataString = StreamReader.ReadLine()
+
+        Catch ex As Exception
+
+            MsgBox("Error opening the time series data file.", MsgBoxStyle.Critical, Title:="ZALVEBEX Tools - Time Series Plot")
+            Plot.Text = "Plot"
+            Plot.Enabled = True
+            If StreamReader IsNot Nothing Then StreamReader.Close()
+            Exit Sub
+
+        End Try
 
         Dim MyPane As GraphPane = TimeSeriesChart.GraphPane
         ' Curves are cleared so that repeated plots do not stack on the same pane.
@@ -303,6 +319,14 @@ Public Class TimeSeriesPlot
         End Try
 
 
+        If Count < 3 Then
+            MsgBox("At least three valid values are needed in the selected years.", MsgBoxStyle.Critical, Title:="ZALVEBEX Tools - Time Series Plot")
+            Plot.Text = "Plot"
+            Plot.Enabled = True
+            StreamReader.Close()
+            Exit Sub
+        End If
+
         'Calculate the trend line and summary statistics
         For i As Integer = 0 To Count - 1
 
@@ -392,9 +416,9 @@ Public Class TimeSeriesPlot
 
         ' A p-value below 0.00005 rounds to 0 at four places, so it is shown as a bound instead.
         If PVAL = 0 Then
-            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & Chr(177) & " " & StError & vbCrLf & "Slope Test p < 0.0001"
+            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p < 0.0001"
         Else
-            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & Chr(177) & " " & StError & vbCrLf & "Slope Test p = " & PVAL
+            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p = " & PVAL
         End If
 
         MyPane.AxisChange()
@@ -455,30 +479,34 @@ Public Class TimeSeriesPlot
         If SaveFileDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             fileName = SaveFileDialog.FileName
 
-            'Bitmap
-            If SaveFileDialog.FileName.EndsWith("bmp") Then
-                TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False).Save(fileName, System.Drawing.Imaging.ImageFormat.Bmp)
-            End If
+            Using ChartImage As Image = TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False)
 
-            'GIF
-            If SaveFileDialog.FileName.EndsWith("gif") Then
-                TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False).Save(fileName, System.Drawing.Imaging.ImageFormat.Gif)
-            End If
+                'Bitmap
+                If SaveFileDialog.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(fileName, System.Drawing.Imaging.ImageFormat.Bmp)
+                End If
 
-            'JPEG
-            If SaveFileDialog.FileName.EndsWith("jpg") Then
-                TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False).Save(fileName, System.Drawing.Imaging.ImageFormat.Jpeg)
-            End If
+                'GIF
+                If SaveFileDialog.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(fileName, System.Drawing.Imaging.ImageFormat.Gif)
+                End If
 
-            'PNG
-            If SaveFileDialog.FileName.EndsWith("png") Then
-                TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False).Save(fileName, System.Drawing.Imaging.ImageFormat.Png)
-            End If
+                'JPEG
+                If SaveFileDialog.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(fileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End If
 
-            'TIFF
-            If SaveFileDialog.FileName.EndsWith("tif") Then
-                TimeSeriesChart.MasterPane.GetImage(2307, 1500, 288.0F, False).Save(fileName, System.Drawing.Imaging.ImageFormat.Tiff)
-            End If
+                'PNG
+                If SaveFileDialog.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(fileName, System.Drawing.Imaging.ImageFormat.Png)
+                End If
+
+                'TIFF
+                If SaveFileDialog.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
+                    ChartImage.Save(fileName, System.Drawing.Imaging.ImageFormat.Tiff)
+                End If
+
+            End Using
 
         End If
 
