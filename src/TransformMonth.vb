@@ -16,8 +16,9 @@ Public Class TransformMonth
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
 
-        Dim gradientbrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
-        e.Graphics.FillRectangle(gradientbrush, Me.ClientRectangle)
+        Using gradientbrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(gradientbrush, Me.ClientRectangle)
+        End Using
     End Sub
 
     Private Sub TransformMonth_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -45,7 +46,7 @@ Public Class TransformMonth
 
         'Start the file opener in the last folder selected by the user by setting the initial directory to the stored global variable.
         If InputFileLocation.Text <> "" Then
-            FileOpener.InitialDirectory = TransformMonth_Input
+            FileOpener.InitialDirectory = System.IO.Path.GetDirectoryName(TransformMonth_Input)
         End If
 
         'If OK is selected by the user, redefine the text in the input data file text box to be the user selected file.    
@@ -73,7 +74,7 @@ Public Class TransformMonth
 
         'Pre-set the output file location if it has already been selected.
         If OutputFileLocation.Text <> "" Then
-            FileOutputSaver.InitialDirectory = TransformMonth_Output
+            FileOutputSaver.InitialDirectory = System.IO.Path.GetDirectoryName(TransformMonth_Output)
         End If
 
         'Store the output file location and name if OK is selected by the user.
@@ -124,7 +125,7 @@ Public Class TransformMonth
         'Error check for input data.
         If TransformMonth_Input = "" Then
             EntryError.SetError(InputFileLocation, "Input dataset missing.")
-        ElseIf DataRowStart.Text = "" Then
+        ElseIf DataRowStart.Text = "" OrElse EntryError.GetError(DataRowStart) <> "" Then
             ' Only the first failing check shows an error, so the user fixes the inputs one at a
             ' time.
             EntryError.SetError(DataRowStart, "Required input data information missing.")
@@ -165,7 +166,13 @@ Public Class TransformMonth
         Dim CounterMonth As Integer
 
         'Open input file stream reader.
-        Dim MonthInput As New StreamReader(TransformMonth_Input)
+        Dim MonthInput As StreamReader
+        Try
+            MonthInput = New StreamReader(TransformMonth_Input)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
 
         'Counters for the lines processed and the total number of data lines.
         Dim HeaderLines As Integer = 0
@@ -265,10 +272,10 @@ Public Class TransformMonth
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         'Once program has completed, update status label.
-        If TransformMonth_Exception = 0 Then
+        If TransformMonth_Exception = 0 AndAlso e.Error Is Nothing Then
             'Show as successfully completed if no exception.
             Status_Label.Text = "Status:  Run Completed Successfully"
-        ElseIf TransformMonth_Exception = 1 Then
+        ElseIf TransformMonth_Exception = 1 OrElse e.Error IsNot Nothing Then
             'Show as unsuccessful completion if there is an exception labeled.
             Status_Label.Text = "Status:  Run Failed"
         End If
