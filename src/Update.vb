@@ -10,6 +10,7 @@ Public Class Update
         ' form's background colour.
         Dim lgBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(lgBrush, Me.ClientRectangle)
+        lgBrush.Dispose()
     End Sub
     
     Private Sub Update_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -32,7 +33,7 @@ Public Class Update
         i = System.Windows.Forms.Application.ProductVersion.LastIndexOfAny(".")
 
         Dim InstalledVersion As String
-        InstalledVersion = System.Windows.Forms.Application.ProductVersion.Remove(i, 2)
+        InstalledVersion = System.Windows.Forms.Application.ProductVersion.Remove(i)
         InstalledVersion_Label.Text = "Installed Version:  " & InstalledVersion
 
         'Determine which version of ZALVEBEX Tools is the most recent
@@ -43,19 +44,23 @@ Public Class Update
         Dim webClient As New System.Net.WebClient
         Try
             'Download version file that has the lastest version
-            Dim result As System.IO.Stream = webClient.OpenRead("http://www.updates.example/programs/syriza/version.dat")
-            Dim Reader As New StreamReader(result)
+            Using result As System.IO.Stream = webClient.OpenRead("http://www.updates.example/programs/syriza/version.dat")
+            Using Reader As New StreamReader(result)
 
             'Read and store the lastest version.  Release the versions file
             LatestVersion = Reader.ReadLine
             result.Close()
             Reader.Close()
+            End Using
+            End Using
 
         Catch UpdateError As Exception
             MsgBox("ZALVEBEX Tools is unable to connect to updates.example.  This could be because:  1) your firewall is not allowing the file ""ZALVEBEX Tools.exe"" to access the Internet, 2) updates.example is temporarily unavailable, or 3) your computer is not connected to the Internet.  Check your Internet connection and any firewall and try again or try again in a few hours.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Update")
             UpdateInfo_Label.ForeColor = Color.DarkRed
             UpdateInfo_Label.Text = "ZALVEBEX Tools failed to check for an update."
             Exit Sub
+        Finally
+            webClient.Dispose()
         End Try
 
         'Compare the two versions
