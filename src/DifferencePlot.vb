@@ -928,19 +928,19 @@ Public Class DifferencePlot
                 ChartName = .FileName
                 ' The format is chosen from the ending of the file name. A name that ends in none
                 ' of these is not written.
-                If .FileName.EndsWith("bmp") Then
+                If .FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                     DifferenceChart.MasterPane.GetImage(2307, 1500, 288, False).Save(ChartName, System.Drawing.Imaging.ImageFormat.Bmp)
                 End If
-                If .FileName.EndsWith("gif") Then
+                If .FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                     DifferenceChart.MasterPane.GetImage(2307, 1500, 288, False).Save(ChartName, System.Drawing.Imaging.ImageFormat.Gif)
                 End If
-                If .FileName.EndsWith("jpg") Then
+                If .FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                     DifferenceChart.MasterPane.GetImage(2307, 1500, 288, False).Save(ChartName, System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
-                If .FileName.EndsWith("png") Then
+                If .FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                     DifferenceChart.MasterPane.GetImage(2307, 1500, 288, False).Save(ChartName, System.Drawing.Imaging.ImageFormat.Png)
                 End If
-                If .FileName.EndsWith("tif") Then
+                If .FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                     DifferenceChart.MasterPane.GetImage(2307, 1500, 288, False).Save(ChartName, System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
             End If

@@ -668,20 +668,20 @@ Public Class SpaghettiPlots
         If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim Filename As String = sfd.FileName
             ' The image format is chosen from the end of the file name, not from the dialog's
-            ' filter index. The match is case-sensitive.
-            If sfd.FileName.EndsWith("bmp") Then
+            ' filter index. The match ignores case.
+            If sfd.FileName.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
                 SpaghettiChart.MasterPane.GetImage(2307, 1500, 288, False).Save(Filename, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
-            If sfd.FileName.EndsWith("gif") Then
+            If sfd.FileName.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
                 SpaghettiChart.MasterPane.GetImage(2307, 1500, 288, False).Save(Filename, System.Drawing.Imaging.ImageFormat.Gif)
             End If
-            If sfd.FileName.EndsWith("jpg") Then
+            If sfd.FileName.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
                 SpaghettiChart.MasterPane.GetImage(2307, 1500, 288, False).Save(Filename, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
-            If sfd.FileName.EndsWith("png") Then
+            If sfd.FileName.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
                 SpaghettiChart.MasterPane.GetImage(2307, 1500, 288, False).Save(Filename, System.Drawing.Imaging.ImageFormat.Png)
             End If
-            If sfd.FileName.EndsWith("tif") Then
+            If sfd.FileName.EndsWith("tif", StringComparison.OrdinalIgnoreCase) Then
                 SpaghettiChart.MasterPane.GetImage(2307, 1500, 288, False).Save(Filename, System.Drawing.Imaging.ImageFormat.Tiff)
             End If
         End If
