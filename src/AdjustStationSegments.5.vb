@@ -8,6 +8,7 @@ Partial Public Class AdjustStationSegments
 
     Private Sub BackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         ' Any other code leaves the previous status text unchanged.
+        If e.Error IsNot Nothing Then AdjustStationSegments_Exception = 1
         Select Case AdjustStationSegments_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"

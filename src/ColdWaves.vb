@@ -1083,7 +1083,8 @@ Public Class ColdWaves
     End Sub
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
-        ' ColdWaves_Exception is set only by the catch blocks in DoWork.
+        ' ColdWaves_Exception is set by the catch blocks in DoWork, or here when DoWork throws.
+        If e.Error IsNot Nothing Then ColdWaves_Exception = 1
         Select Case ColdWaves_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"

@@ -18,6 +18,7 @@ Partial Public Class DailyMean
     Private Sub BackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         ' Values other than 0, 1 or 2 match no case, so the status label keeps its previous text.
+        If e.Error IsNot Nothing Then DailyMean_Exception = 1
         Select Case DailyMean_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"

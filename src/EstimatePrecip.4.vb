@@ -9,6 +9,7 @@ Partial Public Class EstimatePrecip
 
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
         ' Only 0 and 1 are handled; any other value leaves the previous status text in place.
+        If e.Error IsNot Nothing Then EstimatePrecip_Exception = 1
         Select Case EstimatePrecip_Exception
             Case 0
                 Status_Label.Text = "Status:  Run Completed Successfully"

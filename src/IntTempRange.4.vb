@@ -11,6 +11,7 @@ Partial Public Class IntTempRange
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then IntTempRange_Exception = 1
         Select Case IntTempRange_Exception
             Case 0 'run sucessful
                 Status_Label.Text = "Status:  Run Completed Successfully"

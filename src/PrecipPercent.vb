@@ -1872,6 +1872,7 @@ Public Class PrecipPercent
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then PrecipPercent_Exception = 1
         Select Case PrecipPercent_Exception
             Case Is = 0
                 Status_Label.Text = "Status:  Run Completed Successfully"

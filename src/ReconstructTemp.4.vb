@@ -21,6 +21,7 @@ Partial Public Class ReconstructTemp
     ''' </summary>
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then ReconstructTemp_Exception = 1
         Select Case ReconstructTemp_Exception
             Case Is = 0        'Run Completed with out Error
                 Status_Label.Text = "Status:  Modeling Cycle Completed Successfully"

@@ -10,6 +10,7 @@ Partial Public Class TempAnalysis
     Private Sub BackgroundRun_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundRun.RunWorkerCompleted
 
         ' Only 0 and 1 set a message; any other value leaves the label's previous text in place.
+        If e.Error IsNot Nothing Then TempAnalysis_Exception = 1
         Select Case TempAnalysis_Exception
             Case 0
                 Me.Status_Label.Text = "Status:  Run Completed Successfully"
