@@ -144,9 +144,9 @@ Partial Public Class EstimatePrecip
         Dim InitialHighDecemberError As Double
         Dim InitialAverageDecemberError As Double
 
-        ' Q is the index of the first '.' in the path, and " Statistics" is inserted just before
-        ' it. Example: "C:\out\run.txt" gives "C:\out\run Statistics.txt".
-        Q = EstimatePrecip_Output.IndexOf(".")
+        ' Q is the index of the first '.' in the file name, and " Statistics" is inserted just
+        ' before it. Example: "C:\out\run.txt" gives "C:\out\run Statistics.txt".
+        Q = EstimatePrecip_Output.IndexOf(".", EstimatePrecip_Output.LastIndexOfAny(New Char() {System.IO.Path.DirectorySeparatorChar, System.IO.Path.AltDirectorySeparatorChar}) + 1)
         ' EstimatePrecip_OutputStats is a form member, so the statistics path set here stays
         ' available after this handler ends.
         EstimatePrecip_OutputStats = EstimatePrecip_Output.Insert(Q, " Statistics")
