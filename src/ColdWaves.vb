@@ -67,7 +67,7 @@ Public Class ColdWaves
         '---- Define the dialog menu ----
         UserInput.Title = "Select Input File"
         UserInput.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If InputFileLocation.Text <> "" Then UserInput.InitialDirectory = ColdWaves_Input
+        If InputFileLocation.Text <> "" Then UserInput.InitialDirectory = System.IO.Path.GetDirectoryName(ColdWaves_Input)
 
         '---- Show the dialog menu - if successful then set the file location ----
         If UserInput.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -222,7 +222,7 @@ Public Class ColdWaves
         '---- Define the dialog menu ----
         UserInput.Title = "Select Location and Enter Name for Output File"
         UserInput.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-        If OutputFileLocation.Text <> "" Then UserInput.InitialDirectory = ColdWaves_Output
+        If OutputFileLocation.Text <> "" Then UserInput.InitialDirectory = System.IO.Path.GetDirectoryName(ColdWaves_Output)
 
         '---- Show the dialog menu - if successful then set the file location ----
         If UserInput.ShowDialog = Windows.Forms.DialogResult.OK Then

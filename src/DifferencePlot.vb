@@ -30,7 +30,7 @@ Public Class DifferencePlot
         With OpenFile
             .Title = "Select Input Data File"
             .Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
-            If InputFileLocation.Text <> "" Then .InitialDirectory = DifferencePlot_Input
+            If InputFileLocation.Text <> "" Then .InitialDirectory = System.IO.Path.GetDirectoryName(DifferencePlot_Input)
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 DifferencePlot_Input = .FileName
                 InputFileLocation.Text = DifferencePlot_Input

@@ -107,7 +107,7 @@ Public Class PrecipPercent
         openDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If HistoricalFileLocation.Text <> "" Then
-            openDialog.InitialDirectory = PrecipPercent_Input
+            openDialog.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipPercent_Input)
         End If
 
         If openDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -169,7 +169,7 @@ Public Class PrecipPercent
         openDialog.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If ModernFileLocation.Text <> "" Then
-            openDialog.InitialDirectory = PrecipPercent_ModernInput
+            openDialog.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipPercent_ModernInput)
         End If
 
         If openDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -456,7 +456,7 @@ Public Class PrecipPercent
         fileSave.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
 
         If OutputFileLocation.Text <> "" Then
-            fileSave.InitialDirectory = PrecipPercent_Output
+            fileSave.InitialDirectory = System.IO.Path.GetDirectoryName(PrecipPercent_Output)
         End If
 
         If fileSave.ShowDialog() = Windows.Forms.DialogResult.OK Then

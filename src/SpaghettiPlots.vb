@@ -37,7 +37,7 @@ Public Class SpaghettiPlots
         ofd.Filter = "Text Files (*.txt)|*.txt|Data Files (*.dat)|*.dat|All Files (*.*)|*.*"
         ' Starts the dialog from the previously chosen path once a file has been picked.
         If InputFileLocation.Text <> "" Then
-            ofd.InitialDirectory = SpaghettiPlots_Input
+            ofd.InitialDirectory = System.IO.Path.GetDirectoryName(SpaghettiPlots_Input)
         End If
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             SpaghettiPlots_Input = ofd.FileName
