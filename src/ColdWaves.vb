@@ -306,6 +306,9 @@ Public Class ColdWaves
             Exit Sub
         End If
 
+        For Each NumberBox As Control In New Control() {DataRowStart, TempColumnEntry, ErrorColumn, TempChangeEntry}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         '---- Define Whether Button Action ----
         Run.Enabled = False
         ' The Run button is disabled just above so RunWorkerAsync is not called again while the

@@ -485,6 +485,9 @@ Public Class DifferencePlot
             End Select
         End If
 
+        For Each NumberBox As Control In New Control() {DataRowStartEntry, Station1Entry, Station2Entry, StartYear1Entry, StartMonth1Entry, StartDay1Entry, EndYear1Entry, EndMonth1Entry, EndDay1Entry, StartYear2Entry, StartMonth2Entry, StartDay2Entry, EndYear2Entry, EndMonth2Entry, EndDay2Entry}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' From here on, every exit must restore the Plot button and close DataLine. Each early
         ' return below does both.
         Plot.Text = "Plotting..."

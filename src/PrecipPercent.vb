@@ -559,6 +559,9 @@ Public Class PrecipPercent
             Exit Sub
         End If
 
+        For Each NumberBox As Control In New Control() {HistDataRowStart, HistPrecipColumn, ModDataRowStart, ModPrecipColumn}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' Disabling Run keeps RunWorkerAsync from being called again while the worker is busy,
         ' which would throw. RunWorkerCompleted enables it again.
         Run.Enabled = False

@@ -125,6 +125,9 @@ Partial Public Class ReconstructTemp
                 Exit Sub
             End If
         End If
+        For Each NumberBox As Control In New Control() {ReconstructionDataRowStart, ReconstructionStations, ScreeningDataRowStart, ScreeningStations}
+            If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+        Next
         ' Run is disabled only after validation passes, so a failed check leaves the button
         ' usable. It also stops a second RunWorkerAsync call while the worker is busy, which would
         ' throw InvalidOperationException.

@@ -332,6 +332,9 @@ Public Class SpaghettiPlots
                     End If
                 End If
             End If
+            For Each NumberBox As Control In New Control() {DataRowStartEntry, TotalStationsEntry, StartYearEntry, StartMonthEntry, StartDayEntry, EndYearEntry, EndMonthEntry, EndDayEntry}
+                If NumberBox.Enabled And EntryError.GetError(NumberBox) <> "" Then Exit Sub
+            Next
             ' Disables Plot while reading so a second click cannot start an overlapping draw.
             Plot.Text = "Plotting..."
             Plot.Enabled = False
