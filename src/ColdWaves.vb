@@ -406,7 +406,13 @@ Public Class ColdWaves
         PrintLine(1, "")
 
         '---- Read Input File To Determine Number Of Rows Of Data ----
-        Dim InCWData As New IO.StreamReader(ColdWaves_Input)
+        Dim InCWData As IO.StreamReader
+        Try
+            InCWData = New IO.StreamReader(ColdWaves_Input)
+        Catch
+            FileClose(1)
+            Throw
+        End Try
         ' Number_RowsI counts every line in the file, header included, and is the denominator for
         ' progress.
         Number_RowsI_Max = 0

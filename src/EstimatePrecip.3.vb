@@ -172,8 +172,15 @@ Partial Public Class EstimatePrecip
         PrintLine(2, StatHeader)
         PrintLine(2, "")
 
-        AllPrecipFile = New System.IO.StreamReader(EstimatePrecip_AllPrecipInput)
-        ThresholdFile = New System.IO.StreamReader(EstimatePrecip_ThresholdPrecipInput)
+        Try
+            AllPrecipFile = New System.IO.StreamReader(EstimatePrecip_AllPrecipInput)
+            ThresholdFile = New System.IO.StreamReader(EstimatePrecip_ThresholdPrecipInput)
+        Catch
+            If AllPrecipFile IsNot Nothing Then AllPrecipFile.Close()
+            FileClose(1)
+            FileClose(2)
+            Throw
+        End Try
 
         If EstimatePrecip_AllPrecipRowStart <> 1 Then
             ' Reads RowStart - 1 lines, so the next ReadLine returns row RowStart, which is taken

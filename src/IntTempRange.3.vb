@@ -82,12 +82,26 @@ Partial Public Class IntTempRange
         ReDim valueArrayDec(0)
 
         'Open the modern and historical data files
-        HistFIN = New StreamReader(IntTempRange_HistoricalInput)
-        SunFIN = New StreamReader(IntTempRange_ModernInput)
+        Try
+            HistFIN = New StreamReader(IntTempRange_HistoricalInput)
+            SunFIN = New StreamReader(IntTempRange_ModernInput)
+        Catch
+            If HistFIN IsNot Nothing Then HistFIN.Close()
+            FileClose(1)
+            Throw
+        End Try
         ' The sunrise/sunset file is read only for the sunset options, Time1 = 0 or Time2 = 6.
         ' Only those options index the sunset arrays.
         If IntTempRange_Time1 = 0 Or IntTempRange_Time2 = 6 Then
-            Dim fileSR As New StreamReader(IntTempRange_SunriseSunsetInput)
+            Dim fileSR As StreamReader
+            Try
+                fileSR = New StreamReader(IntTempRange_SunriseSunsetInput)
+            Catch
+                HistFIN.Close()
+                SunFIN.Close()
+                FileClose(1)
+                Throw
+            End Try
             If IntTempRange_SunriseSunsetDataStart <> 1 Then
                 ' Reads IntTempRange_SunriseSunsetDataStart - 1 lines to reach the start row.
                 For counter As Integer = 0 To IntTempRange_SunriseSunsetDataStart - 2

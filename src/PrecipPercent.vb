@@ -698,8 +698,16 @@ Public Class PrecipPercent
 
         ' ModernSourceFile reads the historical input file and ModernInputFile reads the modern
         ' normal file. Every historical read below uses ModernSourceFile.
-        Dim ModernSourceFile As New IO.StreamReader(PrecipPercent_Input)
-        Dim ModernInputFile As New IO.StreamReader(PrecipPercent_ModernInput)
+        Dim ModernSourceFile As IO.StreamReader = Nothing
+        Dim ModernInputFile As IO.StreamReader
+        Try
+            ModernSourceFile = New IO.StreamReader(PrecipPercent_Input)
+            ModernInputFile = New IO.StreamReader(PrecipPercent_ModernInput)
+        Catch
+            If ModernSourceFile IsNot Nothing Then ModernSourceFile.Close()
+            FileClose(1)
+            Throw
+        End Try
 
         ReadCount = 0
         HistoricalRecordCount = 0
