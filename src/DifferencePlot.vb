@@ -512,18 +512,18 @@ Public Class DifferencePlot
             Next CurrentILine
         End If
         If DailyFormat.Checked = True Then
-            XDateStart = DateValue(DifferencePlot_StartMonth1 & "/" & DifferencePlot_StartDay1 & "/" & DifferencePlot_StartYear1) 'Converting to a date format.
-            XDateEnd = DateValue(DifferencePlot_EndMonth1 & "/" & DifferencePlot_EndDay1 & "/" & DifferencePlot_EndYear1)
-            XDateStart2 = DateValue(DifferencePlot_StartMonth2 & "/" & DifferencePlot_StartDay2 & "/" & DifferencePlot_StartYear2)
-            XDateEnd2 = DateValue(DifferencePlot_EndMonth2 & "/" & DifferencePlot_EndDay2 & "/" & DifferencePlot_EndYear2)
+            XDateStart = New Date(DifferencePlot_StartYear1, DifferencePlot_StartMonth1, DifferencePlot_StartDay1) 'Converting to a date format.
+            XDateEnd = New Date(DifferencePlot_EndYear1, DifferencePlot_EndMonth1, DifferencePlot_EndDay1)
+            XDateStart2 = New Date(DifferencePlot_StartYear2, DifferencePlot_StartMonth2, DifferencePlot_StartDay2)
+            XDateEnd2 = New Date(DifferencePlot_EndYear2, DifferencePlot_EndMonth2, DifferencePlot_EndDay2)
         End If
         If MonthlyFormat.Checked = True Then
             ' Monthly dates are pinned to day 1, matching the rows read below, so comparisons work
             ' on month and year alone.
-            XDateStart = DateValue(DifferencePlot_StartMonth1 & "/1" & "/" & DifferencePlot_StartYear1) 'Converting to a date format.
-            XDateEnd = DateValue(DifferencePlot_EndMonth1 & "/1" & "/" & DifferencePlot_EndYear1)
-            XDateStart2 = DateValue(DifferencePlot_StartMonth2 & "/1" & "/" & DifferencePlot_StartYear2)
-            XDateEnd2 = DateValue(DifferencePlot_EndMonth2 & "/1" & "/" & DifferencePlot_EndYear2)
+            XDateStart = New Date(DifferencePlot_StartYear1, DifferencePlot_StartMonth1, 1) 'Converting to a date format.
+            XDateEnd = New Date(DifferencePlot_EndYear1, DifferencePlot_EndMonth1, 1)
+            XDateStart2 = New Date(DifferencePlot_StartYear2, DifferencePlot_StartMonth2, 1)
+            XDateEnd2 = New Date(DifferencePlot_EndYear2, DifferencePlot_EndMonth2, 1)
         End If
         If DailyFormat.Checked = True Or MonthlyFormat.Checked = True Then
             ' Segment 2 may start on the same date that segment 1 ends, but not earlier. For
@@ -578,10 +578,10 @@ Public Class DifferencePlot
                     ReadMonth = InputLine(1)
                     If DailyFormat.Checked = True Then
                         ReadDay = InputLine(2)
-                        ReadDate = DateValue(ReadMonth & "/" & ReadDay & "/" & ReadYear)
+                        ReadDate = New Date(ReadYear, ReadMonth, ReadDay)
                     End If
                     If MonthlyFormat.Checked = True Then
-                        ReadDate = DateValue(ReadMonth & "/1" & "/" & ReadYear)
+                        ReadDate = New Date(ReadYear, ReadMonth, 1)
                     End If
 
                     ' Collection starts only on an exact date match with a segment start. If the

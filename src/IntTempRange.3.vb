@@ -1163,7 +1163,7 @@ Partial Public Class IntTempRange
 
                 If HistDateCheck = 1 Then
 
-                    CurrentDate = DateValue(HistMon & "/" & HistDay & "/" & HistYear)
+                    CurrentDate = New Date(HistYear, HistMon, HistDay)
 
                     'Fill in missing days
                     If LastDate.AddDays(1) <> CurrentDate Then
@@ -1202,7 +1202,7 @@ Partial Public Class IntTempRange
                     ' The first data row only sets the starting date; there is nothing before it
                     ' to fill.
                     HistDateCheck = 1
-                    LastDate = DateValue(HistMon & "/" & HistDay & "/" & HistYear)
+                    LastDate = New Date(HistYear, HistMon, HistDay)
                 End If
 
                 ' The AM and PM column settings count from 1, hence the subtraction.

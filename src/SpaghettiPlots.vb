@@ -359,23 +359,16 @@ Public Class SpaghettiPlots
 
             'Determines Start/End Date
             If DailyFormat.Checked = True Then
-                ' The date text is built month first, so DateValue must read it as month/day/year
-                ' under the current culture.
-                Dim bRawY1Date() As String = {SpaghettiPlots_StartMonth, "/", SpaghettiPlots_StartDay, "/", SpaghettiPlots_StartYear}
-                'Joins string array bRawY1Date () into string SDate.
-                Dim SDate As String = String.Concat(bRawY1Date)
-                dtStart = DateValue(SDate)
-
-                Dim bRawY2Date() As String = {SpaghettiPlots_EndMonth, "/", SpaghettiPlots_EndDay, "/", SpaghettiPlots_EndYear}
-                'Joins string array bRawY2Date () into string EDate.
-                Dim EDate As String = String.Concat(bRawY2Date)
-                dtEnd = DateValue(EDate)
+                ' The dates are built from their year, month and day numbers, whatever the
+                ' current culture's date order.
+                dtStart = New Date(SpaghettiPlots_StartYear, SpaghettiPlots_StartMonth, SpaghettiPlots_StartDay)
+                dtEnd = New Date(SpaghettiPlots_EndYear, SpaghettiPlots_EndMonth, SpaghettiPlots_EndDay)
             End If
             If MonthlyFormat.Checked = True Then
                 ' Monthly rows are matched on the first day of the month, so row dates below are
                 ' built the same way.
-                dtStart = DateValue(SpaghettiPlots_StartMonth & "/1/" & SpaghettiPlots_StartYear)
-                dtEnd = DateValue(SpaghettiPlots_EndMonth & "/1/" & SpaghettiPlots_EndYear)
+                dtStart = New Date(SpaghettiPlots_StartYear, SpaghettiPlots_StartMonth, 1)
+                dtEnd = New Date(SpaghettiPlots_EndYear, SpaghettiPlots_EndMonth, 1)
             End If
 
             'Set up graph
@@ -496,7 +489,6 @@ Public Class SpaghettiPlots
                     Try
                         'Daily/Month Data
                         list1 = New PointPairList()
-                        Dim DateLine As String
                         ' Reads to end of file. Each row's value is converted before the date
                         ' range is checked, so an unreadable value anywhere in the file aborts the
                         ' plot.
@@ -507,13 +499,10 @@ Public Class SpaghettiPlots
                             iYear = Data(0)
                             iMonth = Data(1)
                             If DailyFormat.Checked = False Then
-                                dtDate = DateValue(iMonth & "/1/" & iYear)
+                                dtDate = New Date(iYear, iMonth, 1)
                             ElseIf DailyFormat.Checked = True Then
                                 iDay = Data(2)
-                                Dim bRawDateLine() As String = {iMonth, "/", iDay, "/", iYear}
-                                'Joins string array bRawDateLine into string DateLine.
-                                DateLine = String.Concat(bRawDateLine)
-                                dtDate = DateValue(DateLine)
+                                dtDate = New Date(iYear, iMonth, iDay)
                             End If
                             ' Points are kept from the row dated exactly dtStart through the row
                             ' dated exactly dtEnd, both inclusive. If no row matches dtStart, the
