@@ -37,6 +37,7 @@ Public Class ColdWaves
                                                                               Me.ClientSize.Height), _
                                                                     Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(LGB, Me.ClientRectangle)
+        LGB.Dispose()
     End Sub
 
     '********************************************************

@@ -16,6 +16,7 @@ Public Class DifferencePlot
         ' with a Transparent background show it through.
         Dim PlotGradient As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(PlotGradient, Me.ClientRectangle)
+        PlotGradient.Dispose()
     End Sub
 
     Private Sub DifferencePlot_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

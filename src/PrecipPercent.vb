@@ -69,6 +69,7 @@ Public Class PrecipPercent
         'Paint a gradient background
         Dim GradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
         e.Graphics.FillRectangle(GradientBrush, Me.ClientRectangle)
+        GradientBrush.Dispose()
 
     End Sub
 

@@ -24,7 +24,9 @@ Public Class SpaghettiPlots
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
         ' Paints a diagonal white-to-slate gradient behind the controls on every repaint.
-        e.Graphics.FillRectangle(New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray), Me.ClientRectangle)
+        Using Gradient As New System.Drawing.Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.ClientSize.Width, Me.ClientSize.Height), Color.White, Color.LightSlateGray)
+            e.Graphics.FillRectangle(Gradient, Me.ClientRectangle)
+        End Using
     End Sub
     Private Sub SpaghettiPlots_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         SyriZaHelp.HelpNamespace = SyriZaUG
