@@ -37,6 +37,21 @@ Public Class DatasetTests
     End Sub
 
     <Fact>
+    Public Sub AddMissingDatesCopiesARepeatedDateWithoutFilling()
+        OnUi(Sub()
+                 Dim Input As String = DataFile(Row("Year", "Month", "Day", "Precip"), Row(2000, 2, 1, 0.1), Row(2000, 2, 2, 0.2), Row(2000, 2, 2, 0.3), Row(2000, 2, 3, 0.4))
+                 Dim Tool As AddMissingDates = Open(Of AddMissingDates)(MainParent.AddMissingDatesToolStripMenuItem)
+                 SetMember(Tool, "AddMissingDates_DataInput", Input)
+                 SetMember(Tool, "AddMissingDates_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.Format7.Checked = True
+                 Tool.HeaderInfo.Text = "Complete"
+                 RunTool(Tool)
+                 Assert.Equal({Row(2000, 2, 1, 0.1), Row(2000, 2, 2, 0.2), Row(2000, 2, 2, 0.3), Row(2000, 2, 3, 0.4)}, File.ReadAllLines(OutputBeside(Input)).Skip(3))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TransformMonthlyDataPutsEachMonthOnItsOwnLine()
         OnUi(Sub()
                  Dim Input As String = DataFile(Row("Year", "Jan", "Feb", "Mar", "Apr", "May", "Jun", "Jul", "Aug", "Sep", "Oct", "Nov", "Dec"),
@@ -92,6 +107,19 @@ Public Class DatasetTests
     End Sub
 
     <Fact>
+    Public Sub ExtractGhcnDailyTakesSnowInWholeMillimetres()
+        OnUi(Sub()
+                 Dim Days(30) As Integer
+                 Dim Snow() As Integer = Days.Select(Function(V, Day) If(Day = 0, 30, -9999)).ToArray()
+                 Dim Depth() As Integer = Days.Select(Function(V, Day) If(Day = 0, 120, -9999)).ToArray()
+                 Dim Output() As String = Extract(Of ExtractGHCNDaily)(MainParent.ExtractGHCNDailyStationDataToolStripMenuItem, Sub(Tool)
+                                                                                                                                 End Sub,
+                                                                    Fixed("USC00000001200001SNOW", 5, 3, Snow), Fixed("USC00000001200001SNWD", 5, 3, Depth))
+                 Assert.Equal(Row(2000, 1, 1, -99, -99, -99, 30, 120), Output(3))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ExtractGhcnMonthlyTakesTheChosenStationOnly()
         OnUi(Sub()
                  Dim Months() As Integer = {150, -9999, 300, 400, 500, 600, 700, 800, 900, 1000, 1100, 1200}
@@ -116,6 +144,19 @@ Public Class DatasetTests
                  Assert.Equal(Row(2000, 1, 1.5), Output(3))
                  Assert.Equal(Row(2000, 2, -99), Output(4))
                  Assert.Equal(Row(2000, 12, 12.3), Output(14))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtractUshcnMonthlyGivesDegreesAfterMillimetresWereChosenForPrecipitation()
+        OnUi(Sub()
+                 Dim Output() As String = Extract(Of ExtractUSHCNMonthly)(MainParent.ExtractUSHCNMonthlyStationDataToolStripMenuItem, Sub(Tool)
+                                                                                                                                       Tool.PrecipInput.Checked = True
+                                                                                                                                       Tool.Output3.Checked = True
+                                                                                                                                       Tool.TempInput.Checked = True
+                                                                                                                                   End Sub,
+                                                                       Fixed("USH00011084 2000 ", 5, 4, 150, -9999, 300, 400, 500, 600, 700, 800, 900, 1000, 1100, 1230))
+                 Assert.Equal(Row(2000, 1, 1.5), Output(3))
              End Sub)
     End Sub
 

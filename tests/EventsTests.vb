@@ -137,4 +137,30 @@ Public Class EventsTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ThresholdAnalysisLabelsAnUnfinishedMonthlyRangeByItsEndYear()
+        OnUi(Sub()
+                 Dim Lines As New List(Of String) From {Row("Year", "Month", "Temp")}
+                 For Month As Integer = 10 To 23
+                     Lines.Add(Row(2000 + (Month - 1) \ 12, (Month - 1) Mod 12 + 1, 9))
+                 Next
+                 Dim Input As String = DataFile(Lines.ToArray())
+                 Dim Tool As ThresholdAnalysis = Open(Of ThresholdAnalysis)(MainParent.ThresholdAnalysisToolStripMenuItem)
+                 SetMember(Tool, "ThresholdAnalysis_Input", Input)
+                 SetMember(Tool, "ThresholdAnalysis_Output", OutputBeside(Input))
+                 Tool.DataRowStart.Text = "1"
+                 Tool.DataColumn.Text = "3"
+                 Tool.MonthlyButton.Checked = True
+                 Tool.ThresholdEntry.Text = "5"
+                 Tool.ComputeRange.Checked = True
+                 Tool.StartMonth.SelectedIndex = 10
+                 Tool.EndMonth.SelectedIndex = 3
+                 Tool.ThresholdAboveBelow.SelectedIndex = 0
+                 Tool.HeaderInfo.Text = "Threshold"
+                 RunTool(Tool)
+                 ' October 2000 to March 2001, then October and November 2001 with December to March missing.
+                 Assert.Equal({Row(2001, 6, 0), Row(2002, 2, 4)}, File.ReadAllLines(OutputBeside(Input)).Skip(5))
+             End Sub)
+    End Sub
+
 End Class
