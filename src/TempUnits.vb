@@ -275,11 +275,11 @@ Public Class TempUnits
     Private Sub BackgroundRun_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundRun.DoWork
         'Converts Temperature Units - independent variables:
 
-        Dim foo_day As Integer
-        Dim foo_error As Double
-        Dim foo_month As Integer
-        Dim foo_year As Integer
-        Dim foo_temp As Double
+        Dim RowDay As Integer
+        Dim RowError As Double
+        Dim RowMonth As Integer
+        Dim RowYear As Integer
+        Dim RowTemp As Double
 
         'The center of this program: read data line by line and output daily data.
         FileOpen(1, TempUnits_Output, OpenMode.Output)
@@ -297,8 +297,8 @@ Public Class TempUnits
         'Read through the file to see how long it is
         Dim strmData As StreamReader = Nothing
         Dim strDataLine As String
-        Dim foo_progress As Integer = 0
-        Dim foo_total_progress As Integer = 0
+        Dim RowsRead As Integer = 0
+        Dim TotalRows As Integer = 0
 
         Try
             strmData = New StreamReader(TempUnits_Input)
@@ -306,7 +306,7 @@ Public Class TempUnits
             ' First pass only counts lines for the progress total; the file is read again below.
             While strmData.Peek <> -1
                 strDataLine = strmData.ReadLine
-                foo_total_progress = foo_total_progress + 1
+                TotalRows = TotalRows + 1
             End While
 
             ' The counting pass above leaves the reader at end of file. The buffer must be discarded
@@ -322,8 +322,8 @@ Public Class TempUnits
                     strDataLine = strmData.ReadLine
                 Next
 
-                'This subtraction sets the foo_total_progress counter to the number of data lines to process
-                foo_total_progress = foo_total_progress - (TempUnits_RowStart - 1)
+                'This subtraction sets the TotalRows counter to the number of data lines to process
+                TotalRows = TotalRows - (TempUnits_RowStart - 1)
             End If
         Catch
             If strmData IsNot Nothing Then strmData.Close()
@@ -337,7 +337,7 @@ Public Class TempUnits
         'Read through the file skipping header data:
         strDataLine = strmData.ReadLine()
 
-        foo_progress = foo_progress + 1
+        RowsRead = RowsRead + 1
 
         Try
             Do While strmData.Peek <> -1
@@ -348,64 +348,64 @@ Public Class TempUnits
                 ' Year, month and day are always the first three tab-separated fields. The text
                 ' converts implicitly to numbers, so a short row or non-numeric field throws and
                 ' ends the run in the Catch below.
-                foo_year = aryRecords(0)
-                foo_month = aryRecords(1)
-                foo_day = aryRecords(2)
+                RowYear = aryRecords(0)
+                RowMonth = aryRecords(1)
+                RowDay = aryRecords(2)
                 ' Column numbers on the form are 1-based; the array is 0-based.
-                foo_temp = aryRecords(TempUnits_DataColumn - 1)
+                RowTemp = aryRecords(TempUnits_DataColumn - 1)
 
                 If TempUnits_ErrorBars = 1 Then
-                    foo_error = aryRecords(TempUnits_ErrorColumn - 1)
+                    RowError = aryRecords(TempUnits_ErrorColumn - 1)
                 End If
 
                 ' A value equal to -99.0 is written unchanged, with no conversion or rounding.
-                If foo_temp <> -99.0 Then
+                If RowTemp <> -99.0 Then
                     ' Run_Click rejects equal input and output units, so at most one of these two
                     ' conversions applies to a row.
                     If TempUnits_OutputDegF = 1 And TempUnits_InputDegC = 1 Then
-                        foo_temp = DegCDegF(foo_temp)
+                        RowTemp = DegCDegF(RowTemp)
                     End If
                     If TempUnits_OutputDegC = 1 And TempUnits_InputDegF = 1 Then
-                        foo_temp = DegFDegC(foo_temp)
+                        RowTemp = DegFDegC(RowTemp)
                     End If
 
                     ' Math.Round uses banker's rounding by default, so an exact midpoint goes to
                     ' the even digit: 0.25 becomes 0.2.
-                    foo_temp = Math.Round(foo_temp, 1)
+                    RowTemp = Math.Round(RowTemp, 1)
                 End If
                 If TempUnits_ErrorBars = 1 Then
                     ' When the temperature or the error is -99.0, the error value is written as
                     ' read, unconverted.
-                    If foo_temp <> -99.0 And foo_error <> -99.0 Then
+                    If RowTemp <> -99.0 And RowError <> -99.0 Then
                         'Assume error bars are reported in the same units (either 'F or 'C) as the data:
                         If TempUnits_OutputDegF = 1 And TempUnits_InputDegC = 1 Then
                             'Convert error bars from degC to degF difference:
-                            foo_error = 1.8 * foo_error
+                            RowError = 1.8 * RowError
                         End If
                         If TempUnits_OutputDegC = 1 And TempUnits_InputDegF = 1 Then
                             'Convert error bars from degF to degC difference:
-                            foo_error = foo_error / 1.8
+                            RowError = RowError / 1.8
                         End If
-                        foo_error = Math.Round(foo_error, 1)
+                        RowError = Math.Round(RowError, 1)
                     End If
                 End If
 
                 If TempUnits_ErrorBars = 1 Then
-                    PrintLine(1, foo_year & vbTab & foo_month & vbTab & foo_day & vbTab & foo_temp & vbTab & foo_error)
+                    PrintLine(1, RowYear & vbTab & RowMonth & vbTab & RowDay & vbTab & RowTemp & vbTab & RowError)
                 Else
-                    PrintLine(1, foo_year & vbTab & foo_month & vbTab & foo_day & vbTab & foo_temp)
+                    PrintLine(1, RowYear & vbTab & RowMonth & vbTab & RowDay & vbTab & RowTemp)
                 End If
-                foo_progress = foo_progress + 1
+                RowsRead = RowsRead + 1
 
                 'Report progress percent to progress bar
-                Dim foo As Integer = CInt((CDbl(foo_progress) / CDbl(foo_total_progress)) * 100)
-                BackgroundRun.ReportProgress(foo)
+                Dim PercentDone As Integer = CInt((RowsRead / TotalRows) * 100)
+                BackgroundRun.ReportProgress(PercentDone)
             Loop
         Catch ex As Exception
-            ' foo_year keeps the last row parsed. It is still 0 only if the failure came before
+            ' RowYear keeps the last row parsed. It is still 0 only if the failure came before
             ' any row converted, which points to a wrong start row.
-            If foo_year <> 0 Then
-                MsgBox("Error reading the temperature data file at or near the following Year/Month/Day:  " & foo_year & "/" & foo_month & "/" & foo_day & ".", MsgBoxStyle.Critical, "ZALVEBEX Tools - Convert Temperature Units")
+            If RowYear <> 0 Then
+                MsgBox("Error reading the temperature data file at or near the following Year/Month/Day:  " & RowYear & "/" & RowMonth & "/" & RowDay & ".", MsgBoxStyle.Critical, "ZALVEBEX Tools - Convert Temperature Units")
             Else
                 MsgBox("Error reading the temperature data file near the header.  Make sure the row where the data start is correct.", MsgBoxStyle.Critical, "ZALVEBEX Tools - Convert Temperature Units")
             End If
