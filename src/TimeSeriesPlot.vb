@@ -182,7 +182,7 @@ Public Class TimeSeriesPlot
         Dim t_Trend As New StudentsTDistribution
 
         Dim Year, YearMult(0), Count As Integer
-        Dim Sum, XYSum, XSquaredSum, ySum, Y2Sum, SXY, SXX, SLOPE, YINT, StError, XMean, SDev, TOBS, PVAL, DataValue As Double
+        Dim XSquaredSum, XSum, YSum, XYSum, Y2Sum, SXY, SXX, SLOPE, YINT, StError, YMean, SDev, TOBS, PVAL, DataValue As Double
         Dim Data(0) As Double
         Dim TimeSeriesArray() As String
         Dim StreamReader As StreamReader
@@ -330,35 +330,32 @@ Public Class TimeSeriesPlot
         'Calculate the trend line and summary statistics
         For i As Integer = 0 To Count - 1
 
-            ' The sums are named out of step with what they hold. ySum is the sum of year times
-            ' value, XYSum the sum of years, XSquaredSum the sum of values, Sum the sum of squared
-            ' years, and Y2Sum the sum of squared values. The formulas below depend on this
-            ' mapping.
-            ySum = ySum + YearMult(i) * Data(i)
-            XYSum = XYSum + YearMult(i)
-            XSquaredSum = XSquaredSum + Data(i)
-            Sum = Sum + (YearMult(i) ^ 2)
+            ' X is the year and Y the value.
+            XYSum = XYSum + YearMult(i) * Data(i)
+            XSum = XSum + YearMult(i)
+            YSum = YSum + Data(i)
+            XSquaredSum = XSquaredSum + (YearMult(i) ^ 2)
             Y2Sum = Y2Sum + Data(i) ^ 2
 
         Next
 
 
         'Calculate slope and y-intercept
-        SXY = ySum - XYSum * XSquaredSum / Count
-        SXX = Sum - (XYSum ^ 2) / Count
+        SXY = XYSum - XSum * YSum / Count
+        SXX = XSquaredSum - (XSum ^ 2) / Count
         SLOPE = SXY / SXX
         ' The intercept is at year 0, because the years are used as raw x values. It is not at the
         ' start year.
-        YINT = (XSquaredSum - SLOPE * XYSum) / Count
+        YINT = (YSum - SLOPE * XSum) / Count
 
         'Calculate mean and standard deviation
-        XMean = XSquaredSum / Count
+        YMean = YSum / Count
         ' This divides by Count, not Count - 1. For the values 1, 2, 3 it gives sqrt(2 / 3), about
         ' 0.82.
-        SDev = ((Y2Sum - XSquaredSum ^ 2 / Count) / Count) ^ 0.5
+        SDev = ((Y2Sum - YSum ^ 2 / Count) / Count) ^ 0.5
 
         'Calculate standard error of the slope
-        StError = ((Y2Sum - YINT * XSquaredSum - SLOPE * ySum) / (Count - 2)) ^ 0.5 / SXX ^ 0.5
+        StError = ((Y2Sum - YINT * YSum - SLOPE * XYSum) / (Count - 2)) ^ 0.5 / SXX ^ 0.5
 
         'Calculate t statistic and p-value for statistical test of slope
         TOBS = SLOPE / StError
@@ -385,7 +382,7 @@ Public Class TimeSeriesPlot
         If PlotMeanLine.Checked Then
             'Populate the data pairs for the graphing
             For i As Integer = TimeSeriesPlot_StartYear To TimeSeriesPlot_EndYear
-                TimeSeriesMeanList.Add(i, XMean)
+                TimeSeriesMeanList.Add(i, YMean)
             Next
             Dim MeanCurve As LineItem = MyPane.AddCurve("Mean", TimeSeriesMeanList, Color.Black, SymbolType.None)
             MeanCurve.Line.SmoothTension = 0
@@ -408,7 +405,7 @@ Public Class TimeSeriesPlot
         End If
 
         ' Rounding comes after the curves are built, so only the text in PlotStats is rounded.
-        XMean = Math.Round(XMean, 2)
+        YMean = Math.Round(YMean, 2)
         SDev = Math.Round(SDev, 2)
         SLOPE = Math.Round(SLOPE, 4)
         StError = Math.Round(StError, 4)
@@ -416,9 +413,9 @@ Public Class TimeSeriesPlot
 
         ' A p-value below 0.00005 rounds to 0 at four places, so it is shown as a bound instead.
         If PVAL = 0 Then
-            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p < 0.0001"
+            PlotStats.Text = "Mean = " & YMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p < 0.0001"
         Else
-            PlotStats.Text = "Mean = " & XMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p = " & PVAL
+            PlotStats.Text = "Mean = " & YMean & vbCrLf & "Standard Deviation = " & SDev & vbCrLf & "Trend per Year = " & SLOPE & " " & ChrW(177) & " " & StError & vbCrLf & "Slope Test p = " & PVAL
         End If
 
         MyPane.AxisChange()
