@@ -713,6 +713,16 @@ Partial Public Class IntTempRange
             Exit Sub
         End Try
 
+        ' The minimum, maximum and percentile slots below need at least two ranges in each month.
+        If countJan < 2 Or countFeb < 2 Or countMar < 2 Or countApr < 2 Or countMay < 2 Or countJun < 2 Or countJul < 2 Or countAug < 2 Or countSep < 2 Or countOct < 2 Or countNov < 2 Or countDec < 2 Then
+            MsgBox("The modern data file needs at least two interhourly temperature ranges in every month.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "ZALVEBEX Tools - Screen Interhourly Temperature Ranges")
+            HistFIN.Close()
+            SunFIN.Close()
+            FileClose(1)
+            IntTempRange_Exception = 1
+            Exit Sub
+        End If
+
         'Sort data in order from lowest to highest.
         Array.Sort(valueArrayJan)
         Array.Sort(valueArrayFeb)
@@ -1166,14 +1176,13 @@ Partial Public Class IntTempRange
                     CurrentDate = New Date(HistYear, HistMon, HistDay)
 
                     'Fill in missing days
-                    If LastDate.AddDays(1) <> CurrentDate Then
+                    If LastDate.AddDays(1) < CurrentDate Then
                         ' A gap between consecutive rows is filled with one -99 line per missing
                         ' day, starting the day after the previous row, before the current row is
-                        ' handled.
+                        ' handled. A repeated or earlier date leaves nothing to fill.
                         datenow = LastDate.AddDays(1)
 
-                        ' The loop stops only when it reaches CurrentDate, so each row's date must
-                        ' be later than the one before it.
+                        ' The loop stops when it reaches CurrentDate, which lies after LastDate.
                         While True
                             ' The filler lines overwrite HistYear, HistMon and HistDay, so they
                             ' are set back to the current row's date before the row itself is

@@ -13,34 +13,46 @@ Public Class TemperatureTests
         Return Row(Values.ToArray())
     End Function
 
+    ' Runs Screen Interhourly Temperature Ranges with the noon option (6 a.m. to 12 p.m.) on the
+    ' hourly modern rows and on historical AM/PM rows under a heading, and returns the tool.
+    Private Shared Function ScreenRanges(ByVal Modern As List(Of String), ByVal ParamArray Historical() As String) As IntTempRange
+        Dim HistoricalFile As String = DataFile({Row("Year", "Month", "Day", "AM", "PM")}.Concat(Historical).ToArray())
+        Dim Tool As IntTempRange = Open(Of IntTempRange)(MainParent.ScreenInterhoulyTempRangesToolStripMenuItem)
+        SetMember(Tool, "IntTempRange_HistoricalInput", HistoricalFile)
+        SetMember(Tool, "IntTempRange_ModernInput", DataFile(Modern.ToArray()))
+        IntTempRange_Output = OutputBeside(HistoricalFile)
+        Tool.HistDataRowStart.Text = "1"
+        Tool.Column1.Text = "4"
+        Tool.Column2.Text = "5"
+        Tool.ModDataRowStart.Text = "1"
+        Tool.TopHourCorrection.Text = "0"
+        Tool.SolarTimeCorrection.Text = "0"
+        Tool.Time1.SelectedIndex = 1
+        Tool.Time2.SelectedIndex = 0
+        Tool.HeaderInfo.Text = "Ranges"
+        RunTool(Tool)
+        Return Tool
+    End Function
+
+    ' Two modern days in each of the months, with the range from 6 a.m. to 12 p.m. equal to the
+    ' month number.
+    Private Shared Function ModernDays(ByVal Months As IEnumerable(Of Integer)) As List(Of String)
+        Dim Modern As New List(Of String) From {"Modern"}
+        For Each Month As Integer In Months
+            Modern.Add(Hourly(Month, 1, 10 + Month, 10))
+            Modern.Add(Hourly(Month, 2, 10 + Month, 10))
+        Next
+        Return Modern
+    End Function
+
     <Fact>
     Public Sub InterhourlyRangesSkipADayMissingAColumnOfTheNoonOption()
         OnUi(Sub()
                  ' The range from 6 a.m. to 12 p.m. is the month number; a second January day has
                  ' 1 p.m. missing and must be skipped.
-                 Dim Modern As New List(Of String) From {"Modern"}
-                 For Month As Integer = 1 To 12
-                     Modern.Add(Hourly(Month, 1, 10 + Month, 10))
-                     Modern.Add(Hourly(Month, 2, 10 + Month, 10))
-                 Next
+                 Dim Modern As List(Of String) = ModernDays(Enumerable.Range(1, 12))
                  Modern.Add(Hourly(1, 3, 40, -99))
-                 Dim ModernFile As String = DataFile(Modern.ToArray())
-                 Dim HistoricalFile As String = DataFile(Row("Year", "Month", "Day", "AM", "PM"), Row(1900, 1, 1, 10, 10.5), Row(1900, 1, 2, 10, 15))
-
-                 Dim Tool As IntTempRange = Open(Of IntTempRange)(MainParent.ScreenInterhoulyTempRangesToolStripMenuItem)
-                 SetMember(Tool, "IntTempRange_HistoricalInput", HistoricalFile)
-                 SetMember(Tool, "IntTempRange_ModernInput", ModernFile)
-                 IntTempRange_Output = OutputBeside(HistoricalFile)
-                 Tool.HistDataRowStart.Text = "1"
-                 Tool.Column1.Text = "4"
-                 Tool.Column2.Text = "5"
-                 Tool.ModDataRowStart.Text = "1"
-                 Tool.TopHourCorrection.Text = "0"
-                 Tool.SolarTimeCorrection.Text = "0"
-                 Tool.Time1.SelectedIndex = 1
-                 Tool.Time2.SelectedIndex = 0
-                 Tool.HeaderInfo.Text = "Ranges"
-                 RunTool(Tool)
+                 Dim Tool As IntTempRange = ScreenRanges(Modern, Row(1900, 1, 1, 10, 10.5), Row(1900, 1, 2, 10, 15))
 
                  Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
                  Dim Output() As String = File.ReadAllLines(IntTempRange_Output)
@@ -49,6 +61,28 @@ Public Class TemperatureTests
                  ' Historical ranges above the January maximum are marked H+.
                  Assert.Contains(Row(1900, 1, 1, 0.5, "L-"), Output)
                  Assert.Contains(Row(1900, 1, 2, 5, "H+"), Output)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InterhourlyRangesWriteARepeatedHistoricalDayWithoutFilling()
+        OnUi(Sub()
+                 Dim Tool As IntTempRange = ScreenRanges(ModernDays(Enumerable.Range(1, 12)), Row(1900, 1, 1, 10, 11), Row(1900, 1, 2, 10, 11), Row(1900, 1, 2, 10, 11), Row(1900, 1, 4, 10, 11))
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
+                 Dim Output() As String = File.ReadAllLines(IntTempRange_Output)
+                 Assert.Equal({Row(1900, 1, 1, 1, " "), Row(1900, 1, 2, 1, " "), Row(1900, 1, 2, 1, " "), Row(1900, 1, 3, -99, " "), Row(1900, 1, 4, 1, " ")}, Output.Skip(Array.IndexOf(Output, Row("Year", "Month", "Day", "Diff", "Flags")) + 1))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InterhourlyRangesReportAMonthThatTheModernDataLackAndReleaseTheFiles()
+        OnUi(Sub()
+                 Dim Tool As IntTempRange = ScreenRanges(ModernDays(Enumerable.Range(1, 11)), Row(1900, 1, 1, 10, 11))
+                 Assert.Equal("Status:  Run Failed", Tool.Status_Label.Text)
+                 Assert.Equal({"The modern data file needs at least two interhourly temperature ranges in every month."}, Messages)
+                 Tool.Close()
+                 Tool = ScreenRanges(ModernDays(Enumerable.Range(1, 12)), Row(1900, 1, 1, 10, 11))
+                 Assert.Equal("Status:  Run Completed Successfully", Tool.Status_Label.Text)
              End Sub)
     End Sub
 
