@@ -436,7 +436,7 @@ Public Class ColdWaves
             Next
 
             '---- Reset number of rows for skipped header ----
-            Number_RowsI = (Number_RowsI - (ColdWaves_RowStart - 1)) * 2
+            Number_RowsI = Number_RowsI - (ColdWaves_RowStart - 1)
         End If
 
         '---- Read Input File For Date Range ----
@@ -445,6 +445,8 @@ Public Class ColdWaves
         Number_RowsI_Max += 1
         Select Case ColdWaves_Percentile
             Case 1
+                ' The percentile pass and the counting pass each read the rows once.
+                Number_RowsI = Number_RowsI * 2
                 Try
                     Do While InCWData.Peek <> -1
                         IRow = InCWData.ReadLine
@@ -560,14 +562,15 @@ Public Class ColdWaves
                 Percentile_Fraction = Math.Round(Percentile_Fraction, 2)
                 ' Example with entry 25: the fraction is 0.25 and 1 / 0.25 = 4. For 200 drops, 200
                 ' Mod 4 = 0, so NormalN = 50 and index 49 is read. For 205 drops, 205 Mod 4 = 1,
-                ' so NormalN = Truncate(51.25) = 51 and index 50 is read.
+                ' so NormalN = Truncate(51.25) = 51 and index 50 is read. When NormalN is 0, as
+                ' for 5 drops at entry 10, index 0 is read.
                 Infinite_Test = ColdWaveCounterFlag Mod (1 / Percentile_Fraction)
                 If Infinite_Test = 0 Then
                     NormalN = CInt(ColdWaveCounterFlag * Percentile_Fraction)
-                    CriticalTemp = PercentileArray(NormalN - 1)
+                    CriticalTemp = PercentileArray(Math.Max(NormalN, 1) - 1)
                 Else
                     NormalN = CInt(Math.Truncate(ColdWaveCounterFlag * Percentile_Fraction))
-                    CriticalTemp = PercentileArray(NormalN - 1)
+                    CriticalTemp = PercentileArray(Math.Max(NormalN, 1) - 1)
                 End If
 
 

@@ -49,6 +49,35 @@ Public Class EventsTests
     End Sub
 
     <Fact>
+    Public Sub ColdWavePercentileCountsBothPassesFromStartRowOne()
+        OnUi(Sub()
+                 Dim Progress As New List(Of Integer)
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        SetMember(Tool, "ColdWaves_Input", DataFile(Row("Year", "Month", "Day", "Temp"),
+                                                            Row(2000, 1, 1, 20), Row(2000, 1, 2, 12), Row(2000, 1, 3, 11), Row(2000, 1, 4, 5)))
+                                                        Tool.DataRowStart.Text = "1"
+                                                        Tool.Percentile.Checked = True
+                                                        Tool.TempChangeEntry.Text = "50"
+                                                        AddHandler CType(GetMember(Tool, "BackgroundRun"), ComponentModel.BackgroundWorker).ProgressChanged, Sub(Sender, e) Progress.Add(e.ProgressPercentage)
+                                                    End Sub)
+                 Assert.Equal("Critical Temperature Depression = 1", Output(2))
+                 Assert.Equal({20, 30, 40, 50, 70, 80, 90, 100}, Progress)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColdWavePercentileBelowOneStepTakesTheSmallestDrop()
+        OnUi(Sub()
+                 ' Drops of 8, 1, 6, 1 and 8: a tenth of five drops is less than one drop.
+                 Dim Output() As String = ColdWaves(Sub(Tool)
+                                                        Tool.Percentile.Checked = True
+                                                        Tool.TempChangeEntry.Text = "10"
+                                                    End Sub, "20", "12", "11", "5", "4", "-4")
+                 Assert.Equal("Critical Temperature Depression = 1", Output(2))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ColdWaveErrorBoundsSkipMissingDays()
         OnUi(Sub()
                  Dim Output() As String = ColdWaves(Sub(Tool)
