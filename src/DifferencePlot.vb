@@ -549,8 +549,9 @@ Public Class DifferencePlot
         ' This line is taken as the header. Its tab-separated fields supply the station names used
         ' in the chart title.
         Reader = DataLine.ReadLine()
-        Dim InputLabels() As String = Reader.Split(ControlChars.Tab)
         Try
+            ' A file that ends before this line leaves Reader empty and lands in the Catch.
+            Dim InputLabels() As String = Reader.Split(ControlChars.Tab)
             ' Station entries are 1-based column numbers that also count the date columns. A 0, or
             ' a column beyond the header's last field, lands in the Catch.
             Station1Read = InputLabels(DifferencePlot_Station1 - 1)

@@ -450,11 +450,12 @@ Public Class SpaghettiPlots
                 Dim dataln As String = oInput.ReadLine()
                 Dim DataLns As String = dataln
                 Dim DataStr() As String
-                DataStr = DataLns.Split(vbTab)
                 ' Probes the last column the daily layout needs: three date columns plus N
-                ' stations puts the last at index N+2, e.g. N=4 needs index 6. A shorter header
-                ' throws and is reported as a station-count mismatch.
+                ' stations puts the last at index N+2, e.g. N=4 needs index 6. A shorter header,
+                ' or none because the file ends first, throws and is reported as a station-count
+                ' mismatch.
                 Try
+                    DataStr = DataLns.Split(vbTab)
                     If DailyFormat.Checked = True Then
                         sStations(iStationStart) = DataStr(SpaghettiPlots_TotalStations + 2)
                     ElseIf MonthlyFormat.Checked = True Then

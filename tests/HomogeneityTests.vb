@@ -14,23 +14,30 @@ Public Class HomogeneityTests
         Return DataFile(Lines.ToArray())
     End Function
 
+    ' Opens Difference Series Plot on the daily pair, segment 1 from 1/1 to 1/5 and segment 2 from
+    ' 1/5 to 1/10 of 2000, with the heading on the given Start Row.
+    Private Shared Function DifferencePlotOfThePair(ByVal StartRow As String) As DifferencePlot
+        Dim Tool As DifferencePlot = Open(Of DifferencePlot)(MainParent.DifferenceSeriesPlotToolStripMenuItem)
+        SetMember(Tool, "DifferencePlot_Input", DailyPair())
+        Tool.InputFileLocation.Text = "input.txt"
+        Tool.DataRowStartEntry.Text = StartRow
+        Tool.Station1Entry.Text = "4"
+        Tool.Station2Entry.Text = "5"
+        Tool.YAxisEntry.Text = "Difference"
+        Tool.DailyFormat.Checked = True
+        Dim Entries() As TextBox = {Tool.StartYear1Entry, Tool.StartMonth1Entry, Tool.StartDay1Entry, Tool.EndYear1Entry, Tool.EndMonth1Entry, Tool.EndDay1Entry,
+                                    Tool.StartYear2Entry, Tool.StartMonth2Entry, Tool.StartDay2Entry, Tool.EndYear2Entry, Tool.EndMonth2Entry, Tool.EndDay2Entry}
+        Dim Values() As String = {"2000", "1", "1", "2000", "1", "5", "2000", "1", "5", "2000", "1", "10"}
+        For i As Integer = 0 To Entries.Length - 1
+            Entries(i).Text = Values(i)
+        Next
+        Return Tool
+    End Function
+
     <Fact>
     Public Sub DifferencePlotReadsTheHeadingOnStartRowAndStartsSegmentTwoAfresh()
         OnUi(Sub()
-                 Dim Tool As DifferencePlot = Open(Of DifferencePlot)(MainParent.DifferenceSeriesPlotToolStripMenuItem)
-                 SetMember(Tool, "DifferencePlot_Input", DailyPair())
-                 Tool.InputFileLocation.Text = "input.txt"
-                 Tool.DataRowStartEntry.Text = "2"
-                 Tool.Station1Entry.Text = "4"
-                 Tool.Station2Entry.Text = "5"
-                 Tool.YAxisEntry.Text = "Difference"
-                 Tool.DailyFormat.Checked = True
-                 Dim Entries() As TextBox = {Tool.StartYear1Entry, Tool.StartMonth1Entry, Tool.StartDay1Entry, Tool.EndYear1Entry, Tool.EndMonth1Entry, Tool.EndDay1Entry,
-                                             Tool.StartYear2Entry, Tool.StartMonth2Entry, Tool.StartDay2Entry, Tool.EndYear2Entry, Tool.EndMonth2Entry, Tool.EndDay2Entry}
-                 Dim Values() As String = {"2000", "1", "1", "2000", "1", "5", "2000", "1", "5", "2000", "1", "10"}
-                 For i As Integer = 0 To Entries.Length - 1
-                     Entries(i).Text = Values(i)
-                 Next
+                 Dim Tool As DifferencePlot = DifferencePlotOfThePair("2")
                  Tool.Plot.PerformClick()
 
                  Assert.Empty(Messages)
@@ -42,6 +49,18 @@ Public Class HomogeneityTests
                  Assert.Equal(New Date(2000, 1, 5).ToOADate(), Pane.CurveList(1).Points(0).X)
                  Assert.Equal(3.0, Pane.CurveList(1).Points(0).Y)
                  Assert.True(WhiteOnScreen(Tool.DifferenceChart) > 0.5, "The chart does not show on screen.")
+                 Tool.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DifferencePlotReportsAStartRowPastTheEndOfTheFile()
+        OnUi(Sub()
+                 Dim Tool As DifferencePlot = DifferencePlotOfThePair("20")
+                 Tool.Plot.PerformClick()
+                 Pump()
+                 Assert.Equal({"Error reading the input data near the header.  Make sure the row where the data start and the station columns are correct."}, Messages)
+                 Assert.True(Tool.Plot.Enabled)
                  Tool.Close()
              End Sub)
     End Sub
@@ -96,20 +115,24 @@ Public Class HomogeneityTests
     End Sub
 
     <Fact>
-    Public Sub SpaghettiPlotRejectsMoreMonthlyStationsThanTheFileHolds()
+    Public Sub SpaghettiPlotRejectsAHeadingWithoutTheStations()
         OnUi(Sub()
                  Dim Monthly As String = DataFile(Row("Year", "Month", "A", "B", "C"), Row(2000, 1, 1, 2, 3), Row(2000, 2, 4, 5, 6))
                  Dim Tool As SpaghettiPlots = Open(Of SpaghettiPlots)(MainParent.SpaghettiPlotToolStripMenuItem)
                  SetMember(Tool, "SpaghettiPlots_Input", Monthly)
                  Tool.InputFileLocation.Text = "input.txt"
                  Tool.MonthlyFormat.Checked = True
-                 FillSpaghetti(Tool, "4", "2000", "1", "", "2000", "2")
-                 Tool.DataRowStartEntry.Text = "1"
-                 Tool.Plot.PerformClick()
-                 Pump()
-                 Assert.Equal({"The number of input stations input does not match the input file."}, Messages)
-                 Assert.True(Tool.Plot.Enabled)
-                 Assert.Equal("Plot", Tool.Plot.Text)
+                 ' More stations than the heading holds, then a Start Row past the end of the file.
+                 For Each StartRow As String In {"1", "9"}
+                     FillSpaghetti(Tool, If(StartRow = "1", "4", "3"), "2000", "1", "", "2000", "2")
+                     Tool.DataRowStartEntry.Text = StartRow
+                     Messages.Clear()
+                     Tool.Plot.PerformClick()
+                     Pump()
+                     Assert.Equal({"The number of input stations input does not match the input file."}, Messages)
+                     Assert.True(Tool.Plot.Enabled)
+                     Assert.Equal("Plot", Tool.Plot.Text)
+                 Next
                  Tool.Close()
              End Sub)
     End Sub
