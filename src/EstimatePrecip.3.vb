@@ -38,6 +38,8 @@ Partial Public Class EstimatePrecip
         Dim DividePoint As Integer
         Dim SumDifference As Double
         Dim SumYears As Double
+        ' The number of pairs added into SumDifference or SumYears, those with no -99 on either side.
+        Dim PairCount As Integer
         Dim EstimatedPrecip As Double
         Dim AllPrecipMonthlyDifference As Double
         Dim NewPrecip As Double
@@ -582,13 +584,14 @@ Partial Public Class EstimatePrecip
                         ' side is -99.
                         If JanuaryAll_Array(L) <> -99 And JanuaryThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JanuaryAll_Array(L) - JanuaryThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    ' The divisor counts every slot from DividePoint to N, including pairs skipped
-                    ' for -99. Example: slots 4..9 with differences 0.2, 0.4, 0.3, 0.1, 0.2 and
-                    ' 0.6 give 1.8 / 6 = 0.3.
-                    Avg_Diff_Jan = SumDifference / (January_Year - DividePoint + 1)
+                    ' The divisor counts the pairs added, so pairs skipped for -99 are left out of
+                    ' it, and a month with none keeps an offset of 0. Example: slots 4..9 with
+                    ' differences 0.2, 0.4, 0.3, 0.1, 0.2 and 0.6 give 1.8 / 6 = 0.3.
+                    Avg_Diff_Jan = SumDifference / Math.Max(PairCount, 1)
                     ' Type 1 keeps two decimals and type 2 keeps whole numbers. Math.Round without
                     ' a mode rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
                     Select Case EstimatePrecip_PrecipType
@@ -600,6 +603,7 @@ Partial Public Class EstimatePrecip
                     ' Every month adds into the same SumDifference, so it must be cleared before
                     ' the next month.
                     SumDifference = 0
+                    PairCount = 0
 
                     ' February through December repeat January's steps, each with its own arrays
                     ' and counter.
@@ -608,10 +612,11 @@ Partial Public Class EstimatePrecip
                     For L = DividePoint To February_Year
                         If FebruaryAll_Array(L) <> -99 And FebruaryThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (FebruaryAll_Array(L) - FebruaryThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Feb = SumDifference / (February_Year - DividePoint + 1)
+                    Avg_Diff_Feb = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Feb = Math.Round(Avg_Diff_Feb, 2)
@@ -619,16 +624,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Feb = Math.Round(Avg_Diff_Feb)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(March_Year / 2)
 
                     For L = DividePoint To March_Year
                         If MarchAll_Array(L) <> -99 And MarchThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (MarchAll_Array(L) - MarchThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Mar = SumDifference / (March_Year - DividePoint + 1)
+                    Avg_Diff_Mar = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Mar = Math.Round(Avg_Diff_Mar, 2)
@@ -636,16 +643,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Mar = Math.Round(Avg_Diff_Mar)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(April_Year / 2)
 
                     For L = DividePoint To April_Year
                         If AprilAll_Array(L) <> -99 And AprilThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (AprilAll_Array(L) - AprilThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Apr = SumDifference / (April_Year - DividePoint + 1)
+                    Avg_Diff_Apr = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Apr = Math.Round(Avg_Diff_Apr, 2)
@@ -653,16 +662,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Apr = Math.Round(Avg_Diff_Apr)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(May_Year / 2)
 
                     For L = DividePoint To May_Year
                         If MayAll_Array(L) <> -99 And MayThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (MayAll_Array(L) - MayThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_May = SumDifference / (May_Year - DividePoint + 1)
+                    Avg_Diff_May = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_May = Math.Round(Avg_Diff_May, 2)
@@ -670,16 +681,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_May = Math.Round(Avg_Diff_May)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(June_Year / 2)
 
                     For L = DividePoint To June_Year
                         If JuneAll_Array(L) <> -99 And JuneThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JuneAll_Array(L) - JuneThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Jun = SumDifference / (June_Year - DividePoint + 1)
+                    Avg_Diff_Jun = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Jun = Math.Round(Avg_Diff_Jun, 2)
@@ -687,16 +700,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Jun = Math.Round(Avg_Diff_Jun)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(July_Year / 2)
 
                     For L = DividePoint To July_Year
                         If JulyAll_Array(L) <> -99 And JulyThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JulyAll_Array(L) - JulyThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Jul = SumDifference / (July_Year - DividePoint + 1)
+                    Avg_Diff_Jul = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Jul = Math.Round(Avg_Diff_Jul, 2)
@@ -704,16 +719,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Jul = Math.Round(Avg_Diff_Jul)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(August_Year / 2)
 
                     For L = DividePoint To August_Year
                         If AugustAll_Array(L) <> -99 And AugustThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (AugustAll_Array(L) - AugustThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Aug = SumDifference / (August_Year - DividePoint + 1)
+                    Avg_Diff_Aug = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Aug = Math.Round(Avg_Diff_Aug, 2)
@@ -721,16 +738,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Aug = Math.Round(Avg_Diff_Aug)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(September_Year / 2)
 
                     For L = DividePoint To September_Year
                         If SeptemberAll_Array(L) <> -99 And SeptemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (SeptemberAll_Array(L) - SeptemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Sep = SumDifference / (September_Year - DividePoint + 1)
+                    Avg_Diff_Sep = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Sep = Math.Round(Avg_Diff_Sep, 2)
@@ -738,16 +757,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Sep = Math.Round(Avg_Diff_Sep)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(October_Year / 2)
 
                     For L = DividePoint To October_Year
                         If OctoberAll_Array(L) <> -99 And OctoberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (OctoberAll_Array(L) - OctoberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Oct = SumDifference / (October_Year - DividePoint + 1)
+                    Avg_Diff_Oct = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Oct = Math.Round(Avg_Diff_Oct, 2)
@@ -755,16 +776,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Oct = Math.Round(Avg_Diff_Oct)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(November_Year / 2)
 
                     For L = DividePoint To November_Year
                         If NovemberAll_Array(L) <> -99 And NovemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (NovemberAll_Array(L) - NovemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Nov = SumDifference / (November_Year - DividePoint + 1)
+                    Avg_Diff_Nov = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Nov = Math.Round(Avg_Diff_Nov, 2)
@@ -772,16 +795,18 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Nov = Math.Round(Avg_Diff_Nov)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     DividePoint = CInt(December_Year / 2)
 
                     For L = DividePoint To December_Year
                         If DecemberAll_Array(L) <> -99 And DecemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (DecemberAll_Array(L) - DecemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    Avg_Diff_Dec = SumDifference / (December_Year - DividePoint + 1)
+                    Avg_Diff_Dec = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Dec = Math.Round(Avg_Diff_Dec, 2)
@@ -789,6 +814,7 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Dec = Math.Round(Avg_Diff_Dec)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                 End If
 
@@ -801,10 +827,11 @@ Partial Public Class EstimatePrecip
                     For L = DividePoint To All_Year
                         If All_Array(L) <> -99 And Threshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (All_Array(L) - Threshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    DifferenceAdjustment = SumDifference / (All_Year - DividePoint + 1)
+                    DifferenceAdjustment = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             DifferenceAdjustment = Math.Round(DifferenceAdjustment, 2)
@@ -812,6 +839,7 @@ Partial Public Class EstimatePrecip
                             DifferenceAdjustment = Math.Round(DifferenceAdjustment)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
                 End If
 
                 ' The initial offsets go only to the statistics file. They are replaced by the
@@ -869,12 +897,13 @@ Partial Public Class EstimatePrecip
                                     InitialHighJanuaryError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    ' The divisor is DividePoint + 1, the number of slots in the verification
-                    ' range, including pairs skipped for -99.
-                    InitialAverageJanuaryError = SumYears / (DividePoint + 1)
+                    ' The divisor is the number of pairs added from the verification range, so
+                    ' pairs skipped for -99 are left out of it.
+                    InitialAverageJanuaryError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowJanuaryError = Math.Round(InitialLowJanuaryError, 2)
@@ -888,6 +917,7 @@ Partial Public Class EstimatePrecip
                     ' SumYears is shared by every month and by the annual block, so it must be
                     ' cleared here.
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowFebruaryError = 0
                     InitialHighFebruaryError = 0
@@ -904,10 +934,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighFebruaryError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageFebruaryError = SumYears / (DividePoint + 1)
+                    InitialAverageFebruaryError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowFebruaryError = Math.Round(InitialLowFebruaryError, 2)
@@ -919,6 +950,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageFebruaryError = Math.Round(InitialAverageFebruaryError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowMarchError = 0
                     InitialHighMarchError = 0
@@ -935,10 +967,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighMarchError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageMarchError = SumYears / (DividePoint + 1)
+                    InitialAverageMarchError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowMarchError = Math.Round(InitialLowMarchError, 2)
@@ -950,6 +983,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageMarchError = Math.Round(InitialAverageMarchError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowAprilError = 0
                     InitialHighAprilError = 0
@@ -966,10 +1000,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighAprilError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageAprilError = SumYears / (DividePoint + 1)
+                    InitialAverageAprilError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowAprilError = Math.Round(InitialLowAprilError, 2)
@@ -981,6 +1016,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageAprilError = Math.Round(InitialAverageAprilError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowMayError = 0
                     InitialHighMayError = 0
@@ -997,10 +1033,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighMayError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageMayError = SumYears / (DividePoint + 1)
+                    InitialAverageMayError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowMayError = Math.Round(InitialLowMayError, 2)
@@ -1012,6 +1049,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageMayError = Math.Round(InitialAverageMayError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowJuneError = 0
                     InitialHighJuneError = 0
@@ -1028,10 +1066,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighJuneError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageJuneError = SumYears / (DividePoint + 1)
+                    InitialAverageJuneError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowJuneError = Math.Round(InitialLowJuneError, 2)
@@ -1043,6 +1082,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageJuneError = Math.Round(InitialAverageJuneError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowJulyError = 0
                     InitialHighJulyError = 0
@@ -1059,10 +1099,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighJulyError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageJulyError = SumYears / (DividePoint + 1)
+                    InitialAverageJulyError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowJulyError = Math.Round(InitialLowJulyError, 2)
@@ -1074,6 +1115,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageJulyError = Math.Round(InitialAverageJulyError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowAugustError = 0
                     InitialHighAugustError = 0
@@ -1090,10 +1132,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighAugustError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageAugustError = SumYears / (DividePoint + 1)
+                    InitialAverageAugustError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowAugustError = Math.Round(InitialLowAugustError, 2)
@@ -1105,6 +1148,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageAugustError = Math.Round(InitialAverageAugustError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowSeptemberError = 0
                     InitialHighSeptemberError = 0
@@ -1121,10 +1165,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighSeptemberError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageSeptemberError = SumYears / (DividePoint + 1)
+                    InitialAverageSeptemberError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowSeptemberError = Math.Round(InitialLowSeptemberError, 2)
@@ -1136,6 +1181,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageSeptemberError = Math.Round(InitialAverageSeptemberError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowOctoberError = 0
                     InitialHighOctoberError = 0
@@ -1152,10 +1198,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighOctoberError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageOctoberError = SumYears / (DividePoint + 1)
+                    InitialAverageOctoberError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowOctoberError = Math.Round(InitialLowOctoberError, 2)
@@ -1167,6 +1214,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageOctoberError = Math.Round(InitialAverageOctoberError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowNovemberError = 0
                     InitialHighNovemberError = 0
@@ -1183,10 +1231,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighNovemberError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageNovemberError = SumYears / (DividePoint + 1)
+                    InitialAverageNovemberError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowNovemberError = Math.Round(InitialLowNovemberError, 2)
@@ -1198,6 +1247,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageNovemberError = Math.Round(InitialAverageNovemberError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                     InitialLowDecemberError = 0
                     InitialHighDecemberError = 0
@@ -1214,10 +1264,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighDecemberError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageDecemberError = SumYears / (DividePoint + 1)
+                    InitialAverageDecemberError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowDecemberError = Math.Round(InitialLowDecemberError, 2)
@@ -1229,6 +1280,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageDecemberError = Math.Round(InitialAverageDecemberError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
 
                 End If
 
@@ -1250,10 +1302,11 @@ Partial Public Class EstimatePrecip
                                     InitialHighAdjustmentError = AllPrecipMonthlyDifference
                             End Select
                             SumYears = SumYears + AllPrecipMonthlyDifference
+                            PairCount = PairCount + 1
                         End If
                     Next
 
-                    InitialAverageAdjustmentError = SumYears / (DividePoint + 1)
+                    InitialAverageAdjustmentError = SumYears / PairCount
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             InitialLowAdjustmentError = Math.Round(InitialLowAdjustmentError, 2)
@@ -1265,6 +1318,7 @@ Partial Public Class EstimatePrecip
                             InitialAverageAdjustmentError = Math.Round(InitialAverageAdjustmentError)
                     End Select
                     SumYears = 0
+                    PairCount = 0
                 End If
 
                 PrintLine(2, "Verification of Initial Derived Differences:")
@@ -1302,10 +1356,11 @@ Partial Public Class EstimatePrecip
                     For L = 0 To January_Year
                         If JanuaryAll_Array(L) <> -99 And JanuaryThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JanuaryAll_Array(L) - JanuaryThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    ' The divisor N + 1 counts every slot, including pairs skipped for -99.
-                    Avg_Diff_Jan = SumDifference / (January_Year + 1)
+                    ' As above, the divisor counts only the pairs added.
+                    Avg_Diff_Jan = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Jan = Math.Round(Avg_Diff_Jan, 2)
@@ -1313,13 +1368,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Jan = Math.Round(Avg_Diff_Jan)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To February_Year
                         If FebruaryAll_Array(L) <> -99 And FebruaryThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (FebruaryAll_Array(L) - FebruaryThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Feb = SumDifference / (February_Year + 1)
+                    Avg_Diff_Feb = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Feb = Math.Round(Avg_Diff_Feb, 2)
@@ -1327,13 +1384,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Feb = Math.Round(Avg_Diff_Feb)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To March_Year
                         If MarchAll_Array(L) <> -99 And MarchThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (MarchAll_Array(L) - MarchThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Mar = SumDifference / (March_Year + 1)
+                    Avg_Diff_Mar = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Mar = Math.Round(Avg_Diff_Mar, 2)
@@ -1341,13 +1400,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Mar = Math.Round(Avg_Diff_Mar)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To April_Year
                         If AprilAll_Array(L) <> -99 And AprilThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (AprilAll_Array(L) - AprilThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Apr = SumDifference / (April_Year + 1)
+                    Avg_Diff_Apr = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Apr = Math.Round(Avg_Diff_Apr, 2)
@@ -1355,13 +1416,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Apr = Math.Round(Avg_Diff_Apr)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To May_Year
                         If MayAll_Array(L) <> -99 And MayThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (MayAll_Array(L) - MayThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_May = SumDifference / (May_Year + 1)
+                    Avg_Diff_May = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_May = Math.Round(Avg_Diff_May, 2)
@@ -1369,13 +1432,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_May = Math.Round(Avg_Diff_May)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To June_Year
                         If JuneAll_Array(L) <> -99 And JuneThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JuneAll_Array(L) - JuneThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Jun = SumDifference / (June_Year + 1)
+                    Avg_Diff_Jun = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Jun = Math.Round(Avg_Diff_Jun, 2)
@@ -1383,13 +1448,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Jun = Math.Round(Avg_Diff_Jun)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To July_Year
                         If JulyAll_Array(L) <> -99 And JulyThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (JulyAll_Array(L) - JulyThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Jul = SumDifference / (July_Year + 1)
+                    Avg_Diff_Jul = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Jul = Math.Round(Avg_Diff_Jul, 2)
@@ -1397,13 +1464,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Jul = Math.Round(Avg_Diff_Jul)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To August_Year
                         If AugustAll_Array(L) <> -99 And AugustThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (AugustAll_Array(L) - AugustThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Aug = SumDifference / (August_Year + 1)
+                    Avg_Diff_Aug = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Aug = Math.Round(Avg_Diff_Aug, 2)
@@ -1411,13 +1480,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Aug = Math.Round(Avg_Diff_Aug)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To September_Year
                         If SeptemberAll_Array(L) <> -99 And SeptemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (SeptemberAll_Array(L) - SeptemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Sep = SumDifference / (September_Year + 1)
+                    Avg_Diff_Sep = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Sep = Math.Round(Avg_Diff_Sep, 2)
@@ -1425,13 +1496,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Sep = Math.Round(Avg_Diff_Sep)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To October_Year
                         If OctoberAll_Array(L) <> -99 And OctoberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (OctoberAll_Array(L) - OctoberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Oct = SumDifference / (October_Year + 1)
+                    Avg_Diff_Oct = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Oct = Math.Round(Avg_Diff_Oct, 2)
@@ -1439,13 +1512,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Oct = Math.Round(Avg_Diff_Oct)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To November_Year
                         If NovemberAll_Array(L) <> -99 And NovemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (NovemberAll_Array(L) - NovemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Nov = SumDifference / (November_Year + 1)
+                    Avg_Diff_Nov = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Nov = Math.Round(Avg_Diff_Nov, 2)
@@ -1453,13 +1528,15 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Nov = Math.Round(Avg_Diff_Nov)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                     For L = 0 To December_Year
                         If DecemberAll_Array(L) <> -99 And DecemberThreshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (DecemberAll_Array(L) - DecemberThreshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    Avg_Diff_Dec = SumDifference / (December_Year + 1)
+                    Avg_Diff_Dec = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             Avg_Diff_Dec = Math.Round(Avg_Diff_Dec, 2)
@@ -1467,6 +1544,7 @@ Partial Public Class EstimatePrecip
                             Avg_Diff_Dec = Math.Round(Avg_Diff_Dec)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
                 End If
 
                 If EstimatePrecip_InputFormat = 2 Then
@@ -1476,9 +1554,10 @@ Partial Public Class EstimatePrecip
                     For L = 0 To All_Year
                         If All_Array(L) <> -99 And Threshold_Array(L) <> -99 Then
                             SumDifference = SumDifference + (All_Array(L) - Threshold_Array(L))
+                            PairCount = PairCount + 1
                         End If
                     Next
-                    DifferenceAdjustment = SumDifference / (All_Year + 1)
+                    DifferenceAdjustment = SumDifference / Math.Max(PairCount, 1)
                     Select Case EstimatePrecip_PrecipType
                         Case 1
                             DifferenceAdjustment = Math.Round(DifferenceAdjustment, 2)
@@ -1486,6 +1565,7 @@ Partial Public Class EstimatePrecip
                             DifferenceAdjustment = Math.Round(DifferenceAdjustment)
                     End Select
                     SumDifference = 0
+                    PairCount = 0
 
                 End If
 

@@ -85,6 +85,24 @@ Public Class PrecipitationTests
     End Sub
 
     <Fact>
+    Public Sub EstimatePrecipitationAveragesTheOffsetOverThePairsWithBothValues()
+        OnUi(Sub()
+                 ' January reads 1.0 above the threshold station in 2000 and 2002, and is missing in 2001.
+                 Dim Output() As String = Estimate({Row("Year", "Month", "Precip"), Row(2000, 1, 2), Row(2001, 1, -99), Row(2002, 1, 2), Row(2003, 1, -99)},
+                                                   {Row("Year", "Month", "Precip"), Row(2000, 1, 1), Row(2001, 1, 1), Row(2002, 1, 1), Row(2003, 1, 2.5)},
+                                                   Sub(Tool)
+                                                       Dim Dates() As TextBox = {Tool.DerStartYearEntry, Tool.DerStartMonthEntry, Tool.DerEndYearEntry, Tool.DerEndMonthEntry,
+                                                                                 Tool.AdjStartYearEntry, Tool.AdjStartMonthEntry, Tool.AdjEndYearEntry, Tool.AdjEndMonthEntry}
+                                                       Dim Values() As String = {"2000", "1", "2002", "1", "2003", "1", "2003", "1"}
+                                                       For i As Integer = 0 To Dates.Length - 1
+                                                           Dates(i).Text = Values(i)
+                                                       Next
+                                                   End Sub)
+                 Assert.Equal(Row(2003, 1, 3.5), Output.Last())
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EstimatePrecipitationStopsAtAOneYearAdjustmentPeriod()
         OnUi(Sub()
                  Dim AllRows As New List(Of String) From {Row("Year", "Precip")}
