@@ -961,7 +961,8 @@ Public Class PrecipPercent
 
             'Read the historical dataset
             Try
-                ' Each historical row produces exactly one output row, whatever its month.
+                ' Each historical row produces exactly one output row, whatever its month. A row
+                ' of an unchecked month gets -99.
                 Do While ModernSourceFile.Peek <> -1
                     HistoricalRecordCode = ModernSourceFile.ReadLine()
                     HistoricalRecord = HistoricalRecordCode.Split(vbTab)
@@ -970,6 +971,7 @@ Public Class PrecipPercent
                     ' The value is parsed before the month check, so a bad value in an unchecked
                     ' month still stops the run.
                     HistoricalData = CDbl(HistoricalRecord(PrecipPercent_HistPrecipColumn - 1))
+                    Percent = -99
 
                     'Only process data if the data month is January and the button in the command line is selected
                     If RecordMonth = 1 And PrecipPercent_CheckJan = 1 Then

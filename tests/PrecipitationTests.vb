@@ -36,6 +36,19 @@ Public Class PrecipitationTests
     End Sub
 
     <Fact>
+    Public Sub PercentagesMarkTheRowsOfUncheckedMonthsMissing()
+        OnUi(Sub()
+                 Dim Output() As String = Percentages({Row("Year", "Month", "Precip"), Row(1900, 1, 2.4), Row(1900, 2, 1.2)},
+                                                      {Row("Year", "Month", "Precip"), Row(2000, 1, 2.4), Row(2000, 2, 2.4)},
+                                                      Sub(Tool)
+                                                          Tool.PercentofNormalButton.Checked = True
+                                                          Tool.CheckJan.Checked = True
+                                                      End Sub)
+                 Assert.Equal({Row(1900, 1, 100), Row(1900, 2, -99)}, Output.Skip(3))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PercentilesByRangeCountEachMonthOnce()
         OnUi(Sub()
                  Dim Output() As String = Percentages({Row("Year", "Month", "Precip"), Row(1900, 3, 0), Row(1900, 4, 4.5), Row(1900, 5, 0)},
