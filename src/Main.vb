@@ -11,11 +11,11 @@ Public Class Main
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' MainParent must hold this form before any menu handler runs, because every child window
         ' takes it as its MdiParent. Load runs before the menus can be clicked, so the order
-        ' holds. The user's guide path is built from the current working directory at load time,
-        ' not from where the program file sits.
+        ' holds. The user's guide path is built from the folder that holds the program file, so it
+        ' does not depend on the working directory the program was started from.
         MainParent = Me
         'Retrieve the directory location of the SyriZaUG.chm file
-        SyriZaDirectory = IO.Directory.GetCurrentDirectory
+        SyriZaDirectory = Application.StartupPath
         'Determine the location of the SyriZaUG.chm file
         SyriZaUG = SyriZaDirectory + "\SyriZaUG.chm"
         'Point the system help file to the user's guide help file
