@@ -79,20 +79,22 @@ Public Class PrecipitationTests
         Return File.ReadAllLines(OutputBeside(AllFile))
     End Function
 
+    ' Enters the derivation and adjustment periods (start year, start month, end year, end month).
+    Private Shared Sub EnterMonthlyPeriods(ByVal Tool As EstimatePrecip, ByVal ParamArray Values() As String)
+        Dim Dates() As TextBox = {Tool.DerStartYearEntry, Tool.DerStartMonthEntry, Tool.DerEndYearEntry, Tool.DerEndMonthEntry,
+                                  Tool.AdjStartYearEntry, Tool.AdjStartMonthEntry, Tool.AdjEndYearEntry, Tool.AdjEndMonthEntry}
+        For i As Integer = 0 To Dates.Length - 1
+            Dates(i).Text = Values(i)
+        Next
+    End Sub
+
     <Fact>
     Public Sub EstimatePrecipitationGivesEveryMonthItsOwnOffset()
         OnUi(Sub()
                  ' In 2000 both January and February read 1.0 above the threshold station.
                  Dim Output() As String = Estimate({Row("Year", "Month", "Precip"), Row(2000, 1, 2), Row(2000, 2, 2), Row(2001, 1, -99), Row(2001, 2, -99)},
                                                    {Row("Year", "Month", "Precip"), Row(2000, 1, 1), Row(2000, 2, 1), Row(2001, 1, 2.5), Row(2001, 2, 2.5)},
-                                                   Sub(Tool)
-                                                       Dim Dates() As TextBox = {Tool.DerStartYearEntry, Tool.DerStartMonthEntry, Tool.DerEndYearEntry, Tool.DerEndMonthEntry,
-                                                                                 Tool.AdjStartYearEntry, Tool.AdjStartMonthEntry, Tool.AdjEndYearEntry, Tool.AdjEndMonthEntry}
-                                                       Dim Values() As String = {"2000", "1", "2000", "2", "2001", "1", "2001", "2"}
-                                                       For i As Integer = 0 To Dates.Length - 1
-                                                           Dates(i).Text = Values(i)
-                                                       Next
-                                                   End Sub)
+                                                   Sub(Tool) EnterMonthlyPeriods(Tool, "2000", "1", "2000", "2", "2001", "1", "2001", "2"))
                  Assert.Equal({"Estimates", "", Row("Year", "Month", "Precip"), Row(2001, 1, 3.5), Row(2001, 2, 3.5)}, Output)
              End Sub)
     End Sub
@@ -103,14 +105,7 @@ Public Class PrecipitationTests
                  ' January reads 1.0 above the threshold station in 2000 and 2002, and is missing in 2001.
                  Dim Output() As String = Estimate({Row("Year", "Month", "Precip"), Row(2000, 1, 2), Row(2001, 1, -99), Row(2002, 1, 2), Row(2003, 1, -99)},
                                                    {Row("Year", "Month", "Precip"), Row(2000, 1, 1), Row(2001, 1, 1), Row(2002, 1, 1), Row(2003, 1, 2.5)},
-                                                   Sub(Tool)
-                                                       Dim Dates() As TextBox = {Tool.DerStartYearEntry, Tool.DerStartMonthEntry, Tool.DerEndYearEntry, Tool.DerEndMonthEntry,
-                                                                                 Tool.AdjStartYearEntry, Tool.AdjStartMonthEntry, Tool.AdjEndYearEntry, Tool.AdjEndMonthEntry}
-                                                       Dim Values() As String = {"2000", "1", "2002", "1", "2003", "1", "2003", "1"}
-                                                       For i As Integer = 0 To Dates.Length - 1
-                                                           Dates(i).Text = Values(i)
-                                                       Next
-                                                   End Sub)
+                                                   Sub(Tool) EnterMonthlyPeriods(Tool, "2000", "1", "2002", "1", "2003", "1", "2003", "1"))
                  Assert.Equal(Row(2003, 1, 3.5), Output.Last())
              End Sub)
     End Sub
