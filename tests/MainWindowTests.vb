@@ -114,6 +114,9 @@ Public Class MainWindowTests
         Dim Server As Sockets.TcpListener = Global.UpdateServer.UpdateServer.Start(Folder, 0)
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(Server.LocalEndpoint, IPEndPoint).Port)
         WebRequest.DefaultWebProxy = WebRequest.GetSystemWebProxy()
+        ' Mono keeps a timer for each idle service point, by default for 100 s; one still pending when
+        ' the runner unloads the tests' domain can hang that unload, so they end at once.
+        ServicePointManager.MaxServicePointIdleTime = 0
         Try
             OnUi(Sub()
                      File.WriteAllText(VersionFile, "1.0.0" & vbCrLf)
